@@ -1,0 +1,44 @@
+''' <summary>
+''' All runtime settings live in this single module field. It is a Structure, so code must write to
+''' _BELLATIA_Main_VDDSConfig directly; changes to a copy would be lost.
+''' </summary>
+Public Structure BELLATIA_Main_VDDSConfig_Struct
+    Public _LocalSettingsFolder As String
+    Public _LocalSettingsFileEDA As String
+    Public Datenpfad As String
+    Public Datenpfad_bilder As String
+    Public Datenbankpfad As String
+    Public PatientDataInterface As String
+    Public PatientDataInterface_Connectionsstring As String
+    Public VDDSMEDIA_File As String
+    Public VDDSMEDIA_MAKEMMOS As Integer
+    Public VDDSMEDIA_DATE As String
+    Public VDDSMEDIA_INFO As Integer
+    Public VDDSMEDIA_MARKER As Long
+    Public VDDSMEDIA_PVSIMP As Integer
+    Public VDDSMEDIA_BVS As String
+    Public VDDSMEDIA_PVS As String
+    Public VDDSMEDIA_FROMPVS As String
+    ''' <summary>
+    ''' Holds a number as text. A missing COUNT becomes "0".
+    ''' </summary>
+    Public VDDSMEDIA_MMOIDS_COUNT As String
+
+    Public PatientData_PNUM As String
+
+    Public Behandler As Integer
+
+    Public DB_Open_Close_State As Boolean
+End Structure
+
+Module mdlVDDSImgExpVariablen
+
+    '* für globale Variablen                                                              *
+    '**************************************************************************************
+
+    Public _BELLATIA_Main_VDDSConfig As BELLATIA_Main_VDDSConfig_Struct
+
+    Public Const DOK_EDA As Integer = 5
+    Public Const ThumbNailExtension As String = ".small"
+
+End Module

@@ -1,0 +1,4 @@
+Partial Public Class frmConfig
+    Inherits System.Windows.Forms.Form
+
+End Class

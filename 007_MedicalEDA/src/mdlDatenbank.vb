@@ -1,0 +1,281 @@
+Imports System.Data.Odbc
+Imports System.Data.OleDb
+Imports log4net
+
+Module mdlDatenbank
+
+    Public _CommonLogger As ILog = LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType.ToString())
+
+    Public OLEConection As OleDbConnection
+    Public ODBC_Conection As OdbcConnection
+
+    Public Function DB_Open() As Boolean
+        Dim _DB_Connectionstring As String
+        Dim _dbname As String
+        ' The flag is cleared here and set again at the end even if Open failed. DB_Command
+        ' reopens only while the flag is False.
+        _BELLATIA_Main_Config.DB_Open_Close_State = False
+
+        ' An exact, case-sensitive match selects ODBC; every other value uses the Access file.
+        If _BELLATIA_Main_Config.PatientDataInterface = "GalnoDex" Then
+            _DB_Connectionstring = "DSN=GalnoDex;UID=ADMIN;PWD=YOUR_PASSWORD"
+            ' A non-blank configured connection string replaces the default DSN string.
+            If Len(Trim(_BELLATIA_Main_Config.PatientDataInterface_Connectionsstring)) > 0 Then _DB_Connectionstring = _BELLATIA_Main_Config.PatientDataInterface_Connectionsstring
+
+            Try
+                ODBC_Conection = New OdbcConnection(_DB_Connectionstring)
+                ODBC_Conection.Open()
+            Catch ex As Exception
+                _CommonLogger.Debug(ex.Message, ex)
+            End Try
+
+        Else
+            ' Datenbankpfad is concatenated as is, so it must end with a path separator.
+            _dbname = _BELLATIA_Main_Config.Datenbankpfad & "daten.mdb"
+            ' The Jet 4.0 OLE DB provider loads only in 32-bit processes.
+            _DB_Connectionstring = "Provider=Microsoft.Jet.OleDB.4.0;Data Source=" & _dbname & ";Jet OleDB:Database Password=YOUR_PASSWORD"
+            Try
+
+                ' The Access connection object is created once and reused. Opening it while
+                ' already open throws, which is only logged.
+                If IsNothing(OLEConection) = True Then
+                    OLEConection = New System.Data.OleDb.OleDbConnection(_DB_Connectionstring)
+                End If
+                OLEConection.Open()
+            Catch ex As Exception
+                _CommonLogger.Debug(ex.Message, ex)
+            End Try
+        End If
+
+        ' Returns True and sets the flag whatever happened above; failures appear only in the
+        ' Debug log.
+        DB_Open = True
+        _BELLATIA_Main_Config.DB_Open_Close_State = True
+
+    End Function
+
+    Public Function DB_close() As Boolean
+        If _BELLATIA_Main_Config.PatientDataInterface = "GalnoDex" Then
+
+            ' ODBC close errors go to a message box, while Access close errors go only to the log.
+            Try
+                ODBC_Conection.Close()
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
+
+        Else
+            Try
+                OLEConection.Close()
+            Catch ex As Exception
+                _CommonLogger.Debug(ex.Message, ex)
+            End Try
+        End If
+
+
+        DB_close = True
+        _BELLATIA_Main_Config.DB_Open_Close_State = False
+    End Function
+
+    Public Function DB_Command(_dbcommand As String, Art As String, ByRef datatable As DataTable) As Boolean
+        ' After a failed open the flag is still True, so no reopen happens here.
+        If _BELLATIA_Main_Config.DB_Open_Close_State = False Then DB_Open()
+
+        If _BELLATIA_Main_Config.PatientDataInterface = "GalnoDex" Then
+
+            Try
+                Dim _Cmd As OdbcCommand = New OdbcCommand(_dbcommand, ODBC_Conection)
+                Dim _da As OdbcDataAdapter
+
+                ' Nothing runs the statement with ExecuteNonQuery. A table gets the rows through
+                ' Fill, added to any rows it already holds.
+                If datatable Is Nothing Then
+                    _Cmd.ExecuteNonQuery()
+                    _Cmd.Dispose()
+                Else
+                    _da = New OdbcDataAdapter(_Cmd)
+                    _da.Fill(datatable)
+
+                    _da.Dispose()
+                End If
+            Catch ex As Exception
+                _CommonLogger.Debug(ex.Message, ex)
+            End Try
+        Else
+            Try
+                Dim _Cmd As OleDbCommand = New OleDbCommand(_dbcommand, OLEConection)
+                Dim _da As OleDbDataAdapter
+
+                If datatable Is Nothing Then
+                    _Cmd.ExecuteNonQuery()
+                    _Cmd.Dispose()
+                Else
+                    _da = New OleDbDataAdapter(_Cmd)
+                    _da.Fill(datatable)
+                    _da.Dispose()
+                End If
+            Catch ex As Exception
+                _CommonLogger.Debug(ex.Message, ex)
+            End Try
+        End If
+
+        ' Errors are only logged and the result is always True, so it does not show whether the
+        ' statement succeeded.
+        DB_Command = True
+    End Function
+
+
+    Public Function GetFieldValue(ByVal [field] As String, ByRef datatable As DataTable) As String
+        If datatable.Rows.Count > 0 Then
+            ' Only the first row is read. Column lookup by name ignores case, so "DATENBANK" finds
+            ' Datenbank. DBNull gives "", and an unknown column throws.
+            Return datatable.Rows(0)([field]).ToString()
+        End If
+        Return ""
+    End Function
+
+
+    Public Sub _DbUpdate()
+        ' Errors are skipped. If the version table is empty or holds a non-numeric value, the
+        ' Integer conversion fails, _DbV stays 0 and no step runs.
+        On Error Resume Next
+        Dim _DbV As Integer = 0
+        Dim _Dbname As String = "ACCESS"
+        _BELLATIA_Main_Config.dbversion = 1
+        Dim tb_version As New DataTable
+        Dim SQLstring As String = ""
+        SQLstring = "Select EDA_DBVERSION,Datenbank from version"
+        DB_Command(SQLstring, "S", tb_version)
+        _DbV = GetFieldValue("EDA_DBVERSION", tb_version)
+        _BELLATIA_Main_Config.dbversion = _DbV
+
+        _Dbname = GetFieldValue("DATENBANK", tb_version)
+        _BELLATIA_Main_Config.dbDatenbank = _Dbname
+
+        ' Only one step runs per call, so a version-1 database reaches 2 here and needs further
+        ' calls for later steps. The config version is raised even if the step failed.
+        If _DbV = 1 Then
+            _DbUpdate_1_2()
+            _BELLATIA_Main_Config.dbversion = 2
+        ElseIf _DbV = 2 Then
+            _DbUpdate_2_3()
+            _BELLATIA_Main_Config.dbversion = 3
+        ElseIf _DbV = 3 Then
+            _DbUpdate_3_4()
+            _BELLATIA_Main_Config.dbversion = 4
+        ElseIf _DbV = 4 Then
+            _DbUpdate_4_5()
+            _BELLATIA_Main_Config.dbversion = 5
+        ElseIf _DbV = 5 Then
+            _DbUpdate_5_6()
+            _BELLATIA_Main_Config.dbversion = 6
+        End If
+
+    End Sub
+
+    Public Sub _DbUpdate_1_2()
+        On Error Resume Next
+        Dim SQLstring As String = ""
+        SQLstring = "Alter Table t_texte add column PfadFile text(254)"
+        ' DB_Command swallows errors, so the version bump below still runs if the column already
+        ' exists.
+        DB_Command(SQLstring, "U", Nothing)
+        SQLstring = "Update Version set EDA_DBVERSION = 2"
+        DB_Command(SQLstring, "U", Nothing)
+    End Sub
+    Public Sub _DbUpdate_2_3()
+        On Error Resume Next
+        Dim SQLstring As String = ""
+        Dim _Demo_Bis As String
+        SQLstring = "INSERT INTO v_Modul ( Modul, Modul_Bezeichnung, Aktiv ,ModulNr)"
+        ' The modules are inserted inactive and then activated as demos by ModulNr below.
+        SQLstring = SQLstring & " SELECT 'EDA-VIDEO', 'GalnoDex EDA - Videocapture', 0, 8003"
+        DB_Command(SQLstring, "I", Nothing)
+
+        SQLstring = "INSERT INTO v_Modul ( Modul, Modul_Bezeichnung, Aktiv ,ModulNr)"
+        SQLstring = SQLstring & " SELECT 'EDA-TWAIN', 'GalnoDex EDA - TWAIN', 0, 8004"
+        DB_Command(SQLstring, "I", Nothing)
+
+        ' Demo_bis is one month ahead in the machine's short date format, while aktiv_datum is
+        ' day.month.year without leading zeros. Both are sent as quoted text.
+        _Demo_Bis = Format(DateAdd(DateInterval.Month, 1, Now), "Short Date")
+        SQLstring = "Update v_modul set aktiv = 1, aktiv_datum = '" & Now.Day & "." & Now.Month & "." & Now.Year & "',  Demo_aktiv = 1, Demo_bis ='" & _Demo_Bis & "' where Modulnr= 8003"
+        DB_Command(SQLstring, "U", Nothing)
+
+        SQLstring = "Update v_modul set aktiv = 1, aktiv_datum = '" & Now.Day & "." & Now.Month & "." & Now.Year & "',  Demo_aktiv = 1, Demo_bis ='" & _Demo_Bis & "' where Modulnr= 8004"
+        DB_Command(SQLstring, "U", Nothing)
+
+        SQLstring = "Update Version set EDA_DBVERSION = 3"
+        DB_Command(SQLstring, "U", Nothing)
+    End Sub
+
+    Public Sub _DbUpdate_3_4()
+        On Error Resume Next
+        Dim SQLstring As String = ""
+        Dim _Demo_Bis As String
+        SQLstring = "INSERT INTO v_Modul ( Modul, Modul_Bezeichnung, Aktiv ,ModulNr)"
+        SQLstring = SQLstring & " SELECT 'EDA-WLAN', 'GalnoDex EDA - WLan', 0, 8005"
+        DB_Command(SQLstring, "I", Nothing)
+
+        _Demo_Bis = Format(DateAdd(DateInterval.Month, 1, Now), "Short Date")
+        SQLstring = "Update v_modul set aktiv = 1, aktiv_datum = '" & Now.Day & "." & Now.Month & "." & Now.Year & "',  Demo_aktiv = 1, Demo_bis ='" & _Demo_Bis & "' where Modulnr= 8005"
+        DB_Command(SQLstring, "U", Nothing)
+
+        SQLstring = "Update Version set EDA_DBVERSION = 4"
+        DB_Command(SQLstring, "U", Nothing)
+
+    End Sub
+    Public Sub _DbUpdate_4_5()
+        On Error Resume Next
+        Dim SQLstring As String = ""
+        SQLstring = "Alter Table s_texte add column sBeschreibung text(254)"
+        DB_Command(SQLstring, "U", Nothing)
+        SQLstring = "Update Version set EDA_DBVERSION = 5"
+        DB_Command(SQLstring, "U", Nothing)
+    End Sub
+
+    Public Sub _DbUpdate_5_6()
+        On Error Resume Next
+        Dim SQLstring As String = ""
+
+        ' dbDatenbank comes from the Version table. Exactly "ACCESS" gets Jet DDL syntax; any
+        ' other value, including "", gets the ADD/nvarchar form.
+        If _BELLATIA_Main_Config.dbDatenbank = "ACCESS" Then
+            SQLstring = "Alter Table t_texte add column Sort long"
+            DB_Command(SQLstring, "U", Nothing)
+
+            SQLstring = "Alter Table t_texte add column Gruppe1 text(55)"
+            DB_Command(SQLstring, "U", Nothing)
+
+            SQLstring = "Alter Table t_texte add column Gruppe2 text(55)"
+            DB_Command(SQLstring, "U", Nothing)
+
+            SQLstring = "Alter Table t_texte add column Gruppe3 text(55)"
+            DB_Command(SQLstring, "U", Nothing)
+
+            SQLstring = "Alter Table t_texte add column Gruppe4 text(55)"
+            DB_Command(SQLstring, "U", Nothing)
+        Else
+            SQLstring = "Alter Table t_texte add Sort integer"
+            DB_Command(SQLstring, "U", Nothing)
+
+            SQLstring = "Alter Table t_texte add Gruppe1 nvarchar(55)"
+            DB_Command(SQLstring, "U", Nothing)
+
+            SQLstring = "Alter Table t_texte add Gruppe2 nvarchar(55)"
+            DB_Command(SQLstring, "U", Nothing)
+
+            SQLstring = "Alter Table t_texte add Gruppe3 nvarchar(55)"
+            DB_Command(SQLstring, "U", Nothing)
+
+            SQLstring = "Alter Table t_texte add Gruppe4 nvarchar(55)"
+            DB_Command(SQLstring, "U", Nothing)
+
+        End If
+
+
+        SQLstring = "Update Version set EDA_DBVERSION = 6"
+        DB_Command(SQLstring, "U", Nothing)
+    End Sub
+
+End Module
