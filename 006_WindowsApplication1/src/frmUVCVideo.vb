@@ -128,7 +128,7 @@ Public Class frmUVCVideo
 
         txtCommand.Text = Microsoft.VisualBasic.Command.ToString
 
-        Call _SetLokalSettingsfile()
+        Call _CheckLokalSettingsfile()
         Dim tmpLeft As Integer
         Dim _tmpTop As Integer
 

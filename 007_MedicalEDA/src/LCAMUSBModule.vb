@@ -6,6 +6,8 @@ Module LCAMUSBModule
     Public Const NET_CH04_SUCCESS = 0
     Public Const NET_CH04_ERROR = 1
     Public Const NET_CH04_NONE = 2
+    ' Number of devices that NET_USB_API_Init reported; bounds the name scan in _open_LCAM_Button.
+    Public device_count As Integer
 
     Public Function _open_LCAM_Button(ByVal VideodevName As String) As String
 
@@ -36,6 +38,7 @@ Module LCAMUSBModule
             Case "USB 2860 Device"
                 ret_int = NET_USB_API.NET_USB_API_Init
                 i = ret_int
+                device_count = ret_int
             Case "NET CH04"
                 ret_int = NET_CH04_API.NET_CH04_API_Init
             Case "NET HDC1330 camera"

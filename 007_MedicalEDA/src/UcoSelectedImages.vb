@@ -21,6 +21,39 @@ Partial Public Class UcoSelectedImages
 
     Public Sub AddImage(ImageFilename As String)
     End Sub
+
+    ''' <summary>
+    ''' Creates the inner browser once; it shows the selection list.
+    ''' </summary>
+    Private Sub _CreateBrowser()
+        If Not IsNothing(_Thumbnailbrowser) Then Exit Sub
+        _Thumbnailbrowser = New UcoThumbnailBrowser
+        _Thumbnailbrowser._BrowserInhalt = "Selection"
+        Me.Controls.Add(_Thumbnailbrowser)
+        _Thumbnailbrowser.Dock = DockStyle.Fill
+        _Thumbnailbrowser.BringToFront()
+    End Sub
+
+    ''' <summary>
+    ''' Takes the pictures selected in this browser out of the selection list.
+    ''' </summary>
+    Private Sub btn_delete_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim _selitems As RasterImageListItemCollection = _Currentbrowser._GetSelectedItems
+        Dim j As Integer = 0
+        For i As Integer = 0 To BELLATIA_ImagesSelected_count - 1
+            Dim _name As String = BELLATIA_ImagesSelected(i).loadpath & BELLATIA_ImagesSelected(i).loadpattern
+            Dim _remove As Boolean = False
+            For Each item As RasterImageListItem In _selitems
+                If String.Compare(item.FileName, _name, True) = 0 Then _remove = True
+            Next
+            If Not _remove Then
+                BELLATIA_ImagesSelected(j) = BELLATIA_ImagesSelected(i)
+                j = j + 1
+            End If
+        Next
+        BELLATIA_ImagesSelected_count = j
+        _Refresh()
+    End Sub
     Public Sub _Refresh()
 
         _Currentbrowser._LoadImages(_BELLATIA_Main_Config.Datenpfad_aktuell, "Selection", True, False, False)

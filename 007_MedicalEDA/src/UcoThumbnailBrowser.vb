@@ -1244,6 +1244,29 @@ continue_CreateDbDatarows:
     Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
 
     End Sub
+
+    Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+        RaiseEvent _keypress(e.KeyCode.ToString)
+    End Sub
+
+    Private Sub ContextMenuStrip1_ItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs)
+        ContextMenuStrip1.Close()
+    End Sub
 #End Region
+
+    ''' <summary>
+    ''' Appends the given pictures to the selection list, by their thumbnail, as a drop on a
+    ''' selection browser does.
+    ''' </summary>
+    Public Sub _AddSelectedItemsSelectedImages(ByVal _selitems As RasterImageListItemCollection)
+        If IsNothing(_selitems) Then Exit Sub
+        For Each item As RasterImageListItem In _selitems
+            If BELLATIA_ImagesSelected_count > BELLATIA_ImagesSelected_MAXcount Then Exit For
+            Dim s As String = ThumNailExtentfernen(item.FileName)
+            BELLATIA_ImagesSelected(BELLATIA_ImagesSelected_count).loadpath = pathfromfilepath(s)
+            BELLATIA_ImagesSelected(BELLATIA_ImagesSelected_count).loadpattern = filenamefromfilepath(s) & ThumbNailExtension
+            BELLATIA_ImagesSelected_count = BELLATIA_ImagesSelected_count + 1
+        Next
+    End Sub
 
 End Class

@@ -17,6 +17,8 @@ Public Class UcoVideoViewer
     Private bDVDSource As Boolean = False
     Private bUDPSource As Boolean = False
     Private Video As Boolean
+    ' The file is one of the sample videos, not the patient's.
+    Private _IsDemo As Boolean
 
 
     Private Sub UcoVideoViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -59,6 +61,18 @@ Public Class UcoVideoViewer
             MsgBox(ex.Message)
         End Try
 
+    End Sub
+
+    Public Sub _CreateViewer(ByVal SelectedFileName As String, ByVal _CreateViewerName As String, ByVal _Demo As Boolean)
+        _IsDemo = _Demo
+        _CreateViewer(SelectedFileName, _CreateViewerName)
+    End Sub
+
+    ''' <summary>
+    ''' May be called before _CreateViewer; the mute button keeps the state.
+    ''' </summary>
+    Public Sub _Mute(ByVal _Stumm As Boolean)
+        BtnMute.Checked = _Stumm
     End Sub
 
     Private Sub PlayCtrl_MediaEvent(ByVal sender As System.Object, ByVal e As Leadtools.Multimedia.MediaEventArgs)
@@ -318,9 +332,13 @@ Public Class UcoVideoViewer
     End Sub
 
     Public Sub BtnPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPlay.Click
+        BtnPlay_Click(sender, e, True)
+    End Sub
+
+    Public Sub BtnPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs, ByVal _Raise As Boolean)
         Try
             _vPlayCtrl.Run()
-            RaiseEvent _ButtonPress(_ViewerName, "BtnPlay")
+            If _Raise Then RaiseEvent _ButtonPress(_ViewerName, "BtnPlay") Else RaiseEvent _ButtonPress_Viewer2(_ViewerName, "BtnPlay")
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -330,20 +348,33 @@ Public Class UcoVideoViewer
     ''' literal control name, and _Viewername is the name given to _CreateViewer.
     ''' </summary>
     Public Event _ButtonPress(ByVal _Viewername As String, ByVal _Button As String)
+    ''' <summary>
+    ''' Raised instead of _ButtonPress when the press came from the linked viewer (_Raise False), so
+    ''' the host does not pass it on again.
+    ''' </summary>
+    Public Event _ButtonPress_Viewer2(ByVal _Viewername As String, ByVal _Button As String)
 
     Public Sub BtnPause_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPause.Click
+        BtnPause_Click(sender, e, True)
+    End Sub
+
+    Public Sub BtnPause_Click(ByVal sender As System.Object, ByVal e As System.EventArgs, ByVal _Raise As Boolean)
         Try
             _vPlayCtrl.Pause()
-            RaiseEvent _ButtonPress(_ViewerName, "BtnPause")
+            If _Raise Then RaiseEvent _ButtonPress(_ViewerName, "BtnPause") Else RaiseEvent _ButtonPress_Viewer2(_ViewerName, "BtnPause")
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
     End Sub
 
     Public Sub BtnStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStop.Click
+        BtnStop_Click(sender, e, True)
+    End Sub
+
+    Public Sub BtnStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs, ByVal _Raise As Boolean)
         Try
             _vPlayCtrl.Stop()
-            RaiseEvent _ButtonPress(_ViewerName, "BtnStop")
+            If _Raise Then RaiseEvent _ButtonPress(_ViewerName, "BtnStop") Else RaiseEvent _ButtonPress_Viewer2(_ViewerName, "BtnStop")
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -1,6 +1,5 @@
 Imports System.Drawing.Imaging
 Imports System.Runtime.InteropServices
-Imports Microsoft.VisualBasic.Compatibility.VB6
 Imports Leadtools.Codecs
 Imports Leadtools
 Imports System.ComponentModel
@@ -106,7 +105,7 @@ Partial Public Class frmConfig
     ''' can bind to its events. They can only be wired with AddHandler, and a handler added that way
     ''' stays attached to the old instance if another control is later assigned here.
     ''' </summary>
-    Private AxltmmCaptureCtrl1 As Leadtools.Multimedia.CaptureCtrl
+    Private AxltmmCaptureCtrl1 As New Leadtools.Multimedia.CaptureCtrl
     Friend WithEvents cmd_VDDSREG As System.Windows.Forms.Button
     Friend WithEvents chk_VideoaufnahmeInterfaceFPVideo As System.Windows.Forms.CheckBox
     ''' <summary>

@@ -18,8 +18,6 @@ Imports System.Xml
 Imports MedicalEDA.mdlEDAGLobal
 Imports MedicalEDA.mdlVariablen
 Imports MedicalEDA.mdlSprache
-Imports MedicalEDA.modVideoMain
-Imports MedicalEDA.ExportImportForm
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
@@ -505,6 +503,132 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub _Containerpos()
+    End Sub
+
+    ''' <summary>
+    ''' Loads the settings from EDA.ini (and the program name from info.set) into
+    ''' _BELLATIA_Main_Config, opens the database, brings its schema up to date and loads what
+    ''' comes from it: the settings password, the tab and sample captions. Load runs it after the
+    ''' language and first-start handling; the settings dialog runs it again after OK. A value
+    ''' that is missing or does not convert leaves the field as it was.
+    ''' </summary>
+    Private Sub _Startup(sender As Object, e As EventArgs)
+        On Error Resume Next
+        With _BELLATIA_Main_Config
+            .Applicationname = EDACFG_lesen("AppName")
+            .MEDAVersion = Val(_ConfigIniItemlesen("MEDAVersion"))
+            .PatientDataInterface = _ConfigIniItemlesen("PatientDataInterface")
+            .Datenpfad = _ConfigIniItemlesen("Datenpfad")
+            If Mid(.Datenpfad, Len(.Datenpfad), 1) <> "\" Then .Datenpfad &= "\"
+            .Datenbankpfad = .Datenpfad
+            .Datenpfad_bilder = .Datenpfad
+            ' An interface may name the practitioner later; until then it is practitioner 1.
+            If .Behandler = 0 Then .Behandler = 1
+
+            .Videoquelle1 = _VideoquelleLesen("")
+            .Videoquelle2 = _VideoquelleLesen("_2")
+            .Videoquelle3 = _VideoquelleLesen("_3")
+            .Videoquelle_Current = .Videoquelle1
+            .Videoquelle_Video1 = _VideoquelleVideoLesen("")
+            .Videoquelle_Video2 = _VideoquelleVideoLesen("_2")
+            .Videoquelle_Video_Current = .Videoquelle_Video1
+
+            .AutoImportPfad = _ConfigIniItemlesen("AutoImportPfad")
+            .AutoImportPfad2 = _ConfigIniItemlesen("AutoImportPfad2")
+            .AutoImportPfad3 = _ConfigIniItemlesen("AutoImportPfad3")
+            .AutoImportPfad4 = _ConfigIniItemlesen("AutoImportPfad4")
+            .AutoImportPfad5 = _ConfigIniItemlesen("AutoImportPfad5")
+            .StartupWindow = _ConfigIniItemlesen("StartupWindow")
+            .ArztPraxisname = _ConfigIniItemlesen("ArztPraxisname")
+            .Viewergroessemaximieren = CBool(_ConfigIniItemlesen("Viewergroessemaximieren"))
+            .SortBrowserDesc = CBool(_ConfigIniItemlesen("SortBrowserDesc"))
+            .BildanederungOrig = CBool(_ConfigIniItemlesen("BildanederungOrig"))
+            .VideoAntiMoirree = CBool(_ConfigIniItemlesen("VideoAntiMoirree"))
+            .VideoWhiteB = CBool(_ConfigIniItemlesen("VideoWhiteB"))
+            .Videoexternerplayer = CBool(_ConfigIniItemlesen("Videoexternerplayer"))
+            .WordDruckeSpeichern = CBool(_ConfigIniItemlesen("WordDruckeSpeichern"))
+            .USBStroboLight = CBool(_ConfigIniItemlesen("USBStroboLight"))
+            .VideoPostCompression = CBool(_ConfigIniItemlesen("VideoPostCompression"))
+            .VDDSIgnorePRXNR = CBool(_ConfigIniItemlesen("VDDSIgnorePRXNR"))
+        End With
+
+        DB_Open()
+        ' Each call raises the schema by one step; it stops when the version no longer grows.
+        Dim _dbversion As Integer
+        Do
+            _dbversion = _BELLATIA_Main_Config.dbversion
+            _DbUpdate()
+        Loop While _BELLATIA_Main_Config.dbversion > _dbversion
+        _BELLATIA_Main_Config._ConfigKennwort = _Mandant_laden()
+
+        ' A tab without a caption is not shown.
+        Dim _Tabs() As ToolStripButton = {btn_Menu_1, btn_Menu_2, btn_Menu_3, btn_Menu_4, btn_Menu_5, btn_Menu_6, btn_Menu_7, btn_Menu_8, btn_Menu_9, btn_Menu_10}
+        For i As Integer = 1 To 10
+            _Tabs(i - 1).Text = _TabReiter_laden(i)
+            _Tabs(i - 1).Visible = Len(Trim(_Tabs(i - 1).Text)) > 0
+        Next
+        _Samples_laden()
+    End Sub
+
+    ''' <summary>
+    ''' One picture source from the settings; _Nr is "" for the first, "_2" or "_3" for the others.
+    ''' </summary>
+    Private Function _VideoquelleLesen(_Nr As String) As VideoDeviceStruct
+        On Error Resume Next
+        Dim q As New VideoDeviceStruct
+        q.Videoquelle = _ConfigIniItemlesen("Videoquelle" & _Nr)
+        q.VideoButtonVerzoegerung = Val(_ConfigIniItemlesen("VideoButtonVerzoegerung" & _Nr))
+        q.VideoaufnahmeInterface = _ConfigIniItemlesen("VideoaufnahmeInterface" & _Nr)
+        q.VideoaufnahmeInterface_Verzoegerung = _ConfigIniItemlesen("VideoaufnahmeInterface_Verzoegerung" & _Nr)
+        q.BildTyp = _ConfigIniItemlesen("BildTyp" & _Nr)
+        q.Videogroessemaximieren = CBool(_ConfigIniItemlesen("Videogroessemaximieren" & _Nr))
+        q.VideoaufnahmeInterfaceFP = CBool(_ConfigIniItemlesen("VideoaufnahmeInterfaceFP" & _Nr))
+        q.UVC_Device = CBool(_ConfigIniItemlesen("UVC_Device" & _Nr))
+        Return q
+    End Function
+
+    ''' <summary>
+    ''' One video source from the settings; _Nr is "" for the first, "_2" for the second.
+    ''' </summary>
+    Private Function _VideoquelleVideoLesen(_Nr As String) As VideoDeviceStructVideo
+        On Error Resume Next
+        Dim q As New VideoDeviceStructVideo
+        q.Videoquelle_Video = _ConfigIniItemlesen("Videoquelle_Video" & _Nr)
+        q.Videocompression = _ConfigIniItemlesen("Videocompression" & _Nr)
+        q.Audiodevice = _ConfigIniItemlesen("audiodevice" & _Nr)
+        q.Audiocodec = _ConfigIniItemlesen("Audiocodec" & _Nr)
+        q.VideoaufnahmeInterface = _ConfigIniItemlesen("VideoaufnahmeInterfaceVideo" & _Nr)
+        q.Videogroessemaximieren_Video = CBool(_ConfigIniItemlesen("Videogroessemaximieren_Video" & _Nr))
+        q.Audioaufnahme = CBool(_ConfigIniItemlesen("audioaufnahme" & _Nr))
+        q.VideoaufnahmeInterfaceFP = CBool(_ConfigIniItemlesen("VideoaufnahmeInterfaceFPVideo" & _Nr))
+        Return q
+    End Function
+
+    ''' <summary>
+    ''' Saves the window position that _Windowpos reads at the next start (the restored position
+    ''' when the window is maximized), then closes the camera DLL and the database.
+    ''' </summary>
+    Private Sub frmMain_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        On Error Resume Next
+        Dim _Pos As Rectangle = Me.Bounds
+        If Me.WindowState <> FormWindowState.Normal Then _Pos = Me.RestoreBounds
+        _ConfigIniItemschreiben("Pos_Main_Left", _Pos.Left)
+        _ConfigIniItemschreiben("Pos_Main_Top", _Pos.Top)
+
+        UcoThumbnailViewer1._CamPortclose()
+        If _BELLATIA_Main_Config._AntDLL = True Then
+            AntCam.loadFunctions_deinit()
+            AntCam.deinit()
+        End If
+        DB_close()
+    End Sub
+
+    ''' <summary>
+    ''' When the focus leaves the main window, the camera button port is freed for the window that
+    ''' takes it.
+    ''' </summary>
+    Private Sub frmMain_Leave(sender As Object, e As EventArgs) Handles Me.Leave
+        UcoThumbnailViewer1._CamPortclose()
     End Sub
 
 End Class

@@ -10,9 +10,6 @@ Imports System.IO.Directory
 Imports Leadtools.ImageProcessing.Color
 Imports Leadtools.ImageProcessing.Core
 Imports Microsoft.VisualBasic.FileIO
-Imports MedicalEDA.SCAN
-Imports MedicalEDA.Clips
-Imports MedicalEDA.DLL
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
@@ -178,7 +175,7 @@ Partial Public Class frmMain
         tlsTopMenu.Tag = _Sperren
     End Sub
 #End Region
-    Private Sub splContainer_Panel1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs)
+    Private Sub splContainer_Panel1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles splContainer.Panel1.Paint
 
     End Sub
 
@@ -187,6 +184,33 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub frmMain_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
+    End Sub
+
+    ''' <summary>
+    ''' These flags request a thumbnail reload. They are cleared after one refresh, so the next
+    ''' activation does not reload again; a pending BELLATIA_Imagestoload_count is handled the same
+    ''' way.
+    ''' </summary>
+    Private Sub frmMain_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
+        If _BELLATIA_Main_Config._Viewer_Image_Change Or _BELLATIA_Main_Config._Viewer_Image_Change_Global Then
+            UcoThumbnailViewer1.btn_Refresh_Click(sender, e)
+            _BELLATIA_Main_Config._Viewer_Image_Change = False
+            _BELLATIA_Main_Config._Viewer_Image_Change_Global = False
+        End If
+        ' One-shot request. For a USB video source it only sets _comport_open; other interfaces do
+        ' nothing here.
+        If MainCom_Oeffnen Then
+            MainCom_Oeffnen = False
+            Select Case _BELLATIA_Main_Config.Videoquelle_Current.VideoaufnahmeInterface
+                Case "USB"
+                    _comport_open = True
+                Case Else
+            End Select
+        End If
+        If BELLATIA_Imagestoload_count <> 0 Then
+            UcoThumbnailViewer1.btn_Refresh_Click(sender, e)
+            BELLATIA_Imagestoload_count = 0
+        End If
     End Sub
 
     Private Sub frmMain_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
@@ -225,7 +249,7 @@ Partial Public Class frmMain
         End If
 
     End Sub
-    Private Sub EinstellungToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub EinstellungToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EinstellungToolStripMenuItem.Click
         On Error Resume Next
 
         ' The password prompt appears only when a password is configured. A wrong entry leaves
@@ -265,7 +289,7 @@ Partial Public Class frmMain
     End Sub
 
 
-    Private Sub BeendenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub BeendenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BeendenToolStripMenuItem.Click
         Me.Close()
     End Sub
     Private Sub ToolStripLabel2_Click(sender As Object, e As EventArgs)
@@ -276,14 +300,14 @@ Partial Public Class frmMain
         Me.Close()
     End Sub
 
-    Private Sub MenuStrip1_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub MenuStrip1_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles MenuStrip1.ItemClicked
 
     End Sub
-    Private Sub splContainer_Panel2_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs)
+    Private Sub splContainer_Panel2_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles splContainer.Panel2.Paint
 
     End Sub
 
-    Private Sub tlsTopMenu_DragEnter(sender As Object, e As DragEventArgs)
+    Private Sub tlsTopMenu_DragEnter(sender As Object, e As DragEventArgs) Handles tlsTopMenu.DragEnter
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
@@ -292,13 +316,13 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub tlsTopMenu_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub tlsTopMenu_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles tlsTopMenu.ItemClicked
 
     End Sub
 
 #Region "Tabs"
 
-    Private Sub btn_Tab_Patient_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Tab_Patient_Click(sender As Object, e As EventArgs) Handles btn_Tab_Patient.Click
         _Tab_Schaltung(sender.name.ToString, sender.ToString, btn_Tab_Patient.AccessibleDescription)
     End Sub
 
@@ -469,37 +493,37 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub btn_Menu_1_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Menu_1_Click(sender As Object, e As EventArgs) Handles btn_Menu_1.Click
         _Tab_Schaltung(sender.name.ToString, sender.ToString, btn_Menu_1.AccessibleDescription)
     End Sub
 
-    Private Sub btn_Menu_2_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Menu_2_Click(sender As Object, e As EventArgs) Handles btn_Menu_2.Click
         _Tab_Schaltung(sender.name.ToString, sender.ToString, btn_Menu_2.AccessibleDescription)
     End Sub
 
-    Private Sub btn_Menu_3_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Menu_3_Click(sender As Object, e As EventArgs) Handles btn_Menu_3.Click
         _Tab_Schaltung(sender.name.ToString, sender.ToString, btn_Menu_3.AccessibleDescription)
     End Sub
 
-    Private Sub btn_Menu_4_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Menu_4_Click(sender As Object, e As EventArgs) Handles btn_Menu_4.Click
         _Tab_Schaltung(sender.name.ToString, sender.ToString, btn_Menu_4.AccessibleDescription)
     End Sub
-    Private Sub btn_Menu_5_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Menu_5_Click(sender As Object, e As EventArgs) Handles btn_Menu_5.Click
         _Tab_Schaltung(sender.name.ToString, sender.ToString, btn_Menu_5.AccessibleDescription)
     End Sub
-    Private Sub btn_Menu_6_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Menu_6_Click(sender As Object, e As EventArgs) Handles btn_Menu_6.Click
         _Tab_Schaltung(sender.name.ToString, sender.ToString, btn_Menu_6.AccessibleDescription)
     End Sub
-    Private Sub btn_Menu_7_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Menu_7_Click(sender As Object, e As EventArgs) Handles btn_Menu_7.Click
         _Tab_Schaltung(sender.name.ToString, sender.ToString, btn_Menu_7.AccessibleDescription)
     End Sub
-    Private Sub btn_Menu_8_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Menu_8_Click(sender As Object, e As EventArgs) Handles btn_Menu_8.Click
         _Tab_Schaltung(sender.name.ToString, sender.ToString, btn_Menu_8.AccessibleDescription)
     End Sub
-    Private Sub btn_Menu_9_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Menu_9_Click(sender As Object, e As EventArgs) Handles btn_Menu_9.Click
         _Tab_Schaltung(sender.name.ToString, sender.ToString, btn_Menu_9.AccessibleDescription)
     End Sub
-    Private Sub btn_Menu_10_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Menu_10_Click(sender As Object, e As EventArgs) Handles btn_Menu_10.Click
         _Tab_Schaltung(sender.name.ToString, sender.ToString, "Video")
     End Sub
     Private Sub UcoPatient1_btnClose(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -280,35 +280,35 @@ Partial Public Class frmMain
     ''' The button name is passed as both arguments, because _file_versch looks the folder up by
     ''' button name.
     ''' </summary>
-    Private Sub btn_Menu_1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub btn_Menu_1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles btn_Menu_1.DragDrop
         _file_versch(sender.name.ToString, sender.name.ToString, True)
     End Sub
-    Private Sub btn_Menu_2_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub btn_Menu_2_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles btn_Menu_2.DragDrop
         _file_versch(sender.name.ToString, sender.name.ToString, True)
     End Sub
-    Private Sub btn_Menu_3_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub btn_Menu_3_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles btn_Menu_3.DragDrop
 
         _file_versch(sender.name.ToString, sender.name.ToString, True)
     End Sub
-    Private Sub btn_Menu_4_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub btn_Menu_4_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles btn_Menu_4.DragDrop
         _file_versch(sender.name.ToString, sender.name.ToString, True)
     End Sub
-    Private Sub btn_Menu_5_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub btn_Menu_5_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles btn_Menu_5.DragDrop
         _file_versch(sender.name.ToString, sender.name.ToString, True)
     End Sub
-    Private Sub btn_Menu_6_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub btn_Menu_6_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles btn_Menu_6.DragDrop
         _file_versch(sender.name.ToString, sender.name.ToString, True)
     End Sub
-    Private Sub btn_Menu_7_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub btn_Menu_7_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles btn_Menu_7.DragDrop
         _file_versch(sender.name.ToString, sender.name.ToString, True)
     End Sub
-    Private Sub btn_Menu_8_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub btn_Menu_8_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles btn_Menu_8.DragDrop
         _file_versch(sender.name.ToString, sender.name.ToString, True)
     End Sub
-    Private Sub btn_Menu_9_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub btn_Menu_9_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles btn_Menu_9.DragDrop
         _file_versch(sender.name.ToString, sender.name.ToString, True)
     End Sub
-    Private Sub btn_Menu_10_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub btn_Menu_10_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles btn_Menu_10.DragDrop
         _file_versch(sender.name.ToString, sender.name.ToString, True)
     End Sub
 
@@ -367,15 +367,15 @@ Partial Public Class frmMain
         End Select
     End Sub
 
-    Private Sub SplitContainer1_Panel1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub SplitContainer1_Panel1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles SplitContainer1.Panel1.Paint, SplitContainer2.Panel1.Paint
 
     End Sub
 
-    Private Sub SplitContainer2_RegionChanged(sender As Object, e As EventArgs)
+    Private Sub SplitContainer2_RegionChanged(sender As Object, e As EventArgs) Handles SplitContainer2.RegionChanged
 
     End Sub
 
-    Private Sub SplitContainer2_SplitterMoved(sender As Object, e As System.Windows.Forms.SplitterEventArgs)
+    Private Sub SplitContainer2_SplitterMoved(sender As Object, e As System.Windows.Forms.SplitterEventArgs) Handles SplitContainer2.SplitterMoved
         SplitterSizeChanged(SplitContainer2.Panel1.Height, SplitContainer2.Panel1.Width)
     End Sub
     ''' <summary>
@@ -390,7 +390,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub BildsucheToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BildsucheToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildsucheToolStripMenuItem.Click
         Dim _Suchformular As frmSearchPciture
         _Suchformular = New frmSearchPciture
 
@@ -399,7 +399,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ZuPatientToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ZuPatientToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ZuPatientToolStripMenuItem.Click
 
         _file_versch_patient("08")
 
@@ -498,7 +498,7 @@ Partial Public Class frmMain
     ''' Copies the full-size files of the selected thumbnails into a folder the user picks, then
     ''' offers to open that folder in Explorer.
     ''' </summary>
-    Private Sub ExportierenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExportierenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExportierenToolStripMenuItem.Click
         Dim dlg As System.Windows.Forms.FolderBrowserDialog
         Dim i As Integer
 
@@ -553,35 +553,35 @@ Partial Public Class frmMain
     ''' <summary>
     ''' These menu items pass the button name as _TabText, just as the drag-and-drop handlers do.
     ''' </summary>
-    Private Sub ToolStripMenuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
         _file_versch("01", "btn_Menu_1", True)
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem6.Click
         _file_versch("02", "btn_Menu_2", True)
     End Sub
-    Private Sub ToolStripMenuItem7_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem7.Click
         _file_versch("03", "btn_Menu_3", True)
     End Sub
-    Private Sub ToolStripMenuItem8_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
         _file_versch("04", "btn_Menu_4", True)
     End Sub
-    Private Sub ToolStripMenuItem9_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem9_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem9.Click
         _file_versch("05", "btn_Menu_5", True)
     End Sub
-    Private Sub ToolStripMenuItem10_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem10_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem10.Click
         _file_versch("06", "btn_Menu_6", True)
     End Sub
-    Private Sub ToolStripMenuItem11_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem11_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem11.Click
         _file_versch("07", "btn_Menu_7", True)
     End Sub
-    Private Sub ToolStripMenuItem12_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem12_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem12.Click
         _file_versch("08", "btn_Menu_8", True)
     End Sub
-    Private Sub ToolStripMenuItem13_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem13_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem13.Click
         _file_versch("09", "btn_Menu_9", True)
     End Sub
-    Private Sub ToolStripMenuItem14_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem14_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem14.Click
         _file_versch("10", "btn_Menu_10", True)
     End Sub
 
@@ -589,37 +589,37 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Menu items 15 to 24 copy to sample patients 1 to 10.
     ''' </summary>
-    Private Sub ToolStripMenuItem15_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem15_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem15.Click
         _file_versch_DEMO_patient(1)
     End Sub
 
-    Private Sub ToolStripMenuItem16_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem16_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem16.Click
         _file_versch_DEMO_patient(2)
     End Sub
-    Private Sub ToolStripMenuItem17_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem17_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem17.Click
         _file_versch_DEMO_patient(3)
     End Sub
-    Private Sub ToolStripMenuItem18_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem18_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem18.Click
         _file_versch_DEMO_patient(4)
     End Sub
-    Private Sub ToolStripMenuItem19_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem19_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem19.Click
         _file_versch_DEMO_patient(5)
     End Sub
-    Private Sub ToolStripMenuItem20_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem20_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem20.Click
         _file_versch_DEMO_patient(6)
     End Sub
-    Private Sub ToolStripMenuItem21_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem21_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem21.Click
         _file_versch_DEMO_patient(7)
 
     End Sub
-    Private Sub ToolStripMenuItem22_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem22_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem22.Click
         _file_versch_DEMO_patient(8)
     End Sub
 
-    Private Sub ToolStripMenuItem23_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem23_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem23.Click
         _file_versch_DEMO_patient(9)
     End Sub
-    Private Sub ToolStripMenuItem24_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem24_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem24.Click
         _file_versch_DEMO_patient(10)
     End Sub
 

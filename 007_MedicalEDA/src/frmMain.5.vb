@@ -15,7 +15,7 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub BackupToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BackupToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackupToolStripMenuItem1.Click
         Dim x As String = ""
         Dim y As String = ""
         Dim Z As String = ""
@@ -60,7 +60,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub RestoreToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RestoreToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RestoreToolStripMenuItem.Click
         DB_close()
 
         Dim x As String = ""
@@ -123,7 +123,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub AlsPatientenbildVerwendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AlsPatientenbildVerwendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlsPatientenbildVerwendenToolStripMenuItem.Click
         _file_patbild()
         UcoPatient1._Patient_Daten_Bild_laden()
     End Sub
@@ -226,13 +226,13 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub PatientenbildEntfernenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PatientenbildEntfernenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PatientenbildEntfernenToolStripMenuItem.Click
         _file_patbild_Del()
         UcoPatient1._Patient_Daten_Bild_laden()
 
     End Sub
 
-    Private Sub PatientLoschenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PatientLoschenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PatientLoschenToolStripMenuItem.Click
         Dim Rueckfrage As Integer
         Dim strsql As String = ""
         Dim strPatDelnummer As String = ""
@@ -276,11 +276,11 @@ Partial Public Class frmMain
         UcoPatient1.PatientenausSchnittstelle("", sender, e)
     End Sub
 
-    Private Sub InfoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub InfoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InfoToolStripMenuItem.Click
         frm_INFO.ShowDialog(Me)
     End Sub
 
-    Private Sub LizenzToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LizenzToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LizenzToolStripMenuItem.Click
         frm_Lizenz.ShowDialog(Me)
     End Sub
 
@@ -292,7 +292,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripMenuItem3_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem3.Click
         ' A missing help file or no handler for .chm files produces no message.
         On Error Resume Next
         Dim x As String = ""
@@ -307,7 +307,7 @@ Partial Public Class frmMain
         Process.Start(x)
     End Sub
 
-    Private Sub _PRXNR_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub _PRXNR_Click(sender As System.Object, e As System.EventArgs) Handles _PRXNR.Click
         Dim prxNr As Integer = 0
         Dim prxEingabe As String = InputBox("Geben Sie eine gültige PRAXISNUMMER ein: ", "PRXNR", _BELLATIA_Main_Config.Behandler, -1, -1)
         ' A cancelled (empty) or non-numeric entry leaves the practice number unchanged.
@@ -391,18 +391,18 @@ Partial Public Class frmMain
         Dim lv_function As String = ""
 
         Select Case _eventType
-            Case AntCamOSDLL1.KEY_MANAGER_EVENT_TYPE_ENUM.FUNCTION
+            Case AntCamOSDLL1.KEY_MANAGER_EVENT_TYPE_ENUM.ANT_CAM_OS_DLL_01__KEY_MANAGER_EVENT_TYPE__FUNCTION
                 lv_eventtype = "Function"
-            Case AntCamOSDLL1.KEY_MANAGER_EVENT_TYPE_ENUM.SIZE
+            Case AntCamOSDLL1.KEY_MANAGER_EVENT_TYPE_ENUM.ANT_CAM_OS_DLL_01__KEY_MANAGER_EVENT_TYPE__SIZE
                 lv_eventtype = "Size"
         End Select
 
         Select Case _function
-            Case AntCamOSDLL1.KEY_MANAGER_EVENT_FUNCTION_ENUM.VIDEO_START_STOP
+            Case AntCamOSDLL1.KEY_MANAGER_EVENT_FUNCTION_ENUM.ANT_CAM_OS_DLL_01__KEY_MANAGER_EVENT_FUNCTION__VIDEO_START_STOPP
                 lv_function = "Video_Start_Stop"
-            Case AntCamOSDLL1.KEY_MANAGER_EVENT_FUNCTION_ENUM.WHITEBALANCE
+            Case AntCamOSDLL1.KEY_MANAGER_EVENT_FUNCTION_ENUM.ANT_CAM_OS_DLL_01__KEY_MANAGER_EVENT_FUNCTION__TRIGGER_WHITE_BALANCE
                 lv_function = "Whitebalance"
-            Case AntCamOSDLL1.KEY_MANAGER_EVENT_FUNCTION_ENUM.SIZE
+            Case AntCamOSDLL1.KEY_MANAGER_EVENT_FUNCTION_ENUM.ANT_CAM_OS_DLL_01__KEY_MANAGER_EVENT_FUNCTION__SIZE
                 lv_function = "Size"
         End Select
 
@@ -428,7 +428,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
         ' The ini item works as a request flag. It is reset to "0" before the white balance runs,
         ' so each request set to "1" fires once.
         If _ConfigIniItemlesen("btn_Whitebalance", False) = "1" Then

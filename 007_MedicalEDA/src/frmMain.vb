@@ -5,14 +5,10 @@ Imports System.ComponentModel
 Imports Leadtools.ImageProcessing.Core
 Imports Leadtools.ImageProcessing.Color
 Imports Leadtools.Multimedia
-Imports MedicalEDA.ImageObjects
 Imports Leadtools.Drawing
-Imports MedicalEDA.Custom_Dialog
-Imports MedicalEDA.ImageProcPoint
 Imports System.Security.Permissions
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Printing
-Imports MedicalEDA.CommonClass
 Imports System.Threading
 Imports log4net
 Imports AForge.Video

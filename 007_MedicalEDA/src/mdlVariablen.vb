@@ -44,3 +44,10 @@ Module mdlVariablen
     Public LizenzAktivDatum As Date = Now()
 
 End Module
+
+''' <summary>
+''' Prefix of the practice's shared master tables (s_texte, s_tabreiter, s_mandant).
+''' </summary>
+Module User_Mandant
+    Public Const ChefTabelle As String = "s_"
+End Module
