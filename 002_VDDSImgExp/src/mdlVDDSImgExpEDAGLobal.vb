@@ -225,6 +225,8 @@ Module mdlVDDSImgExpEDAGLobal
             patquerystring = patquerystring + " where nummer = " + newmarker.ToString
 
             DB_Open()
+            ' Fill adds to the rows already held, so each ID starts with an empty table.
+            Mdt = New DataTable
             DB_Command(patquerystring, "S", Mdt)
 
             For Each dr In Mdt.Rows

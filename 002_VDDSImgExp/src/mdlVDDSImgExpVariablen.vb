@@ -1,8 +1,8 @@
 ''' <summary>
-''' All runtime settings live in this single module field. It is a Structure, so code must write to
-''' _BELLATIA_Main_VDDSConfig directly; changes to a copy would be lost.
+''' All runtime settings live in this single module field. It is a class, so the database module
+''' of the main program, which reads _BELLATIA_Main_Config, sees the same settings.
 ''' </summary>
-Public Structure BELLATIA_Main_VDDSConfig_Struct
+Public Class BELLATIA_Main_VDDSConfig_Struct
     Public _LocalSettingsFolder As String
     Public _LocalSettingsFileEDA As String
     Public Datenpfad As String
@@ -29,14 +29,18 @@ Public Structure BELLATIA_Main_VDDSConfig_Struct
     Public Behandler As Integer
 
     Public DB_Open_Close_State As Boolean
-End Structure
+    Public dbversion As Integer
+    Public dbDatenbank As String
+End Class
 
 Module mdlVDDSImgExpVariablen
 
     '* für globale Variablen                                                              *
     '**************************************************************************************
 
-    Public _BELLATIA_Main_VDDSConfig As BELLATIA_Main_VDDSConfig_Struct
+    Public _BELLATIA_Main_VDDSConfig As New BELLATIA_Main_VDDSConfig_Struct
+    ' mdlDatenbank (007) works on this name.
+    Public _BELLATIA_Main_Config As BELLATIA_Main_VDDSConfig_Struct = _BELLATIA_Main_VDDSConfig
 
     Public Const DOK_EDA As Integer = 5
     Public Const ThumbNailExtension As String = ".small"

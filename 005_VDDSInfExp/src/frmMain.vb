@@ -211,7 +211,11 @@ Public Class VDDSInfExp
     End Sub
 
 End Class
-Public Structure BELLATIA_Main_VDDSConfig_Struct
+''' <summary>
+''' A class, so the modules taken from the main program, which read _BELLATIA_Main_Config, see the
+''' same settings.
+''' </summary>
+Public Class BELLATIA_Main_VDDSConfig_Struct
     Public _LocalSettingsFolder As String
     Public _LocalSettingsFileEDA As String
 
@@ -242,5 +246,8 @@ Public Structure BELLATIA_Main_VDDSConfig_Struct
     Public Behandler As Integer
 
     Public DB_Open_Close_State As Boolean
+    Public dbversion As Integer
+    Public dbDatenbank As String
+    Public VDDSMEDIA_MMOIDS_COUNT As String
 
-End Structure
+End Class

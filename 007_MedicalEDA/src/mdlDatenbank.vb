@@ -1,12 +1,11 @@
 Imports System.Data.Odbc
-Imports System.Data.OleDb
 Imports log4net
 
 Module mdlDatenbank
 
     Public _CommonLogger As ILog = LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType.ToString())
 
-    Public OLEConection As OleDbConnection
+    Public OLEConection As OdbcConnection
     Public ODBC_Conection As OdbcConnection
 
     Public Function DB_Open() As Boolean
@@ -16,9 +15,9 @@ Module mdlDatenbank
         ' reopens only while the flag is False.
         _BELLATIA_Main_Config.DB_Open_Close_State = False
 
-        ' An exact, case-sensitive match selects ODBC; every other value uses the Access file.
-        If _BELLATIA_Main_Config.PatientDataInterface = "GalnoDex" Then
-            _DB_Connectionstring = "DSN=GalnoDex;UID=ADMIN;PWD=YOUR_PASSWORD"
+        ' An exact, case-sensitive match selects ODBC; every other value uses the data file daten.mdb.
+        If _BELLATIA_Main_Config.PatientDataInterface = "SoftDent" Then
+            _DB_Connectionstring = "DSN=SoftDent;UID=ADMIN;PWD=YOUR_PASSWORD"
             ' A non-blank configured connection string replaces the default DSN string.
             If Len(Trim(_BELLATIA_Main_Config.PatientDataInterface_Connectionsstring)) > 0 Then _DB_Connectionstring = _BELLATIA_Main_Config.PatientDataInterface_Connectionsstring
 
@@ -32,14 +31,14 @@ Module mdlDatenbank
         Else
             ' Datenbankpfad is concatenated as is, so it must end with a path separator.
             _dbname = _BELLATIA_Main_Config.Datenbankpfad & "daten.mdb"
-            ' The Jet 4.0 OLE DB provider loads only in 32-bit processes.
-            _DB_Connectionstring = "Provider=Microsoft.Jet.OleDB.4.0;Data Source=" & _dbname & ";Jet OleDB:Database Password=YOUR_PASSWORD"
+            ' The file is a SQLite database, opened through the SQLite3 ODBC driver.
+            _DB_Connectionstring = "Driver=SQLite3;NoCreat=1;Database=" & Replace(_dbname, "\", "/")
             Try
 
-                ' The Access connection object is created once and reused. Opening it while
+                ' The data file connection object is created once and reused. Opening it while
                 ' already open throws, which is only logged.
                 If IsNothing(OLEConection) = True Then
-                    OLEConection = New System.Data.OleDb.OleDbConnection(_DB_Connectionstring)
+                    OLEConection = New OdbcConnection(_DB_Connectionstring)
                 End If
                 OLEConection.Open()
             Catch ex As Exception
@@ -55,9 +54,9 @@ Module mdlDatenbank
     End Function
 
     Public Function DB_close() As Boolean
-        If _BELLATIA_Main_Config.PatientDataInterface = "GalnoDex" Then
+        If _BELLATIA_Main_Config.PatientDataInterface = "SoftDent" Then
 
-            ' ODBC close errors go to a message box, while Access close errors go only to the log.
+            ' ODBC close errors go to a message box, while data file close errors go only to the log.
             Try
                 ODBC_Conection.Close()
             Catch ex As Exception
@@ -77,11 +76,11 @@ Module mdlDatenbank
         _BELLATIA_Main_Config.DB_Open_Close_State = False
     End Function
 
-    Public Function DB_Command(_dbcommand As String, Art As String, ByRef datatable As DataTable) As Boolean
+    Public Function DB_Command(_dbcommand As String, Art As String, Optional ByRef datatable As DataTable = Nothing) As Boolean
         ' After a failed open the flag is still True, so no reopen happens here.
         If _BELLATIA_Main_Config.DB_Open_Close_State = False Then DB_Open()
 
-        If _BELLATIA_Main_Config.PatientDataInterface = "GalnoDex" Then
+        If _BELLATIA_Main_Config.PatientDataInterface = "SoftDent" Then
 
             Try
                 Dim _Cmd As OdbcCommand = New OdbcCommand(_dbcommand, ODBC_Conection)
@@ -103,14 +102,14 @@ Module mdlDatenbank
             End Try
         Else
             Try
-                Dim _Cmd As OleDbCommand = New OleDbCommand(_dbcommand, OLEConection)
-                Dim _da As OleDbDataAdapter
+                Dim _Cmd As OdbcCommand = New OdbcCommand(_dbcommand, OLEConection)
+                Dim _da As OdbcDataAdapter
 
                 If datatable Is Nothing Then
                     _Cmd.ExecuteNonQuery()
                     _Cmd.Dispose()
                 Else
-                    _da = New OleDbDataAdapter(_Cmd)
+                    _da = New OdbcDataAdapter(_Cmd)
                     _da.Fill(datatable)
                     _da.Dispose()
                 End If

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports System.Data.Odbc
 Imports log4net
 
 Module mdlSprache
@@ -6,10 +6,10 @@ Module mdlSprache
     Public _CommonLogger As ILog = log4net.LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.ToString)
 
     '----------------------SPRACHE------------------------------
-    Public OLEConectionSPR As OleDbConnection
-    Public OLEdatareaderSPR As OleDbDataReader
-    Public OLECommandSPR As OleDbCommand
-    Public OLEDataAdapterSPR As OleDbDataAdapter
+    Public OLEConectionSPR As OdbcConnection
+    Public OLEdatareaderSPR As OdbcDataReader
+    Public OLECommandSPR As OdbcCommand
+    Public OLEDataAdapterSPR As OdbcDataAdapter
     Public OLETableSPR As DataTable
     Public _datasetSPR As DataSet
     Public _datatableSPR As DataTable
@@ -45,12 +45,12 @@ Module mdlSprache
         _BELLATIA_Main_Config._XML_SprachFile = Application.StartupPath & "\" & "Sprachen.spr"
 
         Dim dbadr As String = _BELLATIA_Main_Config._XML_SprachFile
-        Dim conString As String = "Provider=Microsoft.Jet.OleDB.4.0;Data Source=" & dbadr & ";Jet OleDB:Database Password="
+        Dim conString As String = "Driver=SQLite3;NoCreat=1;Database=" & Replace(dbadr, "\", "/")
 
         Try
             ' The connection is created once and reused; it is reopened only when not already
             ' open.
-            If IsNothing(OLEConectionSPR) = True Then OLEConectionSPR = New OleDbConnection(conString)
+            If IsNothing(OLEConectionSPR) = True Then OLEConectionSPR = New OdbcConnection(conString)
             If OLEConectionSPR.State <> ConnectionState.Open Then OLEConectionSPR.Open()
         Catch ex As Exception
             _CommonLogger.Debug(ex.Message, ex)
@@ -84,13 +84,13 @@ Module mdlSprache
             ' Only Art "S", in any case, refills _datatableSPR, which db_SPRACHE_field_result
             ' reads; otherwise the previous table is left in place.
             If UCase(Art) = "S" Then
-                OLECommandSPR = New OleDbCommand(_dbcommand, OLEConectionSPR)
+                OLECommandSPR = New OdbcCommand(_dbcommand, OLEConectionSPR)
                 OLEdatareaderSPR = OLECommandSPR.ExecuteReader
-                OLEDataAdapterSPR = New OleDbDataAdapter(_dbcommand, OLEConectionSPR)
+                OLEDataAdapterSPR = New OdbcDataAdapter(_dbcommand, OLEConectionSPR)
                 _datatableSPR = New DataTable
                 OLEDataAdapterSPR.Fill(_datatableSPR)
             Else
-                OLECommandSPR = New OleDbCommand(_dbcommand, OLEConectionSPR)
+                OLECommandSPR = New OdbcCommand(_dbcommand, OLEConectionSPR)
                 OLEdatareaderSPR = OLECommandSPR.ExecuteReader
             End If
         Catch ex As Exception

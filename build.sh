@@ -1,0 +1,39 @@
+#!/bin/bash
+# Builds everything into bin/: the C stand-ins in stubs/ (gcc), the solution (dotnet build),
+# the SQLite data files daten_initial_v1.dat and Sprachen.spr.
+# "./build.sh test" then builds the tests and runs them under Mono; the last line is
+# "N passed, N failed".
+set -e
+cd "$(dirname "$0")"
+ROOT=$PWD
+mkdir -p bin
+
+# C stand-ins: stubs/<name>/*.c becomes bin/lib<name>.so.
+for dir in stubs/*/; do
+    name=$(basename "$dir")
+    if ls "$dir"*.c >/dev/null 2>&1; then
+        gcc -shared -fPIC -O2 -Wall -o "bin/lib$name.so" "$dir"*.c -ldl
+    fi
+done
+
+dotnet build MedicalEDA.slnx -nologo -v:q
+
+# Data files next to the programs, made from the SQL that ships with the main program.
+rm -f bin/daten_initial_v1.dat bin/Sprachen.spr
+sqlite3 bin/daten_initial_v1.dat < 007_MedicalEDA/src/data/daten.sql
+sqlite3 bin/Sprachen.spr < 007_MedicalEDA/src/data/Sprachen.sql
+
+[ "$1" = "test" ] || exit 0
+
+dotnet build tests/Tests.vbproj -nologo -v:q
+RUNNER=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48 | head -1)
+REPORT=$ROOT/tests/bin/results.xml
+set +e
+MONO_IOMAP=all xvfb-run -a mono "$RUNNER/xunit.console.exe" "$ROOT/tests/bin/Tests.dll" \
+    -noappdomain -xml "$REPORT"
+set -e
+[ -f "$REPORT" ] || { echo "0 passed, 1 failed"; exit 1; }
+passed=$(grep -o 'result="Pass"' "$REPORT" | wc -l)
+failed=$(grep -o 'result="Fail"' "$REPORT" | wc -l)
+echo "$passed passed, $failed failed"
+[ "$failed" -eq 0 ] && [ "$passed" -gt 0 ]
