@@ -16,7 +16,7 @@ for dir in stubs/*/; do
     fi
 done
 
-dotnet build MedicalEDA.slnx -nologo -v:q
+dotnet build MedicalEDA.slnx -nologo -v:q -clp:ErrorsOnly
 
 # Data files next to the programs, made from the SQL that ships with the main program.
 rm -f bin/daten_initial_v1.dat bin/Sprachen.spr
@@ -25,8 +25,8 @@ sqlite3 bin/Sprachen.spr < 007_MedicalEDA/src/data/Sprachen.sql
 
 [ "$1" = "test" ] || exit 0
 
-dotnet build tests/Tests.vbproj -nologo -v:q
-RUNNER=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48 | head -1)
+dotnet build tests/Tests.vbproj -nologo -v:q -clp:ErrorsOnly
+RUNNER=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48
 REPORT=$ROOT/tests/bin/results.xml
 set +e
 MONO_IOMAP=all xvfb-run -a mono "$RUNNER/xunit.console.exe" "$ROOT/tests/bin/Tests.dll" \
