@@ -29,7 +29,8 @@ dotnet build tests/Tests.vbproj -nologo -v:q -clp:ErrorsOnly
 RUNNER=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48
 REPORT=$ROOT/tests/bin/results.xml
 set +e
-MONO_IOMAP=all xvfb-run -a mono "$RUNNER/xunit.console.exe" "$ROOT/tests/bin/Tests.dll" \
+# A display number of its own, away from other runs on the machine.
+MONO_IOMAP=all xvfb-run -a -n $((100 + RANDOM % 800)) mono "$RUNNER/xunit.console.exe" "$ROOT/tests/bin/Tests.dll" \
     -noappdomain -xml "$REPORT"
 set -e
 [ -f "$REPORT" ] || { echo "0 passed, 1 failed"; exit 1; }
