@@ -15,6 +15,7 @@ for dir in stubs/*/; do
         gcc -shared -fPIC -O2 -Wall -o "bin/lib$name.so" "$dir"*.c -ldl
     fi
 done
+stubs/devices/build.sh bin
 
 dotnet build MedicalEDA.slnx -nologo -v:q -clp:ErrorsOnly
 
