@@ -3,6 +3,7 @@ namespace LTMMLib
     using System.Reflection;
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
+    using System.Runtime.InteropServices.ComTypes;
 
 /// <summary>
 /// A CoClass attribute lets callers write "new ltmmProcessor()". The runtime then creates
@@ -15,30 +16,6 @@ namespace LTMMLib
 [CoClass(typeof(ltmmProcessorClass))]
 public interface ltmmProcessor : IltmmProcessor
 {
-}
-
-/// <summary>
-/// The interface and coclass share one Guid, and the runtime resolves calls through this interface.
-/// The order of members sets the native vtable slots after the dispatch entries, so reordering or
-/// inserting members here shifts every later call onto the wrong native function.
-/// </summary>
-[Guid("00175027-B1BA-11CE-ABC6-F5B2E79D9E3F")]
-[DefaultMember("Name")]
-[TypeLibType(2)]
-[ComImport]
-public interface IltmmProcessor
-{
-    /// <summary>
-    /// Dialog takes an ltmmProcessor_Dlg value as a plain int. Ask HasDialog before calling
-    /// ShowDialog.
-    /// </summary>
-    [DispId(3)]
-    bool HasDialog([In] int Dialog);
-    /// <summary>
-    /// hWnd is marshalled as a 32-bit int holding the owner window handle for the dialog.
-    /// </summary>
-    [DispId(4)]
-    void ShowDialog([In] int Dialog, [In] int hWnd);
 }
 
 /// <summary>
@@ -100,58 +77,6 @@ public interface ltmmProcessors : IltmmProcessors
 {
 }
 
-/// <summary>
-/// DefaultMember("Item") makes Item the default member for late-bound callers. In that style,
-/// processors(i) means Item(i).
-/// </summary>
-[DefaultMember("Item")]
-[TypeLibType(2)]
-[Guid("00175028-B1BA-11CE-ABC6-F5B2E79D9E3F")]
-[ComImport]
-public interface IltmmProcessors
-{
-    /// <summary>
-    /// LCIDConversion(2) makes the marshaller insert a locale id as native parameter 2. The managed
-    /// signature must therefore leave it out, or the argument count will not match.
-    /// </summary>
-    [DispId(2)]
-    [LCIDConversion(2)]
-    ltmmProcessor Item([In] int Index);
-
-    /// <summary>
-    /// Find looks an entry up by its name and returns an index usable with Item and Remove.
-    /// </summary>
-    [DispId(4)]
-    [LCIDConversion(2)]
-    int Find([In, MarshalAs(UnmanagedType.BStr)] string Name);
-
-    [LCIDConversion(2)]
-    [DispId(5)]
-    void Refresh();
-
-    [LCIDConversion(2)]
-    [DispId(6)]
-    void Remove([In] int Index);
-
-    /// <summary>
-    /// Index gives the insert position in the list.
-    /// </summary>
-    [DispId(7)]
-    [LCIDConversion(2)]
-    void Add([MarshalAs(UnmanagedType.Interface), In] ltmmProcessor Item, [In] int Index);
-
-    [LCIDConversion(2)]
-    [DispId(8)]
-    void RemoveAll();
-
-    /// <summary>
-    /// fRegister true registers the named processor and false unregisters it.
-    /// </summary>
-    [DispId(9)]
-    [LCIDConversion(2)]
-    void RegisterExternalProcessor([In, MarshalAs(UnmanagedType.BStr)] string Name, [In] bool fRegister);
-}
-
 [Guid("00175028-B1BA-11CE-ABC6-F5B2E79D9E3F")]
 [ClassInterface(ClassInterfaceType.None)]
 [ComImport]
@@ -198,26 +123,6 @@ public class ltmmProcessorsClass : IltmmProcessors, ltmmProcessors
 [TypeLibType(2)]
 public interface ltmmRenderers
 {
-}
-
-[Guid("00175030-B1BA-11CE-ABC6-F5B2E79D9E3F")]
-[ComImport]
-[CoClass(typeof(ltmmRenderersClass))]
-[DefaultMember("Item")]
-[TypeLibType(2)]
-public interface IltmmRenderers
-{
-    [LCIDConversion(2)]
-    [DispId(2)]
-    ltmmRenderer Item([In] int Index);
-
-    [DispId(5)]
-    [LCIDConversion(2)]
-    int Find([In, MarshalAs(UnmanagedType.BStr)] string Name);
-
-    [LCIDConversion(2)]
-    [DispId(6)]
-    void Refresh();
 }
 
 [ComImport]
@@ -276,53 +181,6 @@ public interface ltmmSampleSource : IltmmSampleSource
 {
 }
 
-[DefaultMember("Name")]
-[Guid("00175029-B1BA-11CE-ABC6-F5B2E79D9E3F")]
-[ComImport]
-[TypeLibType(2)]
-public interface IltmmSampleSource
-{
-    /// <summary>
-    /// TypeLibFunc(64) is FHidden. The member is hidden from type-library browsers, but it stays
-    /// callable.
-    /// </summary>
-    [DispId(1)]
-    [LCIDConversion(2)]
-    [TypeLibFunc(64)]
-    [return: MarshalAs(UnmanagedType.Interface)]
-    ltmmMediaType GetMediaType();
-
-    [DispId(2)]
-    [LCIDConversion(2)]
-    [TypeLibFunc(64)]
-    void SetMediaType([MarshalAs(UnmanagedType.Interface), In] ltmmMediaType MediaType);
-
-    /// <summary>
-    /// TimeOut bounds how long the call may wait for a free sample buffer.
-    /// </summary>
-    [DispId(3)]
-    [TypeLibFunc(64)]
-    [LCIDConversion(2)]
-    [return: MarshalAs(UnmanagedType.Interface)]
-    ltmmMediaSample GetSampleBuffer([In] int TimeOut);
-
-    /// <summary>
-    /// A sample obtained from GetSampleBuffer is filled and then handed back through DeliverSample.
-    /// </summary>
-    [LCIDConversion(2)]
-    [DispId(4)]
-    [TypeLibFunc(64)]
-    void DeliverSample([In] int TimeOut, [MarshalAs(UnmanagedType.Interface), In] ltmmMediaSample MediaSample);
-
-    /// <summary>
-    /// After DeliverEndOfStream, no further samples are expected on this source.
-    /// </summary>
-    [DispId(5)]
-    [TypeLibFunc(64)]
-    [LCIDConversion(2)]
-    void DeliverEndOfStream([In] int TimeOut);
-}
-
 [Guid("00175029-B1BA-11CE-ABC6-F5B2E79D9E3F")]
 [TypeLibType(2)]
 [ClassInterface(ClassInterfaceType.None)]
@@ -365,43 +223,6 @@ public class ltmmSampleSourceClass : IltmmSampleSource, ltmmSampleSource, IltmmO
 [CoClass(typeof(ltmmSampleTargetClass))]
 public interface ltmmSampleTarget : IltmmSampleTarget
 {
-}
-
-[Guid("0017502A-B1BA-11CE-ABC6-F5B2E79D9E3F")]
-[ComImport]
-[TypeLibType(2)]
-[DefaultMember("Name")]
-public interface IltmmSampleTarget
-{
-    /// <summary>
-    /// Set the accepted media type before connection. GetConnectedMediaType reports what was
-    /// actually negotiated, which may be narrower.
-    /// </summary>
-    [TypeLibFunc(64)]
-    [LCIDConversion(2)]
-    [DispId(1)]
-    void SetAcceptedMediaType([MarshalAs(UnmanagedType.Interface), In] ltmmMediaType pMediaType);
-
-    [DispId(2)]
-    [TypeLibFunc(64)]
-    [return: MarshalAs(UnmanagedType.Interface)]
-    [LCIDConversion(2)]
-    ltmmMediaType GetAcceptedMediaType();
-
-    [LCIDConversion(2)]
-    [return: MarshalAs(UnmanagedType.Interface)]
-    [TypeLibFunc(64)]
-    [DispId(3)]
-    ltmmMediaType GetConnectedMediaType();
-
-    /// <summary>
-    /// lTimeout bounds how long GetSample waits for the next sample to arrive.
-    /// </summary>
-    [TypeLibFunc(64)]
-    [return: MarshalAs(UnmanagedType.Interface)]
-    [DispId(4)]
-    [LCIDConversion(2)]
-    ltmmMediaSample GetSample([In] int lTimeout);
 }
 
 [Guid("0017502A-B1BA-11CE-ABC6-F5B2E79D9E3F")]
