@@ -1,0 +1,39 @@
+// Stand-in for the imaging toolkit's Leadtools.Drawing helpers: paint properties, painter and colour converter.
+using System.Drawing;
+using System.Drawing.Drawing2D;
+
+namespace Leadtools.Drawing
+{
+    public enum RasterPaintEngine { Gdi, GdiPlus }
+
+    public struct RasterPaintProperties
+    {
+        public RasterPaintEngine PaintEngine;
+
+        public static RasterPaintProperties Default
+        {
+            get { return new RasterPaintProperties { PaintEngine = RasterPaintEngine.Gdi }; }
+        }
+    }
+
+    public static class RasterImagePainter
+    {
+        /// <summary>Draws the image's current page scaled into the destination rectangle.</summary>
+        public static void Paint(RasterImage image, Graphics graphics, LeadRect destinationRectangle, RasterPaintProperties properties)
+        {
+            var state = graphics.Save();
+            graphics.InterpolationMode = InterpolationMode.HighQualityBicubic;
+            graphics.CompositingMode = properties.PaintEngine == RasterPaintEngine.GdiPlus ? CompositingMode.SourceOver : CompositingMode.SourceCopy;
+            graphics.DrawImage(image.Bitmap, new Rectangle(destinationRectangle.Left, destinationRectangle.Top, destinationRectangle.Width, destinationRectangle.Height));
+            graphics.Restore(state);
+        }
+    }
+
+    public static class RasterColorConverter
+    {
+        public static RasterColor FromColor(Color color)
+        {
+            return new RasterColor { A = color.A, R = color.R, G = color.G, B = color.B };
+        }
+    }
+}
