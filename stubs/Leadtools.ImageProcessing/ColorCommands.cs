@@ -1,7 +1,9 @@
-// Stand-in for the imaging toolkit's colour commands (namespace Leadtools.ImageProcessing.Color): brightness, contrast, gamma, halftone.
+// Stand-in for the imaging toolkit's colour commands: brightness, contrast, gamma, halftone.
 using System;
 
-namespace Leadtools.ImageProcessing.Color
+// In namespace .Core, which the callers import too: a namespace Leadtools.ImageProcessing.Color would hide
+// System.Drawing.Color in the files that import Leadtools.ImageProcessing and write Color.Black.
+namespace Leadtools.ImageProcessing.Core
 {
     /// <summary>Maps each colour channel of the page through a table; alpha stays.</summary>
     internal static class ChannelTable
