@@ -45,7 +45,7 @@ namespace Leadtools
             {
                 var old = Current.Bitmap;
                 Current.Bitmap = To32(value);
-                if (!ReferenceEquals(old, value)) old.Dispose();
+                old.Dispose();
                 OnChanged();
             }
         }
@@ -161,7 +161,7 @@ namespace Leadtools
         internal static int BitsOf(PixelFormat format)
         {
             int bits = Image.GetPixelFormatSize(format);
-            return bits == 0 ? 24 : bits;
+            return bits == 0 || (bits == 32 && !Image.IsAlphaPixelFormat(format)) ? 24 : bits;
         }
 
         private static Bitmap To32(Bitmap source)
