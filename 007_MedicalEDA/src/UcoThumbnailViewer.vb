@@ -69,7 +69,7 @@ Public Class UcoThumbnailViewer
     ''' </summary>
     Public Sub _CamPortclose()
         On Error Resume Next
-        If Left(_BELLATIA_Main_Config.Videoquelle_Current.VideoaufnahmeInterface, 3) = "USB" Then
+        If Strings.Left(_BELLATIA_Main_Config.Videoquelle_Current.VideoaufnahmeInterface, 3) = "USB" Then
             If Not (_BELLATIA_Main_Config.Videoquelle_Current.Videoquelle = "NET CH04") And Not (_BELLATIA_Main_Config.Videoquelle_Current.Videoquelle = "NET HDC1330 camera") Then
                 _close_LCAM_Button(_BELLATIA_Main_Config.Videoquelle_Current.Videoquelle)
             End If
