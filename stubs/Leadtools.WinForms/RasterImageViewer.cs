@@ -175,8 +175,11 @@ namespace Leadtools.WinForms
             {
                 using (var g = Graphics.FromImage(combined))
                 {
+                    // Clipped, as libgdiplus clears all outside the drawn area in SourceCopy mode.
+                    var target = new Rectangle(FloaterPosition, _floater.Bitmap.Size);
+                    g.SetClip(target);
                     g.CompositingMode = CompositingMode.SourceCopy;
-                    g.DrawImage(_floater.Bitmap, new Rectangle(FloaterPosition, _floater.Bitmap.Size));
+                    g.DrawImage(_floater.Bitmap, target);
                 }
                 _image.Bitmap = combined;
             }
