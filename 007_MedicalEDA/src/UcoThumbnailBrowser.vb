@@ -50,6 +50,28 @@ Public Class UcoThumbnailBrowser
         ' them twice.
         AddHandler TextBox1.KeyDown, AddressOf TextBox1_KeyDown
         AddHandler ContextMenuStrip1.ItemClicked, AddressOf ContextMenuStrip1_ItemClicked
+        _CreateBrowser()
+    End Sub
+
+    ''' <summary>
+    ''' Creates the thumbnail browser in the panel and joins its handlers.
+    ''' </summary>
+    Private Sub _CreateBrowser()
+        _browser = New RasterThumbnailBrowser
+        _pnlBrowser.Controls.Add(_browser)
+        _browser.Dock = DockStyle.Fill
+        _browser.AllowDrop = True
+        _browser.ContextMenuStrip = ContextMenuStrip1
+        _browser.BringToFront()
+        AddHandler _browser.LoadThumbnail, AddressOf _browser_LoadThumbnail
+        AddHandler _browser.FinishedLoadingThumbnails, AddressOf _browser_FinishedLoadingThumbnails
+        AddHandler _browser.SelectedIndexChanged, AddressOf _browser_SelectedIndexChanged
+        AddHandler _browser.DrawItem, AddressOf _browser_DrawItem
+        AddHandler _browser.PaintBackground, AddressOf _browser_PaintBackground
+        AddHandler _browser.DoubleClick, AddressOf _browser_DoubleClick
+        AddHandler _browser.MouseUp, AddressOf _browser_MouseUp
+        AddHandler _browser.DragOver, AddressOf _browser_Dragover
+        AddHandler _browser.DragDrop, AddressOf _browser_DragDrop
     End Sub
 
     Public Property _Datenpfad_bilder() As String
