@@ -69,6 +69,7 @@ Public Class UcoStrobo
     End Sub
 
     Private Sub UcoStrobo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        _SettingsLadenFallsLeer()
         _Sprache_setzen()
     End Sub
 

@@ -4,6 +4,7 @@ Public Class UserStroboConfig
     End Sub
 
     Private Sub UserStroboConfig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        _SettingsLadenFallsLeer()
         Call _Sprache_setzen()
         Call _INIT()
     End Sub

@@ -172,4 +172,16 @@ Partial Module mdlEDAGLobal
 
     End Sub
 
+    ''' <summary>
+    ''' The strobe controls of WindowsApplication1 also run inside MedicalEDA, and each program has
+    ''' its own copy of these modules. A control that finds its copy not yet loaded (no settings
+    ''' file located) loads the settings file, the language and the strobe settings itself.
+    ''' </summary>
+    Public Sub _SettingsLadenFallsLeer()
+        If Len(_BELLATIA_Main_Config._LocalSettingsFileEDA) > 0 Then Exit Sub
+        _CheckLokalSettingsfile()
+        _Startup_Sprache()
+        _Strobo_ini_Laden()
+    End Sub
+
 End Module
