@@ -61,6 +61,22 @@ Public Class UcoThumbnailBrowser
         _pnlBrowser.Controls.Add(_browser)
         _browser.Dock = DockStyle.Fill
         _browser.AllowDrop = True
+        _browser.ViewStyle = RasterImageListViewStyle.OwnerDraw
+        ' The owner-drawn look that _browser_DrawItem and _browser_PaintBackground read.
+        With _BELLATIA_ThumbNailDesign_OwnerDraw
+            ._item_edge = 5
+            ._item_radius = 8
+            ._item_selectedShift = 4
+            ._item_darkerColor = 40
+            ._item_startColor = Color.White
+            ._item_endColor = Color.Gainsboro
+            .BackgroundstartColor = Color.White
+            .BackgroundendColor = Color.LightSteelBlue
+            ._Item_Shadow = True
+            ._SelectetBorder = True
+            ._SelectetBorder_Color = Color.SteelBlue
+            ._SelectetBorder_LineWidth = 2
+        End With
         _browser.ContextMenuStrip = ContextMenuStrip1
         _browser.BringToFront()
         AddHandler _browser.LoadThumbnail, AddressOf _browser_LoadThumbnail

@@ -39,7 +39,8 @@ namespace Leadtools.WinForms
         public event EventHandler<RasterThumbnailBrowserLoadThumbnailEventArgs> LoadThumbnail;
         public event EventHandler FinishedLoadingThumbnails;
 
-        public RasterCodecs Codecs { get; set; }
+        /// <summary>The codecs that load the thumbnails; the control brings its own.</summary>
+        public RasterCodecs Codecs { get; set; } = new RasterCodecs();
 
         public bool IsLoadingThumbnails
         {

@@ -24,7 +24,10 @@ namespace Leadtools.Drawing
             var state = graphics.Save();
             graphics.InterpolationMode = InterpolationMode.HighQualityBicubic;
             graphics.CompositingMode = properties.PaintEngine == RasterPaintEngine.GdiPlus ? CompositingMode.SourceOver : CompositingMode.SourceCopy;
-            graphics.DrawImage(image.Bitmap, new Rectangle(destinationRectangle.Left, destinationRectangle.Top, destinationRectangle.Width, destinationRectangle.Height));
+            var target = new Rectangle(destinationRectangle.Left, destinationRectangle.Top, destinationRectangle.Width, destinationRectangle.Height);
+            // Clipped, as libgdiplus clears all outside the drawn area in SourceCopy mode.
+            graphics.SetClip(target, CombineMode.Intersect);
+            graphics.DrawImage(image.Bitmap, target);
             graphics.Restore(state);
         }
     }
