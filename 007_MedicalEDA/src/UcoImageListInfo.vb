@@ -269,6 +269,8 @@ weiter:
         trv_info.ExpandAll()
     End Sub
     Private Sub _SetLayout()
+        ' The colours and font are the dark scheme's; the default look keeps the controls' own.
+        If _Layout._ChangeLayout Then
         Me.BackColor = _Layout._FormBackColor
         For Each ctr As Control In Me.Controls
             ctr.Font = _Layout._Font
@@ -295,6 +297,7 @@ weiter:
                 ctr.ForeColor = _Layout._Forecolor
             End If
         Next ctr
+        End If
 
         ' Index 0 is the unchecked icon and index 1 the checked icon, shown for the selected node.
         If isSample Then

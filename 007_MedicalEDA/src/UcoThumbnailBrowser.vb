@@ -86,6 +86,7 @@ Public Class UcoThumbnailBrowser
         AddHandler _browser.PaintBackground, AddressOf _browser_PaintBackground
         AddHandler _browser.DoubleClick, AddressOf _browser_DoubleClick
         AddHandler _browser.MouseUp, AddressOf _browser_MouseUp
+        AddHandler _browser.MouseMove, AddressOf _browser_MouseMove
         AddHandler _browser.DragOver, AddressOf _browser_Dragover
         AddHandler _browser.DragDrop, AddressOf _browser_DragDrop
     End Sub
@@ -445,6 +446,37 @@ Public Class UcoThumbnailBrowser
 
     Private Sub _browser_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
         RaiseEvent _BrowserDoubleclick(sender, e)
+        _OpenSelectedItems()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the selection: pictures in the image viewer (which takes its files from
+    ''' BELLATIA_SelFileListBox, "UNSELECT" for the items not selected), a video in the video viewer
+    ''' or the external player, any other file with its own program.
+    ''' </summary>
+    Private Sub _OpenSelectedItems()
+        Dim selected As RasterImageListItemCollection = _browser.SelectedItems
+        If selected.Count = 0 Then Exit Sub
+        Select Case UCase(_find_ext(selected(0).FileName))
+            Case "AVI", "MPG", "MP4", "DVI", "MSV"
+                If _BELLATIA_Main_Config.Videoexternerplayer = True Then
+                    Process.Start(ThumNailExtentfernen(selected(0).FileName))
+                Else
+                    Dim frm_Viwer As New frm_VideoViewer
+                    frm_Viwer._createImageViewer(selected, _browser.Items, Nothing)
+                    frm_Viwer.Show()
+                End If
+            Case "JPG", "TIF", "IMG", "PNG", "JPEG", "TIFF", "BMP"
+                BELLATIA_SelFileListBox.Items.Clear()
+                For Each item As RasterImageListItem In _browser.Items
+                    BELLATIA_SelFileListBox.Items.Add(If(item.Selected, item.FileName, "UNSELECT"))
+                Next
+                Dim frm_Viwer As New frm_ImageViewer
+                frm_Viwer._createImageViewer(selected, _browser.Items, Nothing)
+                frm_Viwer.Show()
+            Case Else
+                Process.Start(ThumNailExtentfernen(selected(0).FileName))
+        End Select
     End Sub
 
 #Region " OLE / drag & drop "
@@ -453,18 +485,44 @@ Public Class UcoThumbnailBrowser
     End Sub
 
     ''' <summary>
-    ''' The browser itself accepts only file drop lists. Its DragDrop only sets _DragDropStart, and
-    ''' importing is done by the panel's handler.
+    ''' Dragging the selected pictures hands them on as a list of their files (to a tab button, the
+    ''' selection list or another program). _browser_MouseMove_x/_y hold where the button went down.
+    ''' </summary>
+    Private Sub _browser_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
+        If e.Button <> MouseButtons.Left Then
+            _browser_MouseMove_x = e.X
+            _browser_MouseMove_y = e.Y
+            Exit Sub
+        End If
+        If Math.Abs(e.X - _browser_MouseMove_x) < SystemInformation.DragSize.Width And Math.Abs(e.Y - _browser_MouseMove_y) < SystemInformation.DragSize.Height Then Exit Sub
+        If _browser.SelectedItems.Count = 0 Then Exit Sub
+        Dim files As New Specialized.StringCollection
+        For Each item As RasterImageListItem In _browser.SelectedItems
+            files.Add(ThumNailExtentfernen(item.FileName))
+        Next
+        Dim d As New DataObject
+        d.SetFileDropList(files)
+        _DragDropStart = True
+        _browser.DoDragDrop(d, DragDropEffects.Copy)
+        _DragDropStart = False
+    End Sub
+
+    ''' <summary>
+    ''' The browser accepts file drop lists and Outlook items. The panel's handler imports what is
+    ''' dropped, unless the drag started in this browser (_DragDropStart).
     ''' </summary>
     Private Sub _browser_Dragover(ByVal sender As Object, ByVal e As DragEventArgs)
         Dim data As DataObject = TryCast(e.Data, DataObject)
         If data IsNot Nothing AndAlso data.ContainsFileDropList Then
             e.Effect = DragDropEffects.Copy
+        ElseIf e.Data.GetDataPresent("Object Descriptor") Then
+            e.Effect = DragDropEffects.Copy
         End If
     End Sub
 
     Private Sub _browser_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs)
-        _DragDropStart = True
+        If _DragDropStart Then Exit Sub
+        _pnlBrowser_DragDrop(sender, e)
     End Sub
 
 #End Region

@@ -563,9 +563,13 @@ Partial Public Class frmMain
 
         ' A tab without a caption is not shown.
         Dim _Tabs() As ToolStripButton = {btn_Menu_1, btn_Menu_2, btn_Menu_3, btn_Menu_4, btn_Menu_5, btn_Menu_6, btn_Menu_7, btn_Menu_8, btn_Menu_9, btn_Menu_10}
+        ' The move menu (Datei > Verschieben) names the tabs too.
+        Dim _TabMenus() As ToolStripMenuItem = {ToolStripMenuItem5, ToolStripMenuItem6, ToolStripMenuItem7, ToolStripMenuItem8, ToolStripMenuItem9, ToolStripMenuItem10, ToolStripMenuItem11, ToolStripMenuItem12, ToolStripMenuItem13, ToolStripMenuItem14}
         For i As Integer = 1 To 10
             _Tabs(i - 1).Text = _TabReiter_laden(i)
             _Tabs(i - 1).Visible = Len(Trim(_Tabs(i - 1).Text)) > 0
+            _TabMenus(i - 1).Text = _Tabs(i - 1).Text
+            _TabMenus(i - 1).Visible = _Tabs(i - 1).Visible
         Next
         _Samples_laden()
     End Sub

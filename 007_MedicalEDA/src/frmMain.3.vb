@@ -316,6 +316,16 @@ Partial Public Class frmMain
         End If
     End Sub
 
+    ''' <summary>
+    ''' A drop on the tab bar goes on to the tab button under the mouse, as the bar does not hand
+    ''' drops on to its buttons here.
+    ''' </summary>
+    Private Sub tlsTopMenu_DragDrop(sender As Object, e As DragEventArgs) Handles tlsTopMenu.DragDrop
+        Dim item As ToolStripItem = tlsTopMenu.GetItemAt(tlsTopMenu.PointToClient(New Point(e.X, e.Y)))
+        Dim _Tabs() As ToolStripItem = {btn_Menu_1, btn_Menu_2, btn_Menu_3, btn_Menu_4, btn_Menu_5, btn_Menu_6, btn_Menu_7, btn_Menu_8, btn_Menu_9, btn_Menu_10}
+        If Array.IndexOf(_Tabs, item) >= 0 Then _file_versch(item.Name, item.Name, True)
+    End Sub
+
     Private Sub tlsTopMenu_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles tlsTopMenu.ItemClicked
 
     End Sub
