@@ -37,6 +37,96 @@ Public Class UcoThumbnailViewer
         _Browser._SortBrowserDesc = _BELLATIA_Main_Config.SortBrowserDesc
         _Browser._PatientData_PAT_NUMMER = _BELLATIA_Main_Config.PatientData_PAT_NUMMER
         _Browser._Behandler = _BELLATIA_Main_Config.Behandler
+        _Quellen_anzeigen()
+    End Sub
+
+    ''' <summary>
+    ''' One button for each configured source: picture sources 1-3, video sources 1-2, the
+    ''' selected TWAIN source and the auto-import folders.
+    ''' </summary>
+    Private Sub _Quellen_anzeigen()
+        With _BELLATIA_Main_Config
+            btn_Video1.Visible = Len(Trim(.Videoquelle1.Videoquelle)) > 0
+            btn_Video2.Visible = Len(Trim(.Videoquelle2.Videoquelle)) > 0
+            btn_Video3.Visible = Len(Trim(.Videoquelle3.Videoquelle)) > 0
+            btn_VideoSeq1.Visible = Len(Trim(.Videoquelle_Video1.Videoquelle_Video)) > 0
+            btn_VideoSeq2.Visible = Len(Trim(.Videoquelle_Video2.Videoquelle_Video)) > 0
+            btn_Autoimport.Visible = Len(Trim(.AutoImportPfad & .AutoImportPfad2 & .AutoImportPfad3 & .AutoImportPfad4 & .AutoImportPfad5)) > 0
+            btn_Video1.ToolTipText = .Videoquelle1.Videoquelle
+            btn_Video2.ToolTipText = .Videoquelle2.Videoquelle
+            btn_Video3.ToolTipText = .Videoquelle3.Videoquelle
+            btn_VideoSeq1.ToolTipText = .Videoquelle_Video1.Videoquelle_Video
+            btn_VideoSeq2.ToolTipText = .Videoquelle_Video2.Videoquelle_Video
+        End With
+        Try
+            btn_Twain.ToolTipText = New Leadtools.Twain.TwainSession().SelectedSourceName
+            btn_Twain.Visible = Len(btn_Twain.ToolTipText) > 0
+        Catch
+            btn_Twain.Visible = False
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Opens the capture window for a picture source (frmVideoUVC for a UVC device), or with
+    ''' _Video for the sequence recording of a video source. The camera button port is freed for
+    ''' the window first; it hands it back through MainCom_Oeffnen when it closes.
+    ''' </summary>
+    Private Sub _Aufnahme_oeffnen(ByVal _Quelle As VideoDeviceStruct, Optional ByVal _Video As Boolean = False)
+        _CamPortclose()
+        _BELLATIA_Main_Config.Videoquelle_Current = _Quelle
+        _BELLATIA_Main_Config._VideoSeq_aufnahme = _Video
+        If _Quelle.UVC_Device And Not _Video Then
+            _Fenster_zeigen(New frmVideoUVC)
+        Else
+            ' The default instance, which the Ant camera's start/stop key reaches.
+            _Fenster_zeigen(frmVideo)
+        End If
+        _BELLATIA_Main_Config._VideoSeq_aufnahme = False
+    End Sub
+
+    ''' <summary>
+    ''' Shows a capture, scan or import window over the main window, then loads what it saved.
+    ''' </summary>
+    Private Sub _Fenster_zeigen(ByVal _Fenster As Form)
+        _Fenster.ShowDialog(Me.ParentForm)
+        _Fenster.Dispose()
+        btn_Refresh_Click(Me, EventArgs.Empty)
+    End Sub
+
+    Private Sub btn_Video1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_Video1.Click
+        _Aufnahme_oeffnen(_BELLATIA_Main_Config.Videoquelle1)
+    End Sub
+
+    Private Sub btn_Video2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_Video2.Click
+        _Aufnahme_oeffnen(_BELLATIA_Main_Config.Videoquelle2)
+    End Sub
+
+    Private Sub btn_Video3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_Video3.Click
+        _Aufnahme_oeffnen(_BELLATIA_Main_Config.Videoquelle3)
+    End Sub
+
+    Private Sub btn_VideoSeq1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_VideoSeq1.Click
+        _BELLATIA_Main_Config.Videoquelle_Video_Current = _BELLATIA_Main_Config.Videoquelle_Video1
+        _Aufnahme_oeffnen(_BELLATIA_Main_Config.Videoquelle_Current, True)
+    End Sub
+
+    Private Sub btn_VideoSeq2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_VideoSeq2.Click
+        _BELLATIA_Main_Config.Videoquelle_Video_Current = _BELLATIA_Main_Config.Videoquelle_Video2
+        _Aufnahme_oeffnen(_BELLATIA_Main_Config.Videoquelle_Current, True)
+    End Sub
+
+    ''' <summary>
+    ''' The scan goes into one multi-page TIF in the current tab folder and starts at once;
+    ''' frmTwain records it when it closes.
+    ''' </summary>
+    Private Sub btn_Twain_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_Twain.Click
+        BELLATIA_Twain_Scan.Twain_File_Name = _BELLATIA_Main_Config.Datenpfad_aktuell & Format(Now, "yyyyMMdd-HHmmss") & ".tif"
+        BELLATIA_Twain_Scan.Twain_Auto_Start = True
+        _Fenster_zeigen(New frmTwain)
+    End Sub
+
+    Private Sub btn_Autoimport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_Autoimport.Click
+        _Fenster_zeigen(New frmAutoimport)
     End Sub
 
     ''' <summary>

@@ -725,14 +725,18 @@ fehler_button4_click:
         End Select
         Zielbildpath = tmpZielbildpath
         tmpZielbildpath = _BELLATIA_Main_Config.Datenpfad_aktuell & tmpZielbildpath.ToString
+        ' Saved through a file stream: GDI+ takes a path with backslashes as one file name under
+        ' Mono, while the stream's path goes through the file system's mapping.
+        Dim _Bilddatei As IO.Stream = IO.File.Create(tmpZielbildpath)
         Select Case UCase(_BELLATIA_Main_Config.Videoquelle_Current.BildTyp)
             Case "JPG"
-                PictureBox1.Image.Save(tmpZielbildpath, System.Drawing.Imaging.ImageFormat.Jpeg)
+                PictureBox1.Image.Save(_Bilddatei, System.Drawing.Imaging.ImageFormat.Jpeg)
             Case "TIF"
-                PictureBox1.Image.Save(tmpZielbildpath, System.Drawing.Imaging.ImageFormat.Tiff)
+                PictureBox1.Image.Save(_Bilddatei, System.Drawing.Imaging.ImageFormat.Tiff)
             Case Else
-                PictureBox1.Image.Save(tmpZielbildpath, System.Drawing.Imaging.ImageFormat.Jpeg)
+                PictureBox1.Image.Save(_Bilddatei, System.Drawing.Imaging.ImageFormat.Jpeg)
         End Select
+        _Bilddatei.Close()
 
         PictureBox1.Image.Tag = ""
         ' The full path is stored on the Image object itself. It moves with the picture through
