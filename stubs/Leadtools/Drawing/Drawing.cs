@@ -22,6 +22,7 @@ namespace Leadtools.Drawing
         public static void Paint(RasterImage image, Graphics graphics, LeadRect destinationRectangle, RasterPaintProperties properties)
         {
             var state = graphics.Save();
+            var mode = graphics.CompositingMode;
             graphics.InterpolationMode = InterpolationMode.HighQualityBicubic;
             graphics.CompositingMode = properties.PaintEngine == RasterPaintEngine.GdiPlus ? CompositingMode.SourceOver : CompositingMode.SourceCopy;
             var target = new Rectangle(destinationRectangle.Left, destinationRectangle.Top, destinationRectangle.Width, destinationRectangle.Height);
@@ -29,6 +30,8 @@ namespace Leadtools.Drawing
             graphics.SetClip(target, CombineMode.Intersect);
             graphics.DrawImage(image.Bitmap, target);
             graphics.Restore(state);
+            // Set back by hand too: libgdiplus does not restore the compositing mode.
+            graphics.CompositingMode = mode;
         }
     }
 
