@@ -543,7 +543,8 @@ Partial Public Class frmMain
 
         Sprache_lesen("EDAVMain_ExportierenToolStripMenuItem_1")
         If MsgBox(_BELLATIA_Sprache.Text, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, _BELLATIA_Sprache.Title) = MsgBoxResult.Yes Then
-            Shell("explorer """ & dlg.SelectedPath & """", AppWinStyle.NormalFocus)
+            ' The folder opens in the system's file manager (Explorer on Windows).
+            Process.Start(dlg.SelectedPath)
         End If
 
 
