@@ -214,6 +214,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub frmMain_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
+        ' The debug video window start skips the program's start in Load, and its checks here.
+        If Command() = "/SHOWVIDEOWINDOW" Then Exit Sub
         Me.WindowState = FormWindowState.Maximized
         ' Both flags are cleared before the settings open, so this branch runs once. Clearing
         ' config_nach_erststart also lets the settings handler close the program.

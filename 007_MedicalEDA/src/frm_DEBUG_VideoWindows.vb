@@ -11,6 +11,7 @@ Public Class frm_DEBUG_VideoWindows
             If CaptureCtrl1.VideoDevices(i).FriendlyName = _Quelle Then CaptureCtrl1.VideoDevices.Selection = i
         Next
         Me.Text = Me.Text & " - " & _Quelle
+        CaptureCtrl1.Preview = True
     End Sub
 
 End Class
