@@ -994,7 +994,7 @@ Public Class UcoPatient
                 Finds = Findpos1
                 Findpos1 = InStr(Finds, COmmand, "-GEB")
                 If Findpos1 > Finds Then
-                    tmppc = Trim(Mid(COmmand, Finds + 4, Findpos1 - Finds - 4))
+                    tmppc = Trim(Mid(COmmand, Finds + 3, Findpos1 - Finds - 3))
 
 
                     _BELLATIA_Main_Config.PatientData_VNAM = ""
@@ -1032,8 +1032,8 @@ Public Class UcoPatient
                     If NextPos > Finds Then
                         tmppc = ""
                         tmppc = Trim(Mid(COmmand, Finds + 4, Findpos1 - Finds - 4))
-                        _BELLATIA_Main_Config.PatientData_GEB = ""
-                        _BELLATIA_Main_Config.PatientData_GEB = tmppc
+                        _BELLATIA_Main_Config.PatientData_SEX = ""
+                        _BELLATIA_Main_Config.PatientData_SEX = tmppc
 
                     End If
                     Finds = Findpos1
