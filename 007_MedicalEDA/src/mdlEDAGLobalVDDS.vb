@@ -37,7 +37,6 @@ Partial Module mdlEDAGLobal
         tmpDateiname = _BELLATIA_Main_Config.VDDSMEDIA_File
         If _BELLATIA_Main_Config.VDDSMEDIA_PVSIMP = 1 Then
             tmpDateiname = System.IO.Path.GetTempPath
-            tmpDateiname = "C:\temp\vdds\"
             tmpDateiname &= "EDA" & Now.Year & Now.Month & Now.Day & Now.Hour & Now.Minute & Now.Second & ".ini"
             APIFunctions.WritePrivateProfileString("PATID", "PVS", _BELLATIA_Main_Config.VDDSMEDIA_PVS, tmpDateiname)
             APIFunctions.WritePrivateProfileString("PATID", "BVS", _BELLATIA_Main_Config.VDDSMEDIA_BVS, tmpDateiname)
@@ -93,7 +92,6 @@ Partial Module mdlEDAGLobal
                 APIFunctions.WritePrivateProfileString(lokUString, "COMMENT", lokdr.Item("Filenamen"), tmpDateiname)
                 If lokPVSIMP = 1 Then
                     tmppath2 = System.IO.Path.GetTempPath
-                    tmppath2 = "C:\temp\vdds\"
                     tmppath2 &= "EDA" & Now.Year & Now.Month & Now.Day & Now.Hour & Now.Minute & Now.Second & "_" & lokdr.Item("Filenamen")
                     dInfo.CopyTo(tmppath2, True)
                     APIFunctions.WritePrivateProfileString(lokUString, "IMAGEDATA", tmppath2, tmpDateiname)
