@@ -16,6 +16,7 @@ for dir in stubs/*/; do
     fi
 done
 stubs/devices/build.sh bin
+install -m 755 stubs/xcopy/xcopy bin/xcopy
 
 dotnet build MedicalEDA.slnx -nologo -v:q -clp:ErrorsOnly
 

@@ -43,13 +43,14 @@ Partial Public Class frmMain
         Try
             If objFolderBrowserDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 Z = objFolderBrowserDialog.SelectedPath.ToString
-                ' The trailing backslash tells xcopy the target is a folder, so it does not ask
-                ' whether it is a file or a directory.
-                Z = Z & "\Backup\"
+                ' /i below tells xcopy the target is a folder, so it does not ask whether it is a
+                ' file or a directory. A backslash before the closing quote would end the argument
+                ' list unfinished where the arguments are split by shell rules.
+                Z = Z & "\Backup"
                 Z = """" & Z & """"
                 x = """" & x & """"
                 '*********** Daten in *.DB und Patientenbilder kopieren**********
-                y = x & " " & Z & " /e /h /y"
+                y = x & " " & Z & " /e /h /y /i"
                 Dim DataProcess As New Process
                 ' Process.Start does not wait, so a failing copy is not reported here.
                 Process.Start("xcopy", y)
