@@ -28,8 +28,7 @@ namespace Leadtools.ImageProcessing
 
         public void Run(RasterImage image)
         {
-            image.Bitmap.RotateFlip(_horizontal ? RotateFlipType.RotateNoneFlipX : RotateFlipType.RotateNoneFlipY);
-            image.OnChanged();
+            Turn.Run(image, 0, _horizontal);
         }
     }
 
@@ -55,9 +54,7 @@ namespace Leadtools.ImageProcessing
             bool resize = (_flags & RotateCommandFlags.Resize) != 0;
             if (angle % 9000 == 0 && (resize || angle == 18000 || source.Width == source.Height))
             {
-                source.RotateFlip(angle == 9000 ? RotateFlipType.Rotate90FlipNone : angle == 18000 ? RotateFlipType.Rotate180FlipNone
-                    : angle == 27000 ? RotateFlipType.Rotate270FlipNone : RotateFlipType.RotateNoneFlipNone);
-                image.OnChanged();
+                if (angle != 0) Turn.Run(image, angle / 9000, null);
                 return;
             }
             double radians = angle / 100.0 * Math.PI / 180;
@@ -80,6 +77,37 @@ namespace Leadtools.ImageProcessing
                     g.DrawImage(source, -source.Width / 2f, -source.Height / 2f, source.Width, source.Height);
                 }
                 image.Bitmap = Pixels.Reduce(result, image.BitsPerPixel);
+            }
+        }
+    }
+
+    /// <summary>Turns and flips the page by copying its pixels: Bitmap.RotateFlip under Mono leaves a bitmap
+    /// that has been drawn into unchanged.</summary>
+    internal static class Turn
+    {
+        /// <summary>Quarter turns clockwise (0 to 3), then a flip: True left and right, False top and bottom, Nothing none.</summary>
+        public static void Run(RasterImage image, int quarter, bool? flipX)
+        {
+            var source = image.Bitmap;
+            int w = source.Width, h = source.Height;
+            var from = Pixels.GetBgra(source);
+            var to = new byte[from.Length];
+            int tw = quarter % 2 == 1 ? h : w, th = quarter % 2 == 1 ? w : h;
+            for (int y = 0; y < th; y++)
+                for (int x = 0; x < tw; x++)
+                {
+                    // The source pixel that lands at (x, y), clockwise by quarter turns.
+                    int sx = quarter == 1 ? y : quarter == 2 ? w - 1 - x : quarter == 3 ? w - 1 - y : x;
+                    int sy = quarter == 1 ? h - 1 - x : quarter == 2 ? h - 1 - y : quarter == 3 ? x : y;
+                    if (flipX == true) sx = w - 1 - sx;
+                    if (flipX == false) sy = h - 1 - sy;
+                    Buffer.BlockCopy(from, (sy * w + sx) * 4, to, (y * tw + x) * 4, 4);
+                }
+            using (var result = new Bitmap(tw, th, PixelFormat.Format32bppArgb))
+            {
+                result.SetResolution(source.HorizontalResolution, source.VerticalResolution);
+                Pixels.SetBgra(result, to);
+                image.Bitmap = result;
             }
         }
     }

@@ -161,7 +161,7 @@ namespace Leadtools.WinForms
             var rect = Rectangle.FromLTRB(bounds.Left, bounds.Top, bounds.Right, bounds.Bottom);
             FloaterPosition = rect.Location;
             using (var crop = _image.Bitmap.Clone(rect, _image.Bitmap.PixelFormat))
-                FloaterImage = new RasterImage(crop);
+                FloaterImage = new RasterImage(crop) { OriginalFormat = _image.OriginalFormat, BitsPerPixel = _image.BitsPerPixel };
         }
 
         /// <summary>

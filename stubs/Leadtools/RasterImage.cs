@@ -7,6 +7,7 @@ using System.Runtime.CompilerServices;
 
 [assembly: InternalsVisibleTo("Leadtools.Codecs")]
 [assembly: InternalsVisibleTo("Leadtools.ImageProcessing")]
+[assembly: InternalsVisibleTo("Leadtools.WinForms")]
 
 namespace Leadtools
 {
