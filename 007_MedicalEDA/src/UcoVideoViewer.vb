@@ -50,6 +50,7 @@ Public Class UcoVideoViewer
             ' Playback waits for Play. The buttons become enabled through StateChanged once the
             ' source is loaded.
             _vPlayCtrl.AutoStart = False
+            _vPlayCtrl.Mute = BtnMute.Checked
             _vPlayCtrl.SourceFile = SelectedFileName
 
             ' set min-max range of track position scrollbar
@@ -73,6 +74,37 @@ Public Class UcoVideoViewer
     ''' </summary>
     Public Sub _Mute(ByVal _Stumm As Boolean)
         BtnMute.Checked = _Stumm
+        If _vPlayCtrl IsNot Nothing Then _vPlayCtrl.Mute = _Stumm
+    End Sub
+
+    Private Sub BtnMute_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnMute.CheckedChanged
+        _Mute(BtnMute.Checked)
+    End Sub
+
+    ''' <summary>
+    ''' Saves the frame on show (the button is enabled only while stopped or paused) as a picture of
+    ''' the patient in the current tab folder, named and registered as the capture window does, and
+    ''' queues it for the thumbnails.
+    ''' </summary>
+    Private Sub btn_FileSave_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_FileSave.CheckedChanged
+        If Not btn_FileSave.Checked Then Exit Sub
+        Try
+            Dim Zielbildpath As String = Format(Now, "yyyyMMdd-HHmmss") & ".jpg"
+            Dim tmpZielbildpath As String = _BELLATIA_Main_Config.Datenpfad_aktuell & Zielbildpath
+            If _codec Is Nothing Then _codec = New RasterCodecs
+            Using image As New RasterImage(CType(_vPlayCtrl.GetStillImage(1000), System.Drawing.Bitmap))
+                _codec.Save(image, tmpZielbildpath, RasterImageFormat.Jpeg, 24)
+            End Using
+            If BELLATIA_Imagestoload_count <= 100 Then
+                BELLATIA_Imagestoload(BELLATIA_Imagestoload_count).loadpath = _BELLATIA_Main_Config.Datenpfad_aktuell
+                BELLATIA_Imagestoload(BELLATIA_Imagestoload_count).loadpattern = Zielbildpath
+                BELLATIA_Imagestoload_count = BELLATIA_Imagestoload_count + 1
+            End If
+            _Bild_in_db_eintragen("", "", _BELLATIA_Main_Config.PatientData_PAT_NUMMER, Zielbildpath, Mid(tmpZielbildpath, Len(_BELLATIA_Main_Config.Datenpfad_bilder) + 1), "")
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
+        btn_FileSave.Checked = False
     End Sub
 
     Private Sub PlayCtrl_MediaEvent(ByVal sender As System.Object, ByVal e As Leadtools.Multimedia.MediaEventArgs)

@@ -53,6 +53,9 @@ namespace Leadtools.Multimedia
 
         public DVDControl DvdController => null;
 
+        // The stand-in video files carry no sound; the setting is only kept.
+        public bool Mute { get; set; }
+
         public SizeMode VideoWindowSizeMode
         {
             get => sizeMode;
@@ -129,6 +132,13 @@ namespace Leadtools.Multimedia
             timer.Stop();
             if (video != null) Seek(0);
             SetState(PlayState.Stopped);
+        }
+
+        // A copy of the frame on show.
+        public Image GetStillImage(int timeout)
+        {
+            CheckSource();
+            return new Bitmap(frame);
         }
 
         public void NextFrame() => Step(1);
