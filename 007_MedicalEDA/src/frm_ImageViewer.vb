@@ -1011,6 +1011,8 @@ Public Class frm_ImageViewer
 
         btn_prev.Enabled = True
         btn_next.Enabled = True
+        ' The page controls follow the file now shown.
+        Call _InfoPages()
         Windows.Forms.Cursor.Current = org_Cursor
     End Sub
 

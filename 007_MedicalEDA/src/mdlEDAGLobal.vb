@@ -470,7 +470,7 @@ Partial Module mdlEDAGLobal
         Dim i As Integer
         On Error Resume Next
         For i = 1 To _Filename.Length
-            If Mid(_Filename, i, 1) = "\" Then
+            If Mid(_Filename, i, 1) = "\" Or Mid(_Filename, i, 1) = "/" Then
                 lokRes = ""
             Else
                 lokRes = lokRes & Mid(_Filename, i, 1)
@@ -487,7 +487,7 @@ Partial Module mdlEDAGLobal
         Dim i As Integer
         On Error Resume Next
         For i = 1 To _Filename.Length
-            If Mid(_Filename, i, 1) = "\" Then
+            If Mid(_Filename, i, 1) = "\" Or Mid(_Filename, i, 1) = "/" Then
                 lokRes = ""
             Else
                 lokRes = lokRes & Mid(_Filename, i, 1)

@@ -15,3 +15,6 @@ Imports System.Runtime.InteropServices
 
 ' log4net reads Log4NetConfig.xml in the program folder and follows changes to it.
 <Assembly: log4net.Config.XmlConfigurator(ConfigFile:="Log4NetConfig.xml", Watch:=True)>
+
+' The tests (tests/Tests.vbproj) reach the program's modules.
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Tests")>
