@@ -29,10 +29,13 @@ sqlite3 bin/Sprachen.spr < 007_MedicalEDA/src/data/Sprachen.sql
 
 dotnet build tests/Tests.vbproj -nologo -v:q -clp:ErrorsOnly
 RUNNER=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48
+# The runner runs from tests/bin: code of the programs that runs in the tests finds its files
+# (Sprachen.spr, daten_initial_v1.dat) beside the running exe (Application.StartupPath).
+cp "$RUNNER"/* tests/bin/
 REPORT=$ROOT/tests/bin/results.xml
 set +e
 # A display number of its own, away from other runs on the machine.
-MONO_IOMAP=all xvfb-run -a -n $((100 + RANDOM % 800)) mono "$RUNNER/xunit.console.exe" "$ROOT/tests/bin/Tests.dll" \
+MONO_IOMAP=all xvfb-run -a -n $((100 + RANDOM % 800)) mono "$ROOT/tests/bin/xunit.console.exe" "$ROOT/tests/bin/Tests.dll" \
     -noappdomain -xml "$REPORT"
 set -e
 [ -f "$REPORT" ] || { echo "0 passed, 1 failed"; exit 1; }
