@@ -33,9 +33,10 @@ RUNNER=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools
 # (Sprachen.spr, daten_initial_v1.dat) beside the running exe (Application.StartupPath).
 cp "$RUNNER"/* tests/bin/
 REPORT=$ROOT/tests/bin/results.xml
+rm -f "$REPORT"
 set +e
-# A display number of its own, away from other runs on the machine.
-MONO_IOMAP=all xvfb-run -a -n $((100 + RANDOM % 800)) mono "$ROOT/tests/bin/xunit.console.exe" "$ROOT/tests/bin/Tests.dll" \
+# A display number of its own, away from other runs on the machine; a hung run is ended.
+MONO_IOMAP=all timeout 1800 xvfb-run -a -n $((100 + RANDOM % 800)) mono "$ROOT/tests/bin/xunit.console.exe" "$ROOT/tests/bin/Tests.dll" \
     -noappdomain -xml "$REPORT"
 set -e
 [ -f "$REPORT" ] || { echo "0 passed, 1 failed"; exit 1; }
