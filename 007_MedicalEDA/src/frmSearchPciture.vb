@@ -162,7 +162,7 @@ Public Class frmSearchPciture
         Dim myitemCollection As New RasterImageListItemCollection(rasterImageList1)
         myitemCollection.Add(item1)
         fileitem = 0
-        Select Case _find_ext(myitemCollection(fileitem).FileName)
+        Select Case UCase(_find_ext(myitemCollection(fileitem).FileName))
             Case "AVI", "MPG", "MP4", "DVI", "MSV"
                 ' Videos use the external player only when this config flag is set. Unlisted
                 ' extensions always go to the system's default program.
@@ -179,6 +179,9 @@ Public Class frmSearchPciture
 
 
             Case "JPG", "TIF", "IMG", "PNG", "JPEG", "TIFF"
+                ' The image viewer takes its files from BELLATIA_SelFileListBox.
+                BELLATIA_SelFileListBox.Items.Clear()
+                BELLATIA_SelFileListBox.Items.Add(myitemCollection(fileitem).FileName)
                 Dim frm_Viwer As New frm_ImageViewer
                 frm_Viwer._createImageViewer(myitemCollection, myitemCollection, Nothing)
                 frm_Viwer.Show()
