@@ -124,6 +124,28 @@ Module mdlDatenbank
     End Function
 
 
+    ''' <summary>
+    ''' Runs a statement whose values stand as ? in the SQL and are handed over as parameters.
+    ''' Returns False when it fails; the error goes to the log.
+    ''' </summary>
+    Public Function DB_Command_Param(_dbcommand As String, ParamArray _values() As Object) As Boolean
+        If _BELLATIA_Main_Config.DB_Open_Close_State = False Then DB_Open()
+        Dim _con As OdbcConnection = OLEConection
+        If _BELLATIA_Main_Config.PatientDataInterface = "SoftDent" Then _con = ODBC_Conection
+        Try
+            Using _Cmd As New OdbcCommand(_dbcommand, _con)
+                For Each _value As Object In _values
+                    _Cmd.Parameters.AddWithValue("p" & _Cmd.Parameters.Count, _value)
+                Next
+                _Cmd.ExecuteNonQuery()
+            End Using
+            Return True
+        Catch ex As Exception
+            _CommonLogger.Debug(ex.Message, ex)
+            Return False
+        End Try
+    End Function
+
     Public Function GetFieldValue(ByVal [field] As String, ByRef datatable As DataTable) As String
         If datatable.Rows.Count > 0 Then
             ' Only the first row is read. Column lookup by name ignores case, so "DATENBANK" finds
