@@ -294,6 +294,7 @@ Partial Public Class frmMain
         UcoSelectedImages1.BringToFront()
         UcoSelectedImages1.Dock = DockStyle.Fill
         AddHandler UcoSelectedImages1._ImageAddButton, AddressOf UcoSelectedImages1_ImageAddButton
+        UcoSelectedImages1._init()
 
     End Sub
 

@@ -240,6 +240,12 @@ Public Class frm_PrintDetails
     ''' the two check boxes.
     ''' </summary>
     Private Sub _printDocument_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+        ' Mono leaves PrintableArea empty; the whole page, upright as Windows gives it, stands for it
+        ' then.
+        Dim _PrintableArea As RectangleF = e.PageSettings.PrintableArea
+        If _PrintableArea.IsEmpty Then
+            _PrintableArea = If(e.PageSettings.Landscape, New RectangleF(0, 0, e.PageBounds.Height, e.PageBounds.Width), New RectangleF(0, 0, e.PageBounds.Width, e.PageBounds.Height))
+        End If
         Dim Bildbreite_global As Integer = 350
 
         Dim _img As Image = Nothing
@@ -310,37 +316,37 @@ Public Class frm_PrintDetails
                         If chk_mitBeschriftung.Checked = True Then
                             ' With captions on, the patient header is drawn at the printable top.
                             ' Images start one font height lower so they do not overlap it.
-                            _testdraw_y = e.PageSettings.PrintableArea.Top + Font.GetHeight
-                            _testdraw_y_pos_2 = e.PageSettings.PrintableArea.Top
+                            _testdraw_y = _PrintableArea.Top + Font.GetHeight
+                            _testdraw_y_pos_2 = _PrintableArea.Top
                         Else
-                            _testdraw_y = e.PageSettings.PrintableArea.Top
-                            _testdraw_y_pos_2 = e.PageSettings.PrintableArea.Top
+                            _testdraw_y = _PrintableArea.Top
+                            _testdraw_y_pos_2 = _PrintableArea.Top
                         End If
 
-                        _testdraw_x = e.PageSettings.PrintableArea.Left
-                        _testdraw_x_pos_2 = e.PageSettings.PrintableArea.Bottom
+                        _testdraw_x = _PrintableArea.Left
+                        _testdraw_x_pos_2 = _PrintableArea.Bottom
                         ' The bottom 2.65 font heights are kept for the practice name line. With a
                         ' font height of 16, that reserves 42.4 units.
-                        _testdraw_neu_height = e.PageSettings.PrintableArea.Bottom - (Font.GetHeight * 2.65)
+                        _testdraw_neu_height = _PrintableArea.Bottom - (Font.GetHeight * 2.65)
 
-                        Dim _kopfzeilen_x As Integer = e.PageSettings.PrintableArea.Right
+                        Dim _kopfzeilen_x As Integer = _PrintableArea.Right
                         _pWidth = _kopfzeilen_x - _testdraw_x
                         _pHeight = _testdraw_x_pos_2 - _testdraw_y - (Font.GetHeight * 2.65)
 
                     Else
                         If chk_mitBeschriftung.Checked = True Then
-                            _testdraw_y = e.PageSettings.PrintableArea.Left + Font.GetHeight
-                            _testdraw_y_pos_2 = e.PageSettings.PrintableArea.Left
+                            _testdraw_y = _PrintableArea.Left + Font.GetHeight
+                            _testdraw_y_pos_2 = _PrintableArea.Left
                         Else
-                            _testdraw_y = e.PageSettings.PrintableArea.Left
-                            _testdraw_y_pos_2 = e.PageSettings.PrintableArea.Left
+                            _testdraw_y = _PrintableArea.Left
+                            _testdraw_y_pos_2 = _PrintableArea.Left
                         End If
 
-                        _testdraw_x = e.PageSettings.PrintableArea.Top
-                        _testdraw_x_pos_2 = e.PageSettings.PrintableArea.Right
-                        _testdraw_neu_height = e.PageSettings.PrintableArea.Right - (Font.GetHeight * 2.65)
+                        _testdraw_x = _PrintableArea.Top
+                        _testdraw_x_pos_2 = _PrintableArea.Right
+                        _testdraw_neu_height = _PrintableArea.Right - (Font.GetHeight * 2.65)
 
-                        Dim _kopfzeilen_x As Integer = e.PageSettings.PrintableArea.Bottom
+                        Dim _kopfzeilen_x As Integer = _PrintableArea.Bottom
                         _pWidth = _kopfzeilen_x - _testdraw_x
                         _pHeight = _testdraw_x_pos_2 - _testdraw_y - (Font.GetHeight * 2.65)
 
@@ -376,7 +382,9 @@ Public Class frm_PrintDetails
 
                             Try
                                 Dim _dateipath As New System.Windows.Forms.PictureBox
-                                _dateipath.Load(_filename_img)
+                                ' Read through the file system, which takes the program's paths with
+                                ' backslashes; PictureBox.Load hands the path to GDI+ itself.
+                                _dateipath.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(_filename_img)))
                                 _img = _dateipath.Image
 
                             Catch ex As Exception
@@ -397,12 +405,12 @@ Public Class frm_PrintDetails
                                     ' (800 - 20) / 2000 = 0.39. Images that already fit keep
                                     ' factor 1.
                                     If _img.Width > _img.Height Then
-                                        If _img.Width > e.PageSettings.PrintableArea.Width Then
-                                            Faktor2 = (e.PageSettings.PrintableArea.Width - (1 * _line_kerning)) / _img.Width
+                                        If _img.Width > _PrintableArea.Width Then
+                                            Faktor2 = (_PrintableArea.Width - (1 * _line_kerning)) / _img.Width
                                         End If
                                     Else
-                                        If _img.Height > e.PageSettings.PrintableArea.Height Then
-                                            Faktor2 = (e.PageSettings.PrintableArea.Height - (1 * _line_kerning)) / _img.Height
+                                        If _img.Height > _PrintableArea.Height Then
+                                            Faktor2 = (_PrintableArea.Height - (1 * _line_kerning)) / _img.Height
                                         End If
                                     End If
 
@@ -413,15 +421,15 @@ Public Class frm_PrintDetails
                                         ' negative result falls back to the printable left edge.
                                         ' The top is never above one line spacing, which keeps the
                                         ' header line free.
-                                        _x_pos = (((e.PageSettings.PrintableArea.Width - _img.Width * Faktor2) / 2) + e.PageSettings.PrintableArea.Left)
-                                        _y_pos = (((e.PageSettings.PrintableArea.Height - _img.Height * Faktor2) / 2) + e.PageSettings.PrintableArea.Top)
-                                        If _x_pos < 0 Then _x_pos = e.PageSettings.PrintableArea.Left
-                                        If _y_pos < (0 + _line_kerning) Then _y_pos = ((e.PageSettings.PrintableArea.Top + _line_kerning))
+                                        _x_pos = (((_PrintableArea.Width - _img.Width * Faktor2) / 2) + _PrintableArea.Left)
+                                        _y_pos = (((_PrintableArea.Height - _img.Height * Faktor2) / 2) + _PrintableArea.Top)
+                                        If _x_pos < 0 Then _x_pos = _PrintableArea.Left
+                                        If _y_pos < (0 + _line_kerning) Then _y_pos = ((_PrintableArea.Top + _line_kerning))
                                     Else
-                                        _y_pos = (((e.PageSettings.PrintableArea.Width - _img.Height * Faktor2) / 2) + e.PageSettings.PrintableArea.Left)
-                                        _x_pos = (((e.PageSettings.PrintableArea.Height - _img.Width * Faktor2) / 2) + e.PageSettings.PrintableArea.Top)
-                                        If _x_pos < 0 Then _x_pos = e.PageSettings.PrintableArea.Top
-                                        If _y_pos < (0 + _line_kerning) Then _y_pos = (e.PageSettings.PrintableArea.Left + _line_kerning)
+                                        _y_pos = (((_PrintableArea.Width - _img.Height * Faktor2) / 2) + _PrintableArea.Left)
+                                        _x_pos = (((_PrintableArea.Height - _img.Width * Faktor2) / 2) + _PrintableArea.Top)
+                                        If _x_pos < 0 Then _x_pos = _PrintableArea.Top
+                                        If _y_pos < (0 + _line_kerning) Then _y_pos = (_PrintableArea.Left + _line_kerning)
                                     End If
 
 

@@ -59,7 +59,10 @@ namespace Leadtools.WinForms
         /// </summary>
         public void LoadThumbnails(string folder, string filter, RasterThumbnailBrowserLoadFlags flags)
         {
-            var files = Directory.GetFiles(folder, filter).OrderBy(f => f, StringComparer.Ordinal).ToArray();
+            // A file is named as the folder the caller gave plus its name, as Windows names it (Mono
+            // adds a "/" after a folder that already ends in a backslash).
+            var files = Directory.GetFiles(folder, filter).OrderBy(f => f, StringComparer.Ordinal)
+                .Select(f => folder.EndsWith("\\") ? folder + Path.GetFileName(f) : f).ToArray();
             _cancel = false;
             if ((flags & RasterThumbnailBrowserLoadFlags.Block) != 0 || !IsHandleCreated)
             {
