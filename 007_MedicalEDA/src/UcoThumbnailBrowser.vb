@@ -496,12 +496,11 @@ Public Class UcoThumbnailBrowser
         End If
         If Math.Abs(e.X - _browser_MouseMove_x) < SystemInformation.DragSize.Width And Math.Abs(e.Y - _browser_MouseMove_y) < SystemInformation.DragSize.Height Then Exit Sub
         If _browser.SelectedItems.Count = 0 Then Exit Sub
-        Dim files As New Specialized.StringCollection
+        Dim files As New List(Of String)
         For Each item As RasterImageListItem In _browser.SelectedItems
             files.Add(ThumNailExtentfernen(item.FileName))
         Next
-        Dim d As New DataObject
-        d.SetFileDropList(files)
+        Dim d As New DataObject(DataFormats.FileDrop, files.ToArray)
         _DragDropStart = True
         _browser.DoDragDrop(d, DragDropEffects.Copy)
         _DragDropStart = False
