@@ -92,16 +92,16 @@ Public Class frmUVCVideo
         '0....................20..................37
 
         '/VideoMax
-        j = 6
+        j = 0
         ' Fixed offsets assume the switches come in the order /VideoMax=, /Strobo=, /Video=. The
-        ' path starts at character 6 and stops one separator character before "/VideoMax=". A
+        ' path is the first argument and stops one separator character before "/VideoMax=". A
         ' missing switch makes Substring throw; On Error Resume Next skips that statement and
         ' later steps still run.
-        i = InStr(Microsoft.VisualBasic.Command, "/VideoMax=") - 8
+        i = InStr(Microsoft.VisualBasic.Command, "/VideoMax=") - 2
         _Datenpfad_aktuell = Microsoft.VisualBasic.Command.Substring(j, i)
         ' j lands on the first character after "/VideoMax=": InStr is 1-based and the switch is 10
-        ' characters long, so j = (p - 8) + 17 = p + 9.
-        j = i + 9 + 8
+        ' characters long, so j = (p - 2) + 11 = p + 9.
+        j = i + 11
         i = InStr(Microsoft.VisualBasic.Command, "/Strobo=") - 2
         ' Only a value of exactly True, with nothing around it, sets the flag. The value is read
         ' up to the character before the space in front of "/Strobo=".
@@ -203,7 +203,7 @@ Public Class frmUVCVideo
         Sprache_lesen("VideoView_btnWhiteB")
         btnWBAuto.ToolTipText = _BELLATIA_Sprache.Tooltip & " "
 
-        btnWBAuto.Visible = False
+        btnWBAuto.Visible = _tmpVideoWhiteB
         ' At 100 ms per tick, PictureTimer counts tenths of a second since the last thumbnail
         ' enter or leave.
         Timer1.Interval = 100
@@ -1704,7 +1704,7 @@ Public Class frmUVCVideo
     End Sub
 
     Private Sub btnWBAuto_Click(sender As Object, e As EventArgs) Handles btnWBAuto.Click
-        ' This only writes the setting; btnWBAuto is hidden in Load.
+        ' A request for MedicalEDA, whose Timer1 reads the flag and runs the white balance.
         _ConfigIniItemschreiben("btn_Whitebalance", "1")
     End Sub
 End Class
