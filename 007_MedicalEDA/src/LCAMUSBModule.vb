@@ -172,7 +172,7 @@ Module LCAMUSBModule
                 strresult = sender & " " & Now() & "VorReadLcam"
                 ' The log file is opened and closed around each write, so file number 111 is free
                 ' again between calls.
-                FileOpen(111, "c:\temp\usb.txt", OpenMode.Append)
+                FileOpen(111, IO.Path.Combine(IO.Path.GetTempPath(), "usb.txt"), OpenMode.Append)
                 WriteLine(111, strresult)
                 FileClose(111)
                 ret_int = NET_CH04_API.NET_CH04_API_GetKeyStatus(0, tmp_strb) 'this is Keystrokes
@@ -201,7 +201,7 @@ Module LCAMUSBModule
                     If enteressigneingelesen = True Then
                         ret = 1
                     End If
-                    FileOpen(111, "c:\temp\usb.txt", OpenMode.Append)
+                    FileOpen(111, IO.Path.Combine(IO.Path.GetTempPath(), "usb.txt"), OpenMode.Append)
                     WriteLine(111, strresult)
                     FileClose(111)
 

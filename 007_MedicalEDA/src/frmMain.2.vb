@@ -551,6 +551,8 @@ Partial Public Class frmMain
             .USBStroboLight = CBool(_ConfigIniItemlesen("USBStroboLight"))
             .VideoPostCompression = CBool(_ConfigIniItemlesen("VideoPostCompression"))
             .VDDSIgnorePRXNR = CBool(_ConfigIniItemlesen("VDDSIgnorePRXNR"))
+            ' The Ant camera's library comes with the camera, in its folder beside the program.
+            ._AntDLL = IO.File.Exists(Application.StartupPath & "\ANTCamOSDLL\ANTCamOSDLL1.dll")
         End With
 
         DB_Open()

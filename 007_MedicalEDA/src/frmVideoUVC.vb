@@ -523,6 +523,8 @@ Public Class frmVideoUVC
         Preview_Box_2.Image = Preview_Box_1.Image
         Preview_Box_1.Image = Nothing
         Preview_Box_1.Load(Filename)
+        ' The path goes with the picture, for the delete on a click.
+        Preview_Box_1.Image.Tag = Filename
 
     End Sub
     Private Sub CapturedImagesShowBitmap(ByVal BMP As Bitmap)
@@ -573,11 +575,24 @@ Public Class frmVideoUVC
 
 
     Private Sub Preview_Box_2_Click(sender As Object, e As EventArgs) Handles Preview_Box_2.Click
-
+        Preview_Box_1_Click(sender, e)
     End Sub
 
-    Private Sub Preview_Box_1_Click(sender As Object, e As EventArgs) Handles Preview_Box_1.Click
-
+    ''' <summary>
+    ''' A click on a thumbnail asks, then deletes that picture and its row of the current patient,
+    ''' and empties the box.
+    ''' </summary>
+    Private Sub Preview_Box_1_Click(sender As Object, e As EventArgs) Handles Preview_Box_1.Click, Preview_Box_3.Click, Preview_Box_4.Click, Preview_Box_5.Click, Preview_Box_6.Click, Preview_Box_7.Click
+        On Error Resume Next
+        Dim _Box As PictureBox = sender
+        If _Box.Image Is Nothing Then Exit Sub
+        Sprache_lesen("EDAVMain_btn_Delete_1")
+        If MsgBox(_BELLATIA_Sprache.Text, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, _BELLATIA_Sprache.Title) = MsgBoxResult.Yes Then
+            Dim _Filename As String = _Box.Image.Tag
+            _Box.Image = Nothing
+            _pic_infos_delete(filenamefromfilepath(_Filename))
+            IO.File.Delete(_Filename)
+        End If
     End Sub
 
     ''' <summary>
