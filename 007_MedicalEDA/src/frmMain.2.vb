@@ -563,6 +563,8 @@ Partial Public Class frmMain
             _DbUpdate()
         Loop While _BELLATIA_Main_Config.dbversion > _dbversion
         _BELLATIA_Main_Config._ConfigKennwort = _Mandant_laden()
+        ' The capture windows' light reads its start mode from these.
+        _Strobo_ini_Laden()
 
         ' A tab without a caption is not shown.
         Dim _Tabs() As ToolStripButton = {btn_Menu_1, btn_Menu_2, btn_Menu_3, btn_Menu_4, btn_Menu_5, btn_Menu_6, btn_Menu_7, btn_Menu_8, btn_Menu_9, btn_Menu_10}
