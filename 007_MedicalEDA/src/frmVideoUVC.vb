@@ -456,8 +456,10 @@ Public Class frmVideoUVC
         Jpegs = New System.Drawing.Imaging.EncoderParameters(1)
         Jpegs.Param(0) = Jpeg
 
-        ' Image speichern
-        tmpbitpmap.Save(Filename, ImageCodec, Jpegs)
+        ' Image speichern, through a file stream: under Mono GDI+ takes no Windows path.
+        Dim _Datei As New IO.FileStream(Filename, IO.FileMode.Create)
+        tmpbitpmap.Save(_Datei, ImageCodec, Jpegs)
+        _Datei.Close()
         ' The clone is released here. The thumbnail is reloaded from the saved file, not from this
         ' bitmap.
         tmpbitpmap.Dispose()
@@ -522,7 +524,9 @@ Public Class frmVideoUVC
         Preview_Box_2.Image = Nothing
         Preview_Box_2.Image = Preview_Box_1.Image
         Preview_Box_1.Image = Nothing
-        Preview_Box_1.Load(Filename)
+        Dim _Datei As New IO.FileStream(Filename, IO.FileMode.Open, IO.FileAccess.Read)
+        Preview_Box_1.Image = New Bitmap(Image.FromStream(_Datei))
+        _Datei.Close()
         ' The path goes with the picture, for the delete on a click.
         Preview_Box_1.Image.Tag = Filename
 

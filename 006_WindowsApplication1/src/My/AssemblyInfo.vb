@@ -14,3 +14,6 @@ Imports System.Runtime.InteropServices
 
 ' log4net (the language module logs through it) reads Log4NetConfig.xml in the program folder.
 <Assembly: log4net.Config.XmlConfigurator(ConfigFile:="Log4NetConfig.xml", Watch:=True)>
+
+' The tests (tests/Tests.vbproj) reach the program's modules and controls.
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Tests")>
