@@ -8,7 +8,7 @@ Imports UVC = WindowsApplication1
 ''' the Ant and LCAM cameras: their forms and modules in this process, over the device stand-ins
 ''' beside the test (Application.StartupPath is tests/bin).
 ''' </summary>
-<Collection("Program")>
+<Collection("MedicalEDA")>
 Public Class CaptureDeviceTests
 
     Declare Function standIn_plug Lib "ANTCamOSDLL/ANTCamOSDLL1.dll" (present As Integer) As Integer
