@@ -150,7 +150,7 @@ Public Class DialogTests
 
                 Assert.Equal("Lizenz ungültig - nicht übernommen", Find(Of Label)(dialog, "lbl_Ergebnis").Text)
                 Assert.Equal(0L, CLng(practice.Sql("select SerNr from lizenz")))
-                Assert.Equal(0L, CLng(practice.Sql("select Lizenz from v_modul where ModulNr = 8001")))
+                Assert.Equal(-1L, CLng(practice.Sql("select Lizenz from v_modul where ModulNr = 8001")))
                 Assert.Equal(0L, _BELLATIA_Main_Config.LizenzSerNr)
             Next
             dialog.Close()

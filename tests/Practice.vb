@@ -22,6 +22,8 @@ Public Class Practice
         Directory.CreateDirectory(Temp)
         Directory.CreateDirectory(Path.GetDirectoryName(SettingsFile))
         File.Copy(Path.Combine(BinDir, "daten_initial_v1.dat"), Path.Combine(Daten, "daten.mdb"))
+        ' The demo month runs, as the first start leaves it.
+        Sql("update v_modul set Aktiv = 1, Demo_Aktiv = 1, Demo_bis = ?", Format(DateAdd(DateInterval.Month, 1, Now), "Short Date"))
         File.WriteAllText(SettingsFile, "[Allgemein]" & vbCrLf & "Datenpfad=" & Daten & vbCrLf & "PatientDataInterface=VDDSMedia" & vbCrLf)
     End Sub
 

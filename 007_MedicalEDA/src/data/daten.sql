@@ -105,13 +105,14 @@ INSERT INTO s_mandant (mandant, PWD_System) VALUES (1, '');
 -- No licence: serial number 0.
 INSERT INTO lizenz (Lizenz, SerNr, Lizenzgeber) VALUES ('', 0, '');
 
--- The modules, not active; the program starts the demo month itself.
-INSERT INTO v_modul (ModulNr, Modul, Modul_Bezeichnung) VALUES
-    (8001, 'EDA-BASIS', 'EDA - Basis'),
-    (8002, 'EDA-MODUL2', 'EDA - Modul 2'),
-    (8003, 'EDA-VIDEO', 'EDA - Videocapture'),
-    (8004, 'EDA-TWAIN', 'EDA - TWAIN'),
-    (8005, 'EDA-WLAN', 'EDA - WLan');
+-- The modules, not active and with no licence number (-1, which no serial number's check gives);
+-- the program starts the demo month itself.
+INSERT INTO v_modul (ModulNr, Modul, Modul_Bezeichnung, Lizenz) VALUES
+    (8001, 'EDA-BASIS', 'EDA - Basis', -1),
+    (8002, 'EDA-MODUL2', 'EDA - Modul 2', -1),
+    (8003, 'EDA-VIDEO', 'EDA - Videocapture', -1),
+    (8004, 'EDA-TWAIN', 'EDA - TWAIN', -1),
+    (8005, 'EDA-WLAN', 'EDA - WLan', -1);
 
 -- Schema version 6: PfadFile, sBeschreibung, Sort and Gruppe1-4 are already there.
 INSERT INTO version (EDA_DBVERSION, Datenbank) VALUES (6, 'SQLITE');
