@@ -81,8 +81,9 @@ Public Class StartTests
 
         Dim seen = Run(Sub() main.Close())
 
-        Assert.Empty(seen)
-        Assert.Equal("Nicht Lizenziert - DEMO", main._Lizenz.Text)
+        ' The demo month runs: the start says until when, and so does the status bar.
+        Assert.Equal({"MsgBox Demo"}, seen)
+        Assert.StartsWith("Demoversion gültig bis", main._Lizenz.Text)
         Assert.True(main.btn_Tab_Patient.Checked)
         Assert.Equal("Patient   ", main.btn_Tab_Patient.Text)
     End Sub
