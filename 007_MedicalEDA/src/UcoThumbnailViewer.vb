@@ -88,8 +88,11 @@ Public Class UcoThumbnailViewer
     ''' Shows a capture, scan or import window over the main window, then loads what it saved.
     ''' </summary>
     Private Sub _Fenster_zeigen(ByVal _Fenster As Form)
-        _Fenster.ShowDialog(Me.ParentForm)
-        _Fenster.Dispose()
+        Try
+            _Fenster.ShowDialog(Me.ParentForm)
+        Finally
+            _Fenster.Dispose()
+        End Try
         btn_Refresh_Click(Me, EventArgs.Empty)
     End Sub
 
