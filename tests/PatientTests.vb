@@ -174,8 +174,11 @@ Public Class PatientTests
         practice.Sql("update T_Texte set Gruppe = 'Kontrolle'")
         File.AppendAllText(practice.SettingsFile, "Pos_Main_Left=0" & vbCrLf & "Pos_Main_Top=0" & vbCrLf)
 
+        ' The search window shows the selected pictures too: none here.
+        BELLATIA_ImagesSelected_count = 0
         Using search As New frmSearchPciture
             search.Show()
+            Application.DoEvents()
             search.comb_gruppe.SelectedIndex = 0
             Assert.Equal("Muster (42)", search.SucheDataGridView.Rows(0).Cells("patient").Value)
             search.Button1.PerformClick()
