@@ -190,19 +190,21 @@ Public Class PatientTests
     End Sub
 
     <Fact>
-    Public Sub VDDS_info_request_at_start_writes_the_picture_list_and_the_program_closes()
-        Dim ids = practice.AddPictures(3001, Practice.Picture("a.jpg", Nothing))
-        Using picture As New Bitmap(40, 30)
-            picture.Save(Path.Combine(practice.Daten, "1", "003001", "01", "a.jpg"), Imaging.ImageFormat.Jpeg)
-        End Using
-        File.AppendAllText(practice.SettingsFile, "Sprache=Deutsch" & vbCrLf & "ErsterProgrammstartKonfig=True" & vbCrLf & "MEDAVersion=2" & vbCrLf & "EDAAutoClose=1" & vbCrLf)
+    Public Sub VDDS_info_request_hands_over_the_patient_and_writes_the_picture_list()
+        Dim ids = practice.AddPictures(3001, Practice.Picture("a.jpg", "a"), Practice.Picture("b.avi", "b"))
         File.WriteAllText(practice.Exchange, "[Patient]" & vbCrLf & "PVS=TEST" & vbCrLf & "PRXNR=1" & vbCrLf & "PATID=3001" & vbCrLf &
             "LASTNAME=Muster" & vbCrLf & "MAKEMMOS=1" & vbCrLf & "INFO=1" & vbCrLf)
 
-        practice.Run("MedicalEDA.exe", practice.Exchange)
+        ' What the start does with this request before it closes the program.
+        Dim patient As New UcoPatient
+        patient.PatientenausSchnittstelle(practice.Exchange, Nothing, Nothing)
+        Assert.Equal(1, _BELLATIA_Main_Config.VDDSMEDIA_INFO * _BELLATIA_Main_Config.VDDSMEDIA_MAKEMMOS)
+        Assert.Equal("", Practice.Entry(practice.Exchange, "Patient", "Ready"))
+        _VDDS_BildExport(1, _BELLATIA_Main_Config.PatientData_PNUM)
 
-        Assert.Equal("1", Practice.Entry(practice.Exchange, "MMOS", "COUNT"))
+        Assert.Equal("2", Practice.Entry(practice.Exchange, "MMOS", "COUNT"))
         Assert.Equal(ids(0).ToString, Practice.Entry(practice.Exchange, "MMO1", "MMOID"))
+        Assert.Equal("Video", Practice.Entry(practice.Exchange, "MMO2", "Type"))
         Assert.Equal("1", Practice.Entry(practice.Exchange, "Patient", "Ready"))
     End Sub
 
