@@ -1,9 +1,7 @@
-Imports System.Drawing
 Imports System.Globalization
 Imports System.Reflection
 Imports System.Text
 Imports System.Threading
-Imports System.Windows.Forms
 Imports MedicalEDA
 Imports Outlook = Microsoft.Office.Interop.Outlook
 

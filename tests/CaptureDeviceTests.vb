@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Windows.Forms
 Imports EDA = MedicalEDA
 Imports UVC = WindowsApplication1
 

@@ -1,7 +1,5 @@
-Imports System.Drawing
 Imports System.Drawing.Imaging
 Imports System.Reflection
-Imports System.Windows.Forms
 Imports MedicalEDA
 
 ''' <summary>
