@@ -28,8 +28,6 @@ Public Class ArchiveTests
         _practice.Sql("insert into patient (patnummer, Nachname) values (42, 'Muster')")
         With _BELLATIA_Main_Config
             .PatientDataInterface = "Parameter"
-            .Datenbankpfad = _practice.Daten & "\"
-            .Datenpfad_bilder = _practice.Daten & "\"
             .Datenpfad = _patient
             .Datenpfad_aktuell = _patient & "01\"
             .PatientData_PAT_NUMMER = 1
@@ -39,8 +37,7 @@ Public Class ArchiveTests
             .Aktueller_Ordner = "Röntgen"
             ._SprachNr = 1
         End With
-        mdlDatenbank.OLEConection = Nothing
-        DB_Open()
+        _practice.OpenInProgram()
         BELLATIA_Imagestoload_count = 0
         _viewer._init()
     End Sub

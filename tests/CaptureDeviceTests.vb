@@ -13,15 +13,6 @@ Public Class CaptureDeviceTests
     Declare Function standIn_plug Lib "ANTCamOSDLL/ANTCamOSDLL1.dll" (present As Integer) As Integer
     Declare Function standIn_whiteBalances Lib "ANTCamOSDLL/ANTCamOSDLL1.dll" () As Integer
 
-    Private Shared Sub Pump(done As Func(Of Boolean), what As String)
-        Dim until = Now.AddSeconds(20)
-        Do Until done()
-            Assert.True(Now < until, what)
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-    End Sub
-
     ''' <summary>A click on a thumbnail, answering the question that follows with Yes.</summary>
     Private Shared Sub ClickAndConfirm(box As PictureBox)
         Dim t As New Timer With {.Interval = 300}
@@ -54,15 +45,13 @@ Public Class CaptureDeviceTests
             UseSettings(p)
             Directory.CreateDirectory(Path.Combine(p.Daten, "1", "000001", "01"))
             With EDA.mdlVariablen._BELLATIA_Main_Config
-                .Datenbankpfad = p.Daten & "\"
-                .Datenpfad_bilder = p.Daten & "\"
                 .Datenpfad_aktuell = p.Daten & "\1\000001\01\"
                 .PatientData_PAT_NUMMER = 1
                 .Behandler = 1
                 .Videoquelle_Current.Videoquelle = "Stand-in camera"
                 .Videoquelle_Current.BildTyp = "JPG"
             End With
-            EDA.mdlDatenbank.DB_Open()
+            p.OpenInProgram()
             Using f As New EDA.frmVideoUVC()
                 f.Show()
                 ' The connection group appears on a right click on the close button.
@@ -70,7 +59,7 @@ Public Class CaptureDeviceTests
                 Part(Of Button)(f, "connectButton").PerformClick()
                 Part(Of Button)(f, "triggerButton").PerformClick()
                 Dim files As String() = {}
-                Pump(Function() f.Preview_Box_1.Image IsNot Nothing, "no snapshot")
+                Practice.Pump(Function() f.Preview_Box_1.Image IsNot Nothing, "no snapshot")
                 files = Directory.GetFiles(Path.Combine(p.Daten, "1", "000001", "01"), "*.jpg")
                 Assert.Single(files)
                 Dim name = Path.GetFileName(files(0))
@@ -95,10 +84,10 @@ Public Class CaptureDeviceTests
                 f.Show()
                 ' The folder comes from the command line, which here is the test runner's.
                 GetType(UVC.frmUVCVideo).GetField("_Datenpfad_aktuell", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, p.Temp & "/")
-                Pump(Function() f.videoDevice.ProvideSnapshots, "not connected")
+                Practice.Pump(Function() f.videoDevice.ProvideSnapshots, "not connected")
                 ' The camera's own snapshot button.
                 f.videoDevice.SimulateTrigger()
-                Pump(Function() f.Preview_Box_1.Image IsNot Nothing, "no snapshot")
+                Practice.Pump(Function() f.Preview_Box_1.Image IsNot Nothing, "no snapshot")
                 Dim files = Directory.GetFiles(p.Temp, "*.jpg")
                 Assert.Single(files)
                 Assert.Equal(files(0), f.Preview_Box_1.Image.Tag)
@@ -125,7 +114,7 @@ Public Class CaptureDeviceTests
             start.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(p.Root, "config")
             start.EnvironmentVariables("MONO_IOMAP") = "all"
             Using program = Process.Start(start)
-                Pump(Function() Directory.Exists(folder) OrElse program.HasExited, "no folder")
+                Practice.Pump(Function() Directory.Exists(folder) OrElse program.HasExited, "no folder")
                 If Not program.HasExited Then program.Kill()
             End Using
             Assert.True(Directory.Exists(folder))

@@ -22,16 +22,13 @@ Public Class CaptureTests
         _BELLATIA_Main_Config = New BELLATIA_Main_Config_Struct
         With _BELLATIA_Main_Config
             ' Paths as the program makes them, with backslashes.
-            .Datenbankpfad = practice.Daten & "\"
-            .Datenpfad_bilder = practice.Daten & "\"
             .Datenpfad_aktuell = practice.Daten & "\1\000042\01\"
             .PatientData_PAT_NUMMER = 42
             .Behandler = 1
             ' The start's current source is picture source 1, here one without a trigger.
             .Videoquelle_Current = Source("", "JPG")
         End With
-        OLEConection = Nothing
-        DB_Open()
+        practice.OpenInProgram()
         BELLATIA_Imagestoload_count = 0
         host.Controls.Add(viewer)
         host.Show()
@@ -81,15 +78,6 @@ Public Class CaptureTests
         If failure IsNot Nothing Then Throw New Exception("in the window", failure)
     End Sub
 
-    Private Shared Sub Pump(done As Func(Of Boolean), what As String)
-        Dim until = Now.AddSeconds(20)
-        Do Until done()
-            Assert.True(Now < until, what)
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-    End Sub
-
     Private Shared Sub Key(window As Form, k As Keys)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(window, {New KeyEventArgs(k)})
     End Sub
@@ -135,9 +123,9 @@ Public Class CaptureTests
         Open(Of frmVideo)(viewer.btn_Video1,
             Sub(w)
                 File.WriteAllText(button, "")
-                Pump(Function() w.PictureBox1.Visible, "no still after the camera button")
+                Practice.Pump(Function() w.PictureBox1.Visible, "no still after the camera button")
                 File.WriteAllText(button, "")
-                Pump(Function() Not w.PictureBox1.Visible, "no return to live after the second press")
+                Practice.Pump(Function() Not w.PictureBox1.Visible, "no return to live after the second press")
             End Sub)
         Environment.SetEnvironmentVariable("DEVICE_BUTTON", Nothing)
         Assert.Single(Files("*.jpg"))
@@ -146,7 +134,7 @@ Public Class CaptureTests
         Open(Of frmVideo)(viewer.btn_Video2,
             Sub(w)
                 GetType(frmVideo).GetField("tmp_ausloeser", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(w, 1)
-                Pump(Function() w.PictureBox1.Visible, "no still after the foot switch")
+                Practice.Pump(Function() w.PictureBox1.Visible, "no still after the foot switch")
             End Sub)
     End Sub
 
@@ -160,7 +148,7 @@ Public Class CaptureTests
                 Sub(w)
                     Key(w, Keys.Enter)
                     Dim until = Now.AddSeconds(1)
-                    Pump(Function() Now > until, "")
+                    Practice.Pump(Function() Now > until, "")
                     Key(w, Keys.Enter)
                     Assert.True(w.btn_VidSeq_Start.Enabled)
                 End Sub)
@@ -180,7 +168,7 @@ Public Class CaptureTests
         ShowTab()
         Open(Of frmTwain)(viewer.btn_Twain,
             Sub(w)
-                Pump(Function() w.lblPageCount.Text = "1/1", "no page scanned at the start")
+                Practice.Pump(Function() w.lblPageCount.Text = "1/1", "no page scanned at the start")
                 w._btn_Scan.PerformClick()
                 Assert.Equal("2/2", w.lblPageCount.Text)
             End Sub)
@@ -207,7 +195,7 @@ Public Class CaptureTests
                 Assert.True(w.Cam_2.Visible)
                 Assert.False(w.Cam_3.Visible)
                 w.Cam_2.PerformClick()
-                Pump(Function() Files("*.JPG").Length = 1, "nothing imported")
+                Practice.Pump(Function() Files("*.JPG").Length = 1, "nothing imported")
             End Sub)
 
         Dim imported = Path.GetFileName(Assert.Single(Files("*.JPG")))

@@ -13,12 +13,9 @@ Public Class DialogTests
     Private Shared Sub Open(practice As Practice)
         _BELLATIA_Main_Config._LocalSettingsFileEDA = practice.SettingsFile
         _BELLATIA_Main_Config.PatientDataInterface = "VDDSMedia"
-        _BELLATIA_Main_Config.Datenbankpfad = practice.Daten & "\"
-        _BELLATIA_Main_Config.Datenpfad_bilder = practice.Daten & "\"
         _BELLATIA_Main_Config.MEDAVersion = 2
         If OLEConection IsNot Nothing Then OLEConection.Close()
-        OLEConection = Nothing
-        DB_Open()
+        practice.OpenInProgram()
     End Sub
 
     ''' <summary>

@@ -16,10 +16,7 @@ Public Class PatientTests
         _BELLATIA_Main_Config = New BELLATIA_Main_Config_Struct
         _BELLATIA_Main_Config._LocalSettingsFileEDA = practice.SettingsFile
         _BELLATIA_Main_Config.PatientDataInterface = "VDDSMedia"
-        _BELLATIA_Main_Config.Datenbankpfad = practice.Daten & "\"
-        _BELLATIA_Main_Config.Datenpfad_bilder = practice.Daten & "\"
-        OLEConection = Nothing
-        DB_Open()
+        practice.OpenInProgram()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

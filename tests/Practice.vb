@@ -82,6 +82,29 @@ Public Class Practice
         Return result.ToString()
     End Function
 
+    ''' <summary>
+    ''' Points MedicalEDA, run in this process, at the practice's data folder and opens its data file
+    ''' anew; the caller sets the program's other settings (PatientDataInterface before this).
+    ''' </summary>
+    Public Sub OpenInProgram()
+        With MedicalEDA.mdlVariablen._BELLATIA_Main_Config
+            .Datenbankpfad = Daten & "\"
+            .Datenpfad_bilder = Daten & "\"
+        End With
+        MedicalEDA.mdlDatenbank.OLEConection = Nothing
+        MedicalEDA.mdlDatenbank.DB_Open()
+    End Sub
+
+    ''' <summary>Lets the forms of this thread run until done; fails with what after 20 seconds.</summary>
+    Public Shared Sub Pump(done As Func(Of Boolean), what As String)
+        Dim until = Now.AddSeconds(20)
+        Do Until done()
+            Assert.True(Now < until, what)
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Directory.Delete(Root, True)
     End Sub
