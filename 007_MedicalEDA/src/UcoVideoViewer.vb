@@ -17,8 +17,6 @@ Public Class UcoVideoViewer
     Private bDVDSource As Boolean = False
     Private bUDPSource As Boolean = False
     Private Video As Boolean
-    ' The file is one of the sample videos, not the patient's.
-    Private _IsDemo As Boolean
 
 
     Private Sub UcoVideoViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -65,7 +63,6 @@ Public Class UcoVideoViewer
     End Sub
 
     Public Sub _CreateViewer(ByVal SelectedFileName As String, ByVal _CreateViewerName As String, ByVal _Demo As Boolean)
-        _IsDemo = _Demo
         _CreateViewer(SelectedFileName, _CreateViewerName)
     End Sub
 

@@ -34,6 +34,7 @@ Module mdlSprache
         _BELLATIA_Main_Config._SprachNr = db_SPRACHE_field_result("Sprache_Nr")
         ' Number 0 means no language was found, so the user is asked to pick one.
         If _BELLATIA_Main_Config._SprachNr = 0 Then frmLanguage.ShowDialog()
+        Sprache = _ConfigIniItemlesen("Sprache", False)
         DB_SPRACHE_Command("Select * from T_sprache where Sprache = '" & Replace(Sprache, "'", "''") & "'", "S")
         _BELLATIA_Main_Config._SprachNr = 0
         _BELLATIA_Main_Config._SprachNr = db_SPRACHE_field_result("Sprache_Nr")
