@@ -110,3 +110,17 @@ Public Class Practice
     End Sub
 
 End Class
+
+''' <summary>
+''' The tests that run MedicalEDA's forms in this process: one at a time, since the program's settings
+''' are module state, and behind the imaging toolkit's expiry check, which the stand-in is set past once.
+''' </summary>
+<CollectionDefinition("MedicalEDA")>
+Public Class BehindTheToolkitCheck
+    Implements ICollectionFixture(Of BehindTheToolkitCheck)
+
+    Public Sub New()
+        Support.KernelExpired = False
+    End Sub
+
+End Class

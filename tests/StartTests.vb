@@ -40,7 +40,7 @@ Public Class StartTests
     ''' Returns the dialogs in the order they opened. Answers are posted, so that the timer ticks
     ''' on in the dialogs they open.
     ''' </summary>
-    Private Function Run(onShown As Action) As List(Of String)
+    Private Function Run(onShown As Action, Optional confirmSettings As Boolean = True) As List(Of String)
         Dim seen As New List(Of String)
         Dim answered As New HashSet(Of Form)
         main = Global.MedicalEDA.My.MyProject.Forms.frmMain
@@ -62,7 +62,7 @@ Public Class StartTests
                 ElseIf TypeOf dialog Is frmFirstConfig Then
                     DirectCast(dialog, frmFirstConfig).txt_Datenpfad.Text = practice.Daten
                     answer = AddressOf DirectCast(dialog, frmFirstConfig).btn_weiter.PerformClick
-                ElseIf TypeOf dialog Is frmConfig Then
+                ElseIf TypeOf dialog Is frmConfig AndAlso confirmSettings Then
                     answer = AddressOf DirectCast(dialog, frmConfig).cmd_OK.PerformClick
                 End If
                 dialog.BeginInvoke(answer)
@@ -84,6 +84,26 @@ Public Class StartTests
         Assert.StartsWith("Demoversion gültig bis", main._Lizenz.Text)
         Assert.True(main.btn_Tab_Patient.Checked)
         Assert.Equal("Patient   ", main.btn_Tab_Patient.Text)
+    End Sub
+
+    <Fact>
+    Public Sub The_toolkit_s_expiry_check_stops_the_main_window_and_the_capture_window()
+        MakeSettings()
+        Support.KernelExpired = True
+        Try
+            Dim seen = Run(Sub() main.Close(), False)
+
+            ' No language, start view or demo message: with no settings read, the settings open.
+            Assert.Equal({"frmConfig"}, seen)
+            Assert.Equal(0, _BELLATIA_Main_Config._SprachNr)
+            Assert.False(main.btn_Tab_Patient.Checked)
+            Using capture As New frmVideo
+                capture.Show()
+                Assert.Empty(capture.Controls.OfType(Of Leadtools.Multimedia.CaptureCtrl))
+            End Using
+        Finally
+            Support.KernelExpired = False
+        End Try
     End Sub
 
     <Fact>

@@ -1,14 +1,14 @@
-// Stand-in for the imaging toolkit's Support helper: sets no licence key; the stand-in toolkit has no evaluation period to expire.
+// Stand-in for the imaging toolkit's Support helper. SetLicense sets no key, since no licence key
+// exists here, so the stand-in toolkit counts as expired: KernelExpired is true. It is a static
+// that only a test's own call sets to false; no program code, setting, file, environment variable
+// or date changes it.
 public static class Support
 {
-    /// <summary>The stand-in toolkit needs no key, so none is set.</summary>
+    /// <summary>No licence key exists for the stand-in toolkit, so none is set.</summary>
     public static void SetLicense()
     {
     }
 
-    /// <summary>False: the stand-in toolkit has no evaluation period.</summary>
-    public static bool KernelExpired
-    {
-        get { return false; }
-    }
+    /// <summary>True: no licence key was set. Only a test's own call sets it to false.</summary>
+    public static bool KernelExpired { get; set; } = true;
 }
