@@ -87,6 +87,18 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub A_language_that_the_language_file_lacks_is_asked_and_the_chosen_one_is_used()
+        MakeSettings()
+        File.WriteAllText(practice.SettingsFile, File.ReadAllText(practice.SettingsFile).Replace("Sprache=Deutsch", "Sprache=Klingonisch"))
+
+        Dim seen = Run(Sub() main.Close())
+
+        Assert.Equal({"frmLanguage", "MsgBox Demo"}, seen)
+        Assert.Equal("Deutsch", Practice.Entry(practice.SettingsFile, "Allgemein", "Sprache"))
+        Assert.Equal(1, _BELLATIA_Main_Config._SprachNr)
+    End Sub
+
+    <Fact>
     Public Sub The_toolkit_s_expiry_check_stops_the_main_window_and_the_capture_window()
         MakeSettings()
         Support.KernelExpired = True
