@@ -7,8 +7,9 @@ Imports Outlook = Microsoft.Office.Interop.Outlook
 
 ''' <summary>
 ''' The picture archive of a patient's tabs, run in this process through the program's own controls
-''' (the picture area UcoThumbnailViewer with its browser, the date and group tree, frmMain's move
-''' and copy) on a practice of its own. The program is German, so the tests run in German.
+''' (the picture area UcoThumbnailViewer with its browser, the date and group tree, frmMain's move,
+''' copy, export, backup and restore, patient picture and patient deletion) on a practice of its own.
+''' The program is German, so the tests run in German.
 ''' </summary>
 <Collection("MedicalEDA")>
 Public Class ArchiveTests
@@ -19,6 +20,8 @@ Public Class ArchiveTests
     Private ReadOnly _viewer As New UcoThumbnailViewer
     Private ReadOnly _culture As CultureInfo = Thread.CurrentThread.CurrentCulture
     Private ReadOnly _messages As New List(Of String)
+    ''' <summary>Answers to the next dialogs, in the order they open.</summary>
+    Private ReadOnly _answers As New Queue(Of Action(Of Form))
     Private WithEvents _watch As New Windows.Forms.Timer With {.Interval = 500, .Enabled = True}
 
     Public Sub New()
@@ -38,16 +41,64 @@ Public Class ArchiveTests
             ._SprachNr = 1
         End With
         _practice.OpenInProgram()
+        DB_SPRACHE_Open()
         BELLATIA_Imagestoload_count = 0
         _viewer._init()
     End Sub
 
-    ''' <summary>Message boxes are answered and kept: a test that showed one fails.</summary>
+    ''' <summary>
+    ''' Dialogs get the answers queued for them; others are closed and kept: a test that showed one
+    ''' fails.
+    ''' </summary>
     Private Sub _watch_Tick(sender As Object, e As EventArgs) Handles _watch.Tick
         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-            _messages.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+            If _answers.Count > 0 Then
+                _answers.Dequeue()(f)
+                Continue For
+            End If
+            _messages.Add(Said(f))
             f.Close()
         Next
+    End Sub
+
+    ''' <summary>A dialog's title and text: a message box's own (Mono's keeps it), else its controls'.</summary>
+    Private Shared Function Said(f As Form) As String
+        Dim message = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return f.Text & ": " & If(message IsNot Nothing, CStr(message.GetValue(f)), String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+    End Function
+
+    Private Shared Function Answer(result As DialogResult) As Action(Of Form)
+        Return Sub(f) f.DialogResult = result
+    End Function
+
+    ''' <summary>
+    ''' Chooses the folder in the folder dialog (Mono's, whose tree knows its dialog), then OK; its
+    ''' tree shows only the home folder and the disks.
+    ''' </summary>
+    Private Shared Function Choose(folder As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim tree = f.Controls.OfType(Of TreeView)().Single()
+                   DirectCast(tree.GetType().GetField("parentDialog", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(tree), FolderBrowserDialog).SelectedPath = folder
+                   DirectCast(f.AcceptButton, Button).PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>The main window with its picture area on the tab, the pictures at these places selected.</summary>
+    Private Function MainOnTab(ParamArray selected() As Integer) As frmMain
+        Dim main As New frmMain
+        GetType(frmMain).GetMethod("_createControls", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, Nothing)
+        Dim viewer = DirectCast(GetType(frmMain).GetField("UcoThumbnailViewer1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), UcoThumbnailViewer)
+        viewer._init()
+        viewer._LoadImages(_patient & "01\", "", True, False, "Image")
+        For Each i In selected
+            Browser(viewer)._GetItems()(i).Selected = True
+        Next
+        Return main
+    End Function
+
+    ''' <summary>A click on a menu item of the main window.</summary>
+    Private Shared Sub Click(main As frmMain, item As String)
+        DirectCast(GetType(frmMain).GetProperty(item, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), ToolStripItem).PerformClick()
     End Sub
 
     ''' <summary>A picture of the patient in tab folder tab, written on the given day, with its t_texte row.</summary>
@@ -104,12 +155,7 @@ Public Class ArchiveTests
     Public Sub Selected_pictures_move_to_another_tab_and_are_copied_to_a_sample()
         Picture("01", "20240101-120000.jpg", #1/1/2024#)
         Picture("01", "20240102-120000.jpg", #1/2/2024#)
-        Using main As New frmMain
-            GetType(frmMain).GetMethod("_createControls", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, Nothing)
-            Dim viewer = DirectCast(GetType(frmMain).GetField("UcoThumbnailViewer1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), UcoThumbnailViewer)
-            viewer._init()
-            viewer._LoadImages(_patient & "01\", "", True, False, "Image")
-            Browser(viewer)._GetItems()(1).Selected = True
+        Using main = MainOnTab(1)
             main._file_versch_DEMO_patient(2)
             main._file_versch("02", "btn_Menu_2", True)
         End Using
@@ -172,6 +218,96 @@ Public Class ArchiveTests
         Assert.Contains("Befund 42", text)
         Assert.Contains("Bitte ansehen", text)
         Assert.False(File.Exists(Path.Combine(_practice.Daten, "roentgen.jpg")))
+    End Sub
+
+    <Fact>
+    Public Sub Selected_pictures_are_exported_into_the_chosen_folder()
+        Picture("01", "20240101-120000.jpg", #1/1/2024#)
+        Picture("01", "20240102-120000.jpg", #1/2/2024#)
+        Dim target = Path.Combine(_practice.Root, "export")
+        Directory.CreateDirectory(target)
+        _answers.Enqueue(Choose(target))
+        ' "Open the folder?" No: there is no file manager here.
+        _answers.Enqueue(Answer(DialogResult.No))
+        Using main = MainOnTab(0, 1)
+            Click(main, "ExportierenToolStripMenuItem")
+        End Using
+        Assert.Equal({"20240101-120000.jpg", "20240102-120000.jpg"}, Directory.GetFiles(target).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
+    End Sub
+
+    <Fact>
+    Public Sub A_backup_brings_back_a_deleted_picture_and_a_folder_without_a_backup_is_refused()
+        Dim picture = Me.Picture("01", "20240101-120000.jpg", #1/1/2024#)
+        Dim saved = Path.Combine(_practice.Root, "sicherung")
+        Dim empty = Path.Combine(_practice.Root, "leer")
+        Directory.CreateDirectory(saved)
+        Directory.CreateDirectory(empty)
+        Dim refusal = ""
+        _BELLATIA_Main_Config._LocalSettingsFileEDA = _practice.SettingsFile
+        ' The backup and restore run xcopy, which lies beside the tests.
+        Dim oldPath = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", Practice.BinDir & ":" & oldPath)
+        Try
+            Using main = MainOnTab()
+                _answers.Enqueue(Answer(DialogResult.Yes))
+                _answers.Enqueue(Choose(saved))
+                Click(main, "BackupToolStripMenuItem1")
+                Dim copy = Path.Combine(saved, "Backup", "1", "000042", "01", "20240101-120000.jpg")
+                Practice.Pump(Function() File.Exists(copy) AndAlso New FileInfo(copy).Length = New FileInfo(picture).Length, "backup")
+                File.Delete(picture)
+
+                _answers.Enqueue(Answer(DialogResult.Yes))
+                _answers.Enqueue(Choose(empty))
+                _answers.Enqueue(Sub(f)
+                                     refusal = Said(f)
+                                     f.Close()
+                                 End Sub)
+                Click(main, "RestoreToolStripMenuItem")
+                Assert.False(File.Exists(picture))
+
+                _answers.Enqueue(Answer(DialogResult.Yes))
+                _answers.Enqueue(Choose(Path.Combine(saved, "Backup")))
+                Click(main, "RestoreToolStripMenuItem")
+                Practice.Pump(Function() File.Exists(picture), "restore")
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("PATH", oldPath)
+        End Try
+        Assert.Equal("Restore: In diesem Ordner liegt keine passende Datensicherung.", refusal)
+    End Sub
+
+    <Fact>
+    Public Sub A_selected_picture_becomes_the_patient_s_picture_and_is_removed_again()
+        Picture("01", "20240101-120000.jpg", #1/1/2024#)
+        _BELLATIA_Main_Config.PatientDataInterface = "VDDSMedia"
+        Dim portrait = Path.Combine(_practice.Daten, "1", "000042", "42.jpg")
+        Using main = MainOnTab(0)
+            Click(main, "AlsPatientenbildVerwendenToolStripMenuItem")
+            Assert.True(File.Exists(portrait))
+            Assert.Equal("42.jpg", _practice.Sql("select verw_patpict from patient where patnummer = 42"))
+
+            Click(main, "PatientenbildEntfernenToolStripMenuItem")
+            Assert.False(File.Exists(portrait))
+            Assert.Equal(DBNull.Value, _practice.Sql("select verw_patpict from patient where patnummer = 42"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_patient_is_deleted_with_the_folder_only_where_the_data_path_ends_in_the_patient_number()
+        Dim picture = Me.Picture("01", "20240101-120000.jpg", #1/1/2024#)
+        Using main = MainOnTab()
+            ' The data path of the practitioner, not of the patient: nothing is asked or deleted.
+            _BELLATIA_Main_Config.Datenpfad = _practice.Daten & "\1\"
+            Click(main, "PatientLoschenToolStripMenuItem")
+            Assert.True(File.Exists(picture))
+
+            _BELLATIA_Main_Config.Datenpfad = _patient
+            _answers.Enqueue(Answer(DialogResult.Yes))
+            Click(main, "PatientLoschenToolStripMenuItem")
+        End Using
+        Assert.False(Directory.Exists(Path.Combine(_practice.Daten, "1", "000042")))
+        Assert.True(Directory.Exists(Path.Combine(_practice.Daten, "1")))
+        Assert.Equal(0L, CLng(_practice.Sql("select count(*) from patient where patnummer = 42")))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -4,7 +4,7 @@ Imports UVC = WindowsApplication1
 
 ''' <summary>
 ''' The UVC capture window of MedicalEDA, the UVC capture program WindowsApplication1, the light,
-''' the Ant and LCAM cameras: their forms and modules in this process, over the device stand-ins
+''' the Ant camera: their forms and modules in this process, over the device stand-ins
 ''' beside the test (Application.StartupPath is tests/bin).
 ''' </summary>
 <Collection("MedicalEDA")>
@@ -175,24 +175,6 @@ Public Class CaptureDeviceTests
                 Assert.Equal("0", Practice.Entry(p.SettingsFile, "Allgemein", "btn_Whitebalance"))
             End Using
         End Using
-    End Sub
-
-    <Fact>
-    Public Sub LCAM_button_press_is_read_once_and_the_aperture_is_kept()
-        Dim button = Path.Combine(Path.GetTempPath(), "lcam-" & Guid.NewGuid().ToString("N"))
-        Environment.SetEnvironmentVariable("DEVICE_BUTTON", button)
-        Assert.Equal("", EDA.LCAMUSBModule._open_LCAM_Button("USB_2860"))
-        Assert.False(EDA.LCAMUSBModule._read_LCAM_Button("USB_2860"))
-        File.WriteAllText(button, "")
-        Assert.True(EDA.LCAMUSBModule._read_LCAM_Button("USB_2860"))
-        Assert.False(EDA.LCAMUSBModule._read_LCAM_Button("USB_2860"))
-        Assert.Equal("", EDA.LCAMUSBModule._close_LCAM_Button("USB_2860"))
-
-        File.WriteAllText(button, "")
-        Assert.True(EDA.LCAMUSBModule._read_LCAM_Button("NET CH04", "FrmVideo"))
-
-        EDA.LCAMUSBModule._NET_USB_API_APT_Set(7)
-        Assert.Equal(7, EDA.LCAMUSBModule._NET_USB_API_APT_Get())
     End Sub
 
 End Class

@@ -158,7 +158,9 @@ Public Class DialogTests
         info.infoload(Path.Combine(Practice.BinDir, "info.set"))
 
         Assert.StartsWith("Internet: ", Find(Of Label)(info, "Label1").Text)
-        Assert.NotNull(Find(Of PictureBox)(info, "pict_galnodex").Image)
+        Assert.Equal("Tel.: 0000/0000000", Find(Of Label)(info, "Label2").Text)
+        ' The shipped logo is a blank 1x1 PNG; the designer's placeholder is 16x16.
+        Assert.Equal(New Size(1, 1), Find(Of PictureBox)(info, "pict_galnodex").Image.Size)
     End Sub
 
 End Class
