@@ -96,10 +96,6 @@ Public Class ArchiveTests
         Return main
     End Function
 
-    ''' <summary>A click on a menu item of the main window.</summary>
-    Private Shared Sub Click(main As frmMain, item As String)
-        DirectCast(GetType(frmMain).GetProperty(item, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), ToolStripItem).PerformClick()
-    End Sub
 
     ''' <summary>A picture of the patient in tab folder tab, written on the given day, with its t_texte row.</summary>
     Private Function Picture(tab As String, name As String, day As Date, Optional group As String = "") As String
@@ -230,7 +226,7 @@ Public Class ArchiveTests
         ' "Open the folder?" No: there is no file manager here.
         _answers.Enqueue(Answer(DialogResult.No))
         Using main = MainOnTab(0, 1)
-            Click(main, "ExportierenToolStripMenuItem")
+            Practice.Part(Of ToolStripItem)(main, "ExportierenToolStripMenuItem").PerformClick()
         End Using
         Assert.Equal({"20240101-120000.jpg", "20240102-120000.jpg"}, Directory.GetFiles(target).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
     End Sub
@@ -251,7 +247,7 @@ Public Class ArchiveTests
             Using main = MainOnTab()
                 _answers.Enqueue(Answer(DialogResult.Yes))
                 _answers.Enqueue(Choose(saved))
-                Click(main, "BackupToolStripMenuItem1")
+                Practice.Part(Of ToolStripItem)(main, "BackupToolStripMenuItem1").PerformClick()
                 Dim copy = Path.Combine(saved, "Backup", "1", "000042", "01", "20240101-120000.jpg")
                 Practice.Pump(Function() File.Exists(copy) AndAlso New FileInfo(copy).Length = New FileInfo(picture).Length, "backup")
                 File.Delete(picture)
@@ -262,12 +258,12 @@ Public Class ArchiveTests
                                      refusal = Said(f)
                                      f.Close()
                                  End Sub)
-                Click(main, "RestoreToolStripMenuItem")
+                Practice.Part(Of ToolStripItem)(main, "RestoreToolStripMenuItem").PerformClick()
                 Assert.False(File.Exists(picture))
 
                 _answers.Enqueue(Answer(DialogResult.Yes))
                 _answers.Enqueue(Choose(Path.Combine(saved, "Backup")))
-                Click(main, "RestoreToolStripMenuItem")
+                Practice.Part(Of ToolStripItem)(main, "RestoreToolStripMenuItem").PerformClick()
                 Practice.Pump(Function() File.Exists(picture), "restore")
             End Using
         Finally
@@ -282,11 +278,11 @@ Public Class ArchiveTests
         _BELLATIA_Main_Config.PatientDataInterface = "VDDSMedia"
         Dim portrait = Path.Combine(_practice.Daten, "1", "000042", "42.jpg")
         Using main = MainOnTab(0)
-            Click(main, "AlsPatientenbildVerwendenToolStripMenuItem")
+            Practice.Part(Of ToolStripItem)(main, "AlsPatientenbildVerwendenToolStripMenuItem").PerformClick()
             Assert.True(File.Exists(portrait))
             Assert.Equal("42.jpg", _practice.Sql("select verw_patpict from patient where patnummer = 42"))
 
-            Click(main, "PatientenbildEntfernenToolStripMenuItem")
+            Practice.Part(Of ToolStripItem)(main, "PatientenbildEntfernenToolStripMenuItem").PerformClick()
             Assert.False(File.Exists(portrait))
             Assert.Equal(DBNull.Value, _practice.Sql("select verw_patpict from patient where patnummer = 42"))
         End Using
@@ -298,12 +294,12 @@ Public Class ArchiveTests
         Using main = MainOnTab()
             ' The data path of the practitioner, not of the patient: nothing is asked or deleted.
             _BELLATIA_Main_Config.Datenpfad = _practice.Daten & "\1\"
-            Click(main, "PatientLoschenToolStripMenuItem")
+            Practice.Part(Of ToolStripItem)(main, "PatientLoschenToolStripMenuItem").PerformClick()
             Assert.True(File.Exists(picture))
 
             _BELLATIA_Main_Config.Datenpfad = _patient
             _answers.Enqueue(Answer(DialogResult.Yes))
-            Click(main, "PatientLoschenToolStripMenuItem")
+            Practice.Part(Of ToolStripItem)(main, "PatientLoschenToolStripMenuItem").PerformClick()
         End Using
         Assert.False(Directory.Exists(Path.Combine(_practice.Daten, "1", "000042")))
         Assert.True(Directory.Exists(Path.Combine(_practice.Daten, "1")))

@@ -26,11 +26,6 @@ Public Class CaptureDeviceTests
         t.Dispose()
     End Sub
 
-    ''' <summary>A control that the form keeps private.</summary>
-    Private Shared Function Part(Of T)(form As Form, name As String) As T
-        Return CType(form.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), T)
-    End Function
-
     Private Shared Sub UseSettings(p As Practice)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(p.Root, "config"))
         EDA.mdlVariablen._BELLATIA_Main_Config._LocalSettingsFileEDA = p.SettingsFile
@@ -56,8 +51,8 @@ Public Class CaptureDeviceTests
                 f.Show()
                 ' The connection group appears on a right click on the close button.
                 f.GroupBox1.Visible = True
-                Part(Of Button)(f, "connectButton").PerformClick()
-                Part(Of Button)(f, "triggerButton").PerformClick()
+                Practice.Part(Of Button)(f, "connectButton").PerformClick()
+                Practice.Part(Of Button)(f, "triggerButton").PerformClick()
                 Dim files As String() = {}
                 Practice.Pump(Function() f.Preview_Box_1.Image IsNot Nothing, "no snapshot")
                 files = Directory.GetFiles(Path.Combine(p.Daten, "1", "000001", "01"), "*.jpg")

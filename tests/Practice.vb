@@ -105,6 +105,11 @@ Public Class Practice
         Loop
     End Sub
 
+    ''' <summary>A control that the form keeps private.</summary>
+    Public Shared Function Part(Of T)(form As Form, name As String) As T
+        Return CType(form.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), T)
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Directory.Delete(Root, True)
     End Sub
