@@ -96,7 +96,6 @@ Public Class ArchiveTests
         Return main
     End Function
 
-
     ''' <summary>A picture of the patient in tab folder tab, written on the given day, with its t_texte row.</summary>
     Private Function Picture(tab As String, name As String, day As Date, Optional group As String = "") As String
         Dim folder = Path.Combine(_practice.Daten, "1", "000042", tab)
