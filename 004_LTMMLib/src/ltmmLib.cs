@@ -697,7 +697,7 @@ public class ltmmTargetFormatClass : IltmmTargetFormat, ltmmTargetFormat
 }
 
 [ComImport]
-[Guid("00175041-B1BA-11CE-ABC6-F5B2E79D9E3F")]
+[Guid("00175042-B1BA-11CE-ABC6-F5B2E79D9E3F")]
 [CoClass(typeof(ltmmTargetFormatsClass))]
 [TypeLibType(2)]
 public interface ltmmTargetFormats : IltmmTargetFormats
