@@ -22,8 +22,8 @@ dotnet build MedicalEDA.slnx -nologo -v:q -clp:ErrorsOnly
 
 # Data files next to the programs, made from the SQL that ships with the main program.
 rm -f bin/daten_initial_v1.dat bin/Sprachen.spr
-sqlite3 bin/daten_initial_v1.dat < 007_MedicalEDA/src/data/daten.sql
-sqlite3 bin/Sprachen.spr < 007_MedicalEDA/src/data/Sprachen.sql
+sqlite3 bin/daten_initial_v1.dat < MedicalEDA/data/daten.sql
+sqlite3 bin/Sprachen.spr < MedicalEDA/data/Sprachen.sql
 
 [ "$1" = "test" ] || exit 0
 

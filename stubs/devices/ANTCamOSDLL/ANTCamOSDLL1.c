@@ -1,5 +1,5 @@
 /*
- * Stand-in for ANTCamOSDLL\ANTCamOSDLL1.dll, the camera library that 007 frmMain._OpenAntDll
+ * Stand-in for ANTCamOSDLL\ANTCamOSDLL1.dll, the camera library that MedicalEDA's frmMain._OpenAntDll
  * loads with LoadLibraryEx and binds with GetProcAddress (AntCamOSDLL1.vb). Not the real
  * library: one camera is present, with serial number STANDIN_SERIAL. Built by
  * stubs/devices/build.sh into bin/ANTCamOSDLL/ANTCamOSDLL1.dll (an ELF shared object; the kernel32

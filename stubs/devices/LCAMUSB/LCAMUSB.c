@@ -1,7 +1,7 @@
 /*
  * Stand-in for the camera-button, aperture and white-balance libraries of the LCAM video
  * sources: CH04U3SDK.dll, NET_USBIO.dll, NET_USBIO_EMP.dll, NET_USBIOE_API.dll and
- * NET_USB_API.dll (declared in 007 LCAMUSB.vb and NET_CH04_API.vb, called from
+ * NET_USB_API.dll (declared in MedicalEDA's LCAMUSB.vb and NET_CH04_API.vb, called from
  * LCAMUSBModule.vb). Not the real drivers: one camera is present (index 0, named
  * "USB 2860 Device"), it keeps the aperture it is given and reads its button from a file.
  * Built by stubs/devices/build.sh into bin/libLCAMUSB.so; MedicalEDA.exe.config maps all five

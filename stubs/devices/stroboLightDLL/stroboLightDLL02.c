@@ -1,6 +1,6 @@
 /*
  * Stand-in for stroboLightDLL\stroboLightDLL02.dll, the USB LED / strobe light library that
- * 006 UcoStrobo loads with LoadLibraryEx and binds with GetProcAddress (NetUsbLight.vb; all
+ * WindowsApplication1's UcoStrobo loads with LoadLibraryEx and binds with GetProcAddress (NetUsbLight.vb; all
  * 15 names it binds are here). Not the real library: one light is present, serial number
  * STANDIN_SERIAL, with both microphones and the LED connected. Built by stubs/devices/build.sh
  * into bin/stroboLightDLL/stroboLightDLL02.dll (an ELF shared object; the kernel32 stand-in's

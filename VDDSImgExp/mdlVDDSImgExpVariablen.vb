@@ -39,7 +39,7 @@ Module mdlVDDSImgExpVariablen
     '**************************************************************************************
 
     Public _BELLATIA_Main_VDDSConfig As New BELLATIA_Main_VDDSConfig_Struct
-    ' mdlDatenbank (007) works on this name.
+    ' mdlDatenbank works on this name.
     Public _BELLATIA_Main_Config As BELLATIA_Main_VDDSConfig_Struct = _BELLATIA_Main_VDDSConfig
 
     Public Const DOK_EDA As Integer = 5

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The VDDS picture list export. This part of mdlEDAGLobal is also compiled into VDDSInfExp (005).
+''' The VDDS picture list export. This part of mdlEDAGLobal is also compiled into VDDSInfExp.
 ''' </summary>
 Partial Module mdlEDAGLobal
 
