@@ -78,7 +78,7 @@ int startDLL(void)
 int deinitDLL(void)
 {
     initialised = started = present = 0;
-    device_callbacks[0] = device_callbacks[1] = NULL;
+    device_callbacks[DEVICE_ADDED] = device_callbacks[DEVICE_REMOVED] = NULL;
     key_callback = NULL;
     return NO_ERROR;
 }
