@@ -432,7 +432,7 @@ Public Class UcoThumbnailBrowser
     End Sub
     Private Sub _browser_PaintBackground(ByVal sender As Object, ByVal e As PaintEventArgs)
         ' The background gradient is drawn only in OwnerDraw style.
-        If DirectCast(_browser, RasterImageList).ViewStyle = RasterImageListViewStyle.OwnerDraw Then
+        If _browser.ViewStyle = RasterImageListViewStyle.OwnerDraw Then
 
             Dim bgBrush As LinearGradientBrush = New LinearGradientBrush(_browser.ClientRectangle, _BELLATIA_ThumbNailDesign_OwnerDraw.BackgroundstartColor, _BELLATIA_ThumbNailDesign_OwnerDraw.BackgroundendColor, LinearGradientMode.Vertical)
             e.Graphics.FillRectangle(bgBrush, _browser.ClientRectangle)

@@ -215,8 +215,8 @@ Public Class UcoVideoViewer
                         btnSelEnd.Enabled = Not bDVDSource And Not bUDPSource
 
                         ' Update status bar panels text and show positions if needed
-                        sbMain.Panels(SB_POSITION).Text = FormatPosition(CType(_vPlayCtrl.CurrentPosition, Double))
-                        sbMain.Panels(SB_DURATION).Text = FormatPosition(CType(_vPlayCtrl.Duration, Double))
+                        sbMain.Panels(SB_POSITION).Text = FormatPosition(_vPlayCtrl.CurrentPosition)
+                        sbMain.Panels(SB_DURATION).Text = FormatPosition(_vPlayCtrl.Duration)
                         Video = False
 
                         ' Video is True only when both dimensions are non-zero, so an audio-only
@@ -485,7 +485,7 @@ Public Class UcoVideoViewer
             ' 0..10000 scale.
             _vPlayCtrl.CurrentTrackingPosition = trkPosition.Value
             location = "PositionError"
-            sbMain.Panels(SB_POSITION).Text = FormatPosition(CType(_vPlayCtrl.CurrentPosition, Double))
+            sbMain.Panels(SB_POSITION).Text = FormatPosition(_vPlayCtrl.CurrentPosition)
             SetSeekingButtonsState()
             sbMain.Refresh()
         Catch

@@ -108,7 +108,7 @@ Partial Module mdlEDAGLobal
                             imagetemp = imagetemp2.GetThumbnailImage(_BELLATIA_Main_Config.VDDSMEDIA_THUMBNAILSY * _ratio, _BELLATIA_Main_Config.VDDSMEDIA_THUMBNAILSY, Nothing, IntPtr.Zero)
                         Else
                             _ratio = (imagetemp2.Height / imagetemp2.Width)
-                            imagetemp = imagetemp2.GetThumbnailImage(CInt(_BELLATIA_Main_Config.VDDSMEDIA_THUMBNAILSY), _BELLATIA_Main_Config.VDDSMEDIA_THUMBNAILSY * _ratio, Nothing, IntPtr.Zero)
+                            imagetemp = imagetemp2.GetThumbnailImage(_BELLATIA_Main_Config.VDDSMEDIA_THUMBNAILSY, _BELLATIA_Main_Config.VDDSMEDIA_THUMBNAILSY * _ratio, Nothing, IntPtr.Zero)
                         End If
                         tmppath2 = System.IO.Path.GetTempPath
                         tmppath2 &= "EDAThumb" & Now.Year & Now.Month & Now.Day & Now.Hour & Now.Minute & Now.Second & "_" & dInfo.Name.Substring(1, dInfo.Name.Length - dInfo.Extension.Length - 1) & ".bmp"

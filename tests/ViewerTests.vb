@@ -92,7 +92,7 @@ Public Class ViewerTests
             Assert.True(_BELLATIA_Main_Config._Viewer_Image_Change)
 
             viewer.tbtn_Imagetrim.PerformClick()
-            Dim shown = CType(viewer.Controls.OfType(Of UcoImageViewer)().Single()._viewer, RasterImageViewer)
+            Dim shown = viewer.Controls.OfType(Of UcoImageViewer)().Single()._viewer
             shown.Image.Region = New Region(New Rectangle(50, 0, 10, 20))
             viewer.tbtn_Imagetrim.PerformClick()
         End Using
