@@ -1033,7 +1033,7 @@ Skip_CreateThumbNails:
                             Picturetext += _myPatientData_PAT_NUMMER & ","
                             ' Single quotes are doubled for the SQL string literals.
                             Picturetext += "'" & Replace(ThumNailExtentfernen(filenamefromfilepath(fidir.FullName)), "'", "''") & "',"
-                            Picturetext += "" & 5 & ","
+                            Picturetext += "" & DOK_EDA & ","
                             Picturetext += "" & _myBehandler & ","
                             Picturetext += "'" & Replace(Group, "'", "''") & "',"
                             ' idx counts every directory entry, including skipped and .small

@@ -266,7 +266,7 @@ Partial Class frmConfig
 
         'Textzeilen updaten
         strSQL = "Update t_texte set Gruppe = NULL where " &
-                             "Kategorie = " & 5 & " and " &
+                             "Kategorie = " & DOK_EDA & " and " &
                              "Gruppe = '" & Replace(stringgruppe, "'", "''") & "'"
         DB_Command(strSQL, "U", Nothing)
 

@@ -81,7 +81,7 @@ Public Class frmPictInfo
             _SQL_Command = _SQL_Command & "'" & Replace(comb_gruppe.Text, "'", "''") & "' ,"
             _SQL_Command = _SQL_Command & _myPatnummer & ","
             _SQL_Command = _SQL_Command & "'" & Replace(lbl_File.Text, "'", "''") & "',"
-            _SQL_Command = _SQL_Command & "" & 5 & ","
+            _SQL_Command = _SQL_Command & "" & DOK_EDA & ","
             _SQL_Command = _SQL_Command & "" & _BELLATIA_Main_Config.Behandler & ","
             _SQL_Command = _SQL_Command & "'" & Replace(myPfad, "'", "''") & "'"
 

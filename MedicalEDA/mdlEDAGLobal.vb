@@ -617,7 +617,7 @@ Partial Module mdlEDAGLobal
             lokTsql = lokTsql & _patnummer & ","
             lokTsql = lokTsql & "'" & Replace(_lfile, "'", "''") & "',"
             lokTsql = lokTsql & "'" & Replace(_Pfadfile, "'", "''") & "',"
-            lokTsql = lokTsql & "" & 5 & ","
+            lokTsql = lokTsql & "" & DOK_EDA & ","
             lokTsql = lokTsql & "" & _BELLATIA_Main_Config.Behandler & ""
 
         Else
@@ -627,7 +627,7 @@ Partial Module mdlEDAGLobal
             lokTsql = lokTsql & _patnummer & ","
             lokTsql = lokTsql & "'" & Replace(_lfile, "'", "''") & "',"
             lokTsql = lokTsql & "'" & Replace(_Pfadfile, "'", "''") & "',"
-            lokTsql = lokTsql & "" & 5 & ","
+            lokTsql = lokTsql & "" & DOK_EDA & ","
             lokTsql = lokTsql & "" & _BELLATIA_Main_Config.Behandler & ""
 
         End If
