@@ -1366,15 +1366,15 @@ ErrHandler:
 
                     If SerialPort1.CtsHolding And sersignal = "CTS" Then
                         key = True
-                        sersigncounter = 3
+                        sersigncounter = SerialFoodpedalListenTimer
                     ElseIf SerialPort1.DsrHolding And sersignal = "DSR" Then
                         key = True
-                        sersigncounter = 3
+                        sersigncounter = SerialFoodpedalListenTimer
                     ElseIf SerialPort1.CDHolding And sersignal = "CD" Then
                         key = True
-                        sersigncounter = 3
+                        sersigncounter = SerialFoodpedalListenTimer
                     End If
-                    If key = True And sersigncounter = 3 Then
+                    If key = True And sersigncounter = SerialFoodpedalListenTimer Then
                         If _BELLATIA_Main_Config._VideoSeq_aufnahme Then
                             If VideoseqStatus = "Pause" Or VideoseqStatus = "" Then
                                 video_start()
