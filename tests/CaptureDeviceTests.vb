@@ -53,9 +53,8 @@ Public Class CaptureDeviceTests
                 f.GroupBox1.Visible = True
                 Practice.Part(Of Button)(f, "connectButton").PerformClick()
                 Practice.Part(Of Button)(f, "triggerButton").PerformClick()
-                Dim files As String() = {}
                 Practice.Pump(Function() f.Preview_Box_1.Image IsNot Nothing, "no snapshot")
-                files = Directory.GetFiles(Path.Combine(p.Daten, "1", "000001", "01"), "*.jpg")
+                Dim files = Directory.GetFiles(Path.Combine(p.Daten, "1", "000001", "01"), "*.jpg")
                 Assert.Single(files)
                 Dim name = Path.GetFileName(files(0))
                 Assert.Equal(1L, CLng(p.Sql("select count(*) from T_Texte where pat_nummer = 1 and Filenamen = ? and PfadFile = ?", name, "1\000001\01\" & name)))
