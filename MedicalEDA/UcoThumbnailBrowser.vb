@@ -1202,8 +1202,6 @@ continue_CreateDbDatarows:
 
             If LCase(tempstring).IndexOf("outlook") <> -1 Then
 
-                Const OutlookClass As String = "0006F03A-0000-0000-C000-000000000046"
-                Dim outlookGuid As New Guid(OutlookClass) 'Create an instance of the outlook class.
                 Dim op As Outlook.Application = New Outlook.Application() 'Needs Outlook to be referenced as a COM type library. 
                 Dim mi As Outlook.MailItem
                 Dim olExp As Outlook.Explorer
