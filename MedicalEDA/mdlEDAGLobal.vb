@@ -571,6 +571,7 @@ Partial Module mdlEDAGLobal
         Dim dr As DataRow
 
         dr = lokDatatable.Rows.Item(0)
+        If IsDBNull(dr.Item("maxnum")) Then Return tmpresult
         tmpresult = dr.Item("maxnum")
 
         Return tmpresult

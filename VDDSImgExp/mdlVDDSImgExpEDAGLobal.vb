@@ -118,6 +118,8 @@ Module mdlVDDSImgExpEDAGLobal
 
         dr = Mdt.Rows(0)
 
+        If IsDBNull(dr("maxnum")) Then Return rckgabe
+
         rckgabe = dr("maxnum")
 
         Return rckgabe
@@ -218,7 +220,7 @@ Module mdlVDDSImgExpEDAGLobal
 
             mmoidfeld = "MMOID" + counter.ToString
 
-            newmarker = EintragausSchnittstelle("MMOIDS", mmoidfeld)
+            If Not Long.TryParse(EintragausSchnittstelle("MMOIDS", mmoidfeld), newmarker) Then Continue For
 
             patquerystring = "SELECT *"
             patquerystring = patquerystring & " FROM T_Texte"
@@ -240,15 +242,15 @@ Module mdlVDDSImgExpEDAGLobal
                     _zielpfad = System.IO.Path.GetTempPath()
 
 
-                    ' The timestamp parts are not zero-padded, e.g. 5 January 2014 09:07:03 gives
-                    ' "EDA201415973_". Two files with the same Filenamen in the same second
-                    ' overwrite each other, because CopyTo is called with overwrite True.
+                    ' The timestamp parts are not zero-padded, e.g. 5 January 2014 09:07:03 for
+                    ' MMOID1 gives "EDA201415973_1_". The MMOID number keeps files with the same
+                    ' Filenamen in the same second apart; CopyTo is called with overwrite True.
                     ziel_exp = _zielpfad + "EDA" + Now.Year.ToString
                     ziel_exp = ziel_exp + Now.Month.ToString
                     ziel_exp = ziel_exp + Now.Day.ToString
                     ziel_exp = ziel_exp + Now.Hour.ToString
                     ziel_exp = ziel_exp + Now.Minute.ToString
-                    ziel_exp = ziel_exp + Now.Second.ToString + "_"
+                    ziel_exp = ziel_exp + Now.Second.ToString + "_" + counter.ToString + "_"
 
                     ziel_exp = ziel_exp & dr("Filenamen")
 

@@ -32,6 +32,19 @@ Public Class VDDSImgExpTests
     End Sub
 
     <Fact>
+    Public Sub An_ID_missing_from_the_exchange_file_is_passed_over()
+        Using practice As New Practice
+            Dim ids = practice.AddPictures(42, Practice.Picture("a.jpg", "a"))
+            File.WriteAllText(practice.Exchange, "[MMOIDS]" & vbCrLf & "COUNT=2" & vbCrLf & "MMOID2=" & ids(0) & vbCrLf)
+
+            practice.Run("VDDSImgExp.exe", practice.Exchange)
+
+            Assert.EndsWith("_a.jpg", Practice.Entry(practice.Exchange, "MMOPATH", "MMOID2"))
+            Assert.Equal("1", Practice.Entry(practice.Exchange, "MMOIDS", "Ready"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Without_COUNT_nothing_is_copied_but_Ready_is_written()
         Using practice As New Practice
             Dim ids = practice.AddPictures(42, Practice.Picture("a.jpg", "a"))
