@@ -21,7 +21,9 @@ Public Class VDDSInfExp
         ' _Startup reads every setting from _LocalSettingsFileEDA.
         _CheckLokalSettingsfile()
 
+        Dim _behandler As Integer = _BELLATIA_Main_VDDSConfig.Behandler
         _Startup(sender, e)
+        _BELLATIA_Main_VDDSConfig.Behandler = _behandler
 
         _VDDS_BildExport(1, _BELLATIA_Main_VDDSConfig.PatientData_PNUM)
 
