@@ -2,8 +2,8 @@ Imports System.Runtime.InteropServices
 
 ''' <summary>
 ''' Wraps the exported functions of the strobe light's native library. Call loadDll first, then
-''' loadFunctions, and only then any of the bound delegates. closeDll reaches the library only
-''' through stopp, so it needs both earlier steps to have succeeded.
+''' loadFunctions, and only then any of the bound delegates. closeDll calls stopp before it frees
+''' the library, so it needs both earlier steps to have succeeded.
 ''' </summary>
 Class NetUsbLight
 
@@ -214,8 +214,8 @@ Class NetUsbLight
     Public Delegate Function func_USBLightDLL_startDeviceUpdate(ByVal serialNmb As String) As RETURN_TYPE_ENUM
 
     ''' <summary>
-    ''' Zero means no library is loaded. It is set only by loadDll, and closeDll tests it before
-    ''' touching stopp.
+    ''' Zero means no library is loaded. It is set by loadDll and cleared by closeDll, which tests
+    ''' it before touching stopp.
     ''' </summary>
     Private dllHandle As IntPtr
 
@@ -309,10 +309,10 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        ' This step still runs when the pointer above is zero. The same holds for every binding
+        ' This step is skipped when the pointer above is zero, leaving the delegate Nothing. The same holds for every binding
         ' below: a missing export only sets result, and the method carries on with the next one.
         ' As a result, DLL_ERROR means at least one export was not found, not which one.
-        init = Marshal.GetDelegateForFunctionPointer(ptrUsbLightInit, GetType(func_USBLightDLL_Init))
+        If ptrUsbLightInit <> IntPtr.Zero Then init = Marshal.GetDelegateForFunctionPointer(ptrUsbLightInit, GetType(func_USBLightDLL_Init))
 
         putDebug("   start")
         ptrUsbLightStart = DllHandling.GetProcAddress(dllHandle, "StroboLightDLL_02_startDLL")
@@ -322,7 +322,7 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        start = Marshal.GetDelegateForFunctionPointer(ptrUsbLightStart, GetType(func_USBLightDLL_Start))
+        If ptrUsbLightStart <> IntPtr.Zero Then start = Marshal.GetDelegateForFunctionPointer(ptrUsbLightStart, GetType(func_USBLightDLL_Start))
 
         putDebug("   readCpuTemp")
         ptrUsbLightReadCpuTemp = DllHandling.GetProcAddress(dllHandle, "StroboLightDLL_02_readCpuTemp")
@@ -332,7 +332,7 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        readCpuTemp = Marshal.GetDelegateForFunctionPointer(ptrUsbLightReadCpuTemp, GetType(func_USBLightDLL_ReadCpuTemp))
+        If ptrUsbLightReadCpuTemp <> IntPtr.Zero Then readCpuTemp = Marshal.GetDelegateForFunctionPointer(ptrUsbLightReadCpuTemp, GetType(func_USBLightDLL_ReadCpuTemp))
 
         putDebug("   registerDeviceCallback")
         ptrUsbLightRegisterDeviceCallback = DllHandling.GetProcAddress(dllHandle, "StroboLightDLL_02_registerDeviceCallback")
@@ -342,7 +342,7 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        registerDeviceCallback = Marshal.GetDelegateForFunctionPointer(ptrUsbLightRegisterDeviceCallback, GetType(func_USBLightDLL_registerDeviceCallback))
+        If ptrUsbLightRegisterDeviceCallback <> IntPtr.Zero Then registerDeviceCallback = Marshal.GetDelegateForFunctionPointer(ptrUsbLightRegisterDeviceCallback, GetType(func_USBLightDLL_registerDeviceCallback))
 
 
         putDebug("   getLedCurrentInfo")
@@ -353,7 +353,7 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        getLedCurrentInfo = Marshal.GetDelegateForFunctionPointer(ptrUsbLightgetLedCurrentInfo, GetType(func_USBLightDLL_getLedCurrentInfo))
+        If ptrUsbLightgetLedCurrentInfo <> IntPtr.Zero Then getLedCurrentInfo = Marshal.GetDelegateForFunctionPointer(ptrUsbLightgetLedCurrentInfo, GetType(func_USBLightDLL_getLedCurrentInfo))
 
         putDebug("   setLedCurrent")
         ptrUsbLightsetLedCurrent = DllHandling.GetProcAddress(dllHandle, "StroboLightDLL_02_setLedCurrent")
@@ -363,7 +363,7 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        setLedCurrent = Marshal.GetDelegateForFunctionPointer(ptrUsbLightsetLedCurrent, GetType(func_USBLightDLL_setLedCurrent))
+        If ptrUsbLightsetLedCurrent <> IntPtr.Zero Then setLedCurrent = Marshal.GetDelegateForFunctionPointer(ptrUsbLightsetLedCurrent, GetType(func_USBLightDLL_setLedCurrent))
 
         putDebug("   setStrobo")
         ptrUsbLightsetStrobo = DllHandling.GetProcAddress(dllHandle, "StroboLightDLL_02_setStrobo")
@@ -373,7 +373,7 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        setStrobo = Marshal.GetDelegateForFunctionPointer(ptrUsbLightsetStrobo, GetType(func_USBLightDLL_setStrobo))
+        If ptrUsbLightsetStrobo <> IntPtr.Zero Then setStrobo = Marshal.GetDelegateForFunctionPointer(ptrUsbLightsetStrobo, GetType(func_USBLightDLL_setStrobo))
 
         putDebug("   getStrobo")
         ptrUsbLightgetStrobo = DllHandling.GetProcAddress(dllHandle, "StroboLightDLL_02_getStrobo")
@@ -383,7 +383,7 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        getStrobo = Marshal.GetDelegateForFunctionPointer(ptrUsbLightgetStrobo, GetType(func_USBLightDLL_getStrobo))
+        If ptrUsbLightgetStrobo <> IntPtr.Zero Then getStrobo = Marshal.GetDelegateForFunctionPointer(ptrUsbLightgetStrobo, GetType(func_USBLightDLL_getStrobo))
 
         putDebug("   detectFrequencySetFunction")
         ptrUsbLightdetectFrequencySetFunction = DllHandling.GetProcAddress(dllHandle, "StroboLightDLL_02_detectFrequencySetFunction")
@@ -393,7 +393,7 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        detectFrequencySetFunction = Marshal.GetDelegateForFunctionPointer(ptrUsbLightdetectFrequencySetFunction, GetType(func_USBLightDLL_detectFrequencySetFunction))
+        If ptrUsbLightdetectFrequencySetFunction <> IntPtr.Zero Then detectFrequencySetFunction = Marshal.GetDelegateForFunctionPointer(ptrUsbLightdetectFrequencySetFunction, GetType(func_USBLightDLL_detectFrequencySetFunction))
 
         putDebug("   detectFrequencySetParam")
         ptrUsbLightdetectFrequencySetParam = DllHandling.GetProcAddress(dllHandle, "StroboLightDLL_02_detectFrequencySetParam")
@@ -403,7 +403,7 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        detectFrequencySetParam = Marshal.GetDelegateForFunctionPointer(ptrUsbLightdetectFrequencySetParam, GetType(func_USBLightDLL_detectFrequencySetParam))
+        If ptrUsbLightdetectFrequencySetParam <> IntPtr.Zero Then detectFrequencySetParam = Marshal.GetDelegateForFunctionPointer(ptrUsbLightdetectFrequencySetParam, GetType(func_USBLightDLL_detectFrequencySetParam))
 
         putDebug("   registerCallback")
         ptrUsbLightRegisterCallback = DllHandling.GetProcAddress(dllHandle, "StroboLightDLL_02_registerCallback")
@@ -413,7 +413,7 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        registerCallback = Marshal.GetDelegateForFunctionPointer(ptrUsbLightRegisterCallback, GetType(func_USBLightDLL_registerCallback))
+        If ptrUsbLightRegisterCallback <> IntPtr.Zero Then registerCallback = Marshal.GetDelegateForFunctionPointer(ptrUsbLightRegisterCallback, GetType(func_USBLightDLL_registerCallback))
 
         putDebug("   Stopp")
         ptrUsbLightStop = DllHandling.GetProcAddress(dllHandle, "StroboLightDLL_02_stopDLL")
@@ -423,7 +423,7 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        stopp = Marshal.GetDelegateForFunctionPointer(ptrUsbLightStop, GetType(func_USBLightDLL_Stop))
+        If ptrUsbLightStop <> IntPtr.Zero Then stopp = Marshal.GetDelegateForFunctionPointer(ptrUsbLightStop, GetType(func_USBLightDLL_Stop))
 
 
         putDebug("   checkDeviceUpdate")
@@ -434,7 +434,7 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        checkDeviceUpdate = Marshal.GetDelegateForFunctionPointer(ptrUSBLightcheckDeviceUpdate, GetType(func_USBLightDLL_checkDeviceUpdate))
+        If ptrUSBLightcheckDeviceUpdate <> IntPtr.Zero Then checkDeviceUpdate = Marshal.GetDelegateForFunctionPointer(ptrUSBLightcheckDeviceUpdate, GetType(func_USBLightDLL_checkDeviceUpdate))
 
         putDebug("   startDeviceUpdate")
         ptrUSBLightstartDeviceUpdate = DllHandling.GetProcAddress(dllHandle, "StroboLightDLL_02_startDeviceUpdate")
@@ -444,7 +444,7 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        startDeviceUpdate = Marshal.GetDelegateForFunctionPointer(ptrUSBLightstartDeviceUpdate, GetType(func_USBLightDLL_startDeviceUpdate))
+        If ptrUSBLightstartDeviceUpdate <> IntPtr.Zero Then startDeviceUpdate = Marshal.GetDelegateForFunctionPointer(ptrUSBLightstartDeviceUpdate, GetType(func_USBLightDLL_startDeviceUpdate))
 
         putDebug("   registerUpdateCallback")
         ptrUsbLightRegisterUpdateCallback = DllHandling.GetProcAddress(dllHandle, "StroboLightDLL_02_registerUpdateCallback")
@@ -454,7 +454,7 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        registerUpdateCallback = Marshal.GetDelegateForFunctionPointer(ptrUsbLightRegisterUpdateCallback, GetType(func_USBLightDLL_registerUpdateCallback))
+        If ptrUsbLightRegisterUpdateCallback <> IntPtr.Zero Then registerUpdateCallback = Marshal.GetDelegateForFunctionPointer(ptrUsbLightRegisterUpdateCallback, GetType(func_USBLightDLL_registerUpdateCallback))
 
 
         putDebug("-> loadFunctions() - ENDE" & vbNewLine)
@@ -472,6 +472,8 @@ Class NetUsbLight
                 putDebug("stoppe DLL" & vbNewLine)
                 stopp.Invoke
                 putDebug("gebe DLL frei" & vbNewLine)
+                DllHandling.FreeLibrary(dllHandle)
+                dllHandle = IntPtr.Zero
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
