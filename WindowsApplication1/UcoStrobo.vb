@@ -59,12 +59,12 @@ Public Class UcoStrobo
     Public Sub UcoStrobo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         'Stroboskopeinstellung: mit L und R kann man TrackBar1 (freeze/slomo) steuern
         Select Case (e.KeyCode)
-            ' TrackBar.Value throws ArgumentOutOfRangeException outside Minimum..Maximum, so a key
-            ' press at either end raises it.
+            ' TrackBar.Value throws ArgumentOutOfRangeException outside Minimum..Maximum, so the
+            ' new value is held within that range.
             Case Keys.L
-                TrackBar1.Value -= TrackBar1.SmallChange
+                TrackBar1.Value = Math.Max(TrackBar1.Minimum, TrackBar1.Value - TrackBar1.SmallChange)
             Case Keys.R
-                TrackBar1.Value += TrackBar1.SmallChange
+                TrackBar1.Value = Math.Min(TrackBar1.Maximum, TrackBar1.Value + TrackBar1.SmallChange)
         End Select
     End Sub
 
@@ -379,12 +379,12 @@ Public Class UcoStrobo
             ' When _State is True, the panel for the selected mode is shown and the other is
             ' hidden. In auto mode the TrackBar1 handler is called with Nothing to refresh its
             ' label and send the settings.
-            If radAuto.Checked = _State Then
-                PnlStroboMan.Visible = Not _State
+            If radAuto.Checked Then
+                PnlStroboMan.Visible = False
                 PnlStroboAuto.Visible = _State
-                TrackBar1_ValueChanged(Nothing, Nothing)
+                If _State Then TrackBar1_ValueChanged(Nothing, Nothing)
             Else
-                PnlStroboAuto.Visible = Not _State
+                PnlStroboAuto.Visible = False
                 PnlStroboMan.Visible = _State
             End If
         Else
@@ -523,7 +523,7 @@ Public Class UcoStrobo
     End Sub
 
     Public Sub _SetLightOnOff(ByVal onOff As Boolean)
-        _SchalteStrobo(onOff)
+        _SchalteLicht(onOff)
     End Sub
 
     ''' <summary>

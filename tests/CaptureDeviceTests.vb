@@ -126,6 +126,10 @@ Public Class CaptureDeviceTests
                 host.Show()
                 strobo._StartStrobo()
                 Assert.Equal("00000002", serial)
+                ' L at the bar's lower end keeps it there.
+                strobo.TrackBar1.Value = strobo.TrackBar1.Minimum
+                strobo.UcoStrobo_KeyDown(strobo, New KeyEventArgs(Keys.L))
+                Assert.Equal(strobo.TrackBar1.Minimum, strobo.TrackBar1.Value)
                 strobo._SetLightValue(60)
 
                 Dim device As New UVC.NetUsbLight
