@@ -84,6 +84,7 @@ Public Class UserStroboConfig
         ' TrackBar.Value throws if the value lies outside Minimum..Maximum, so the stored current
         ' must be within 0..100.
         TrackBarKonfigStrom.Value = _Strobo.Strobo_KonfigStrom
+        Call TrackBarKonfigStrom_ValueChanged(Nothing, Nothing)
 
         txtStrobo_KonfigManFrequenz.Text = _Strobo.Strobo_KonfigManFrequenz
 
@@ -106,6 +107,7 @@ Public Class UserStroboConfig
         TrackBarKonfigSchaerfe.Minimum = 1
         TrackBarKonfigSchaerfe.Maximum = 10
         TrackBarKonfigSchaerfe.Value = _Strobo.Strobo_KonfigSchaerfe
+        Call TrackBarKonfigSchaerfe_ValueChanged(Nothing, Nothing)
         txtStrobo_KonfigMinVerz.Text = _Strobo.Strobo_KonfigMinVerz / 10
         txtStrobo_KonfigMaxVerz.Text = _Strobo.Strobo_KonfigMaxVerz / 10
         txtStrobo_KonfigVerz.Text = _Strobo.Strobo_KonfigVerz / 10
