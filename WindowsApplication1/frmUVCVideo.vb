@@ -321,7 +321,7 @@ Public Class frmUVCVideo
             _ucoStrobo._SetLightValue(0)
         Else
             _ucoStrobo._IsLightBtnOn = True
-            _ucoStrobo._SetLightOnOff(False)
+            _ucoStrobo._SetLightOnOff(True)
             ' The panel is 280 px for the light controls and 807 px for the strobe controls.
             _ucoStrobo.Width = 280
             Call frmUVCVideo_SizeChanged(Nothing, Nothing)
@@ -380,8 +380,8 @@ Public Class frmUVCVideo
             videoDevice = New VideoCaptureDevice(videoDevices(devicesCombo.SelectedIndex).MonikerString)
             Call EnumeratedSupportedFrameSizes(videoDevice)
         Else
-            videoDevice = New VideoCaptureDevice(videoDevices(devicesCombo.SelectedIndex).MonikerString)
-            Call EnumeratedSupportedFrameSizes(videoDevice)
+            videoCapabilities = New VideoCapabilities() {}
+            snapshotCapabilities = New VideoCapabilities() {}
         End If
     End Sub
 
@@ -524,7 +524,7 @@ Public Class frmUVCVideo
 
     ' Snapshot of the frame is available now
     Private Sub videoDevice_SnapshotFrame(sender As Object, EventArgs As NewFrameEventArgs)
-        ToolStripStatusLabel3.Text = "videoDevice_SnapshotFrame: " & Now()
+        Me.BeginInvoke(New Action(Sub() ToolStripStatusLabel3.Text = "videoDevice_SnapshotFrame: " & Now()))
         ' The frame arrives on the capture thread and is only valid during this event, so it is
         ' cloned before being handed to the UI thread.
         ShowSnapshot(CType(EventArgs.Frame.Clone(), Bitmap))
@@ -537,7 +537,7 @@ Public Class frmUVCVideo
             ' Invoke blocks the capture thread until the UI thread has saved or shown the
             ' snapshot. The call then returns here and skips the Else branch.
             Me.Invoke(New Action(Of Bitmap)(AddressOf ShowSnapshot), snapshot)
-            ToolStripStatusLabel4.Text = "Invoke(Sub() ShowSnapshot: " & Now()
+            Me.BeginInvoke(New Action(Sub() ToolStripStatusLabel4.Text = "Invoke(Sub() ShowSnapshot: " & Now()))
         Else
             ToolStripStatusLabel5.Text = "ShowSnapshot: " & Now()
             ' With saving on, the preview is reloaded from the saved file whatever chk_ImageShow
@@ -545,7 +545,7 @@ Public Class frmUVCVideo
             If chk_ImageSave.Checked Then
                 Call _captSave(snapshot)
             Else
-                If chk_ImageShow.Checked Then Call CapturedImagesShowBitmap(snapshot)
+                If chk_ImageShow.Checked Then Call CapturedImagesShowBitmap(snapshot) Else snapshot.Dispose()
             End If
 
         End If
@@ -817,10 +817,15 @@ Public Class frmUVCVideo
         myEncoderParameter = New EncoderParameter(System.Drawing.Imaging.Encoder.Quality, 100L)
         myEncoderParameters = New EncoderParameters(1)
         myEncoderParameters.Param(0) = myEncoderParameter
+        Err.Clear()
         myBitmap.Save(tmpDateinameMirPfad, myImageCodecInfo, myEncoderParameters)
         ' The caller's bitmap is disposed here, so it must not be used after _captSave returns.
         ' The preview shows the reloaded file instead.
         myBitmap.Dispose()
+        If Err.Number <> 0 Then
+            ToolStripStatusLabel2.Text = Err.Description
+            Exit Sub
+        End If
 
         ToolStripStatusLabel2.Text = "Bild: " & Now()
 
@@ -1488,7 +1493,7 @@ Public Class frmUVCVideo
 
         ' Leaving a thumbnail toward the delete icon must not hide the preview the icon belongs
         ' to.
-        If sender = PB_Delete Then Exit Sub
+        If sender Is PB_Delete Then Exit Sub
 
         ' The preview stays while a delete question is open, so the user still sees which picture
         ' is meant.
