@@ -21,7 +21,7 @@ Public Class APIFunctions
     End Function
 
     <DllImport("kernel32.dll", EntryPoint:="GetWindowsDirectory", SetLastError:=True)>
-    Public Shared Function GetWindowsDirectory(ByVal lpBuffer As String, ByVal nSize As Long) As Long
+    Public Shared Function GetWindowsDirectory(ByVal lpBuffer As System.Text.StringBuilder, ByVal nSize As Integer) As Integer
     End Function
 
 End Class

@@ -15,7 +15,7 @@ Public Class APIFunctions
     End Function
 
     <DllImport("kernel32.dll", EntryPoint:="GetWindowsDirectory", SetLastError:=True)> _
-    Public Shared Function GetWindowsDirectory(ByVal lpBuffer As String, ByVal nSize As Long) As Long
+    Public Shared Function GetWindowsDirectory(ByVal lpBuffer As StringBuilder, ByVal nSize As Integer) As Integer
     End Function
 
 End Class

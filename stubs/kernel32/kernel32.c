@@ -215,11 +215,11 @@ void Sleep(long ms)
     nanosleep(&t, NULL);
 }
 
-long GetWindowsDirectory(char *buf, long size)
+unsigned int GetWindowsDirectory(char *buf, unsigned int size)
 {
     const char *dir = getenv("WINDIR");
     if (!dir || !*dir) dir = "/";
-    long n = (long)strlen(dir);
+    unsigned int n = (unsigned int)strlen(dir);
     if (!buf || n >= size) return n + 1;
     memcpy(buf, dir, n + 1);
     return n;
