@@ -306,8 +306,9 @@ Class AntCamOSDLL1
         ' in this Catch.
         Try
             init = Marshal.GetDelegateForFunctionPointer(ptrinitDLL, GetType(initDLL))
-            init.Invoke(_antdllpath)
+            loadFunctions_init = init.Invoke(_antdllpath)
         Catch ex As Exception
+            loadFunctions_init = RETURN_TYPE_ENUM.RETURN_TYPE__DLL_ERROR
             MsgBox("Fehler beim laden der ANT Dll <" & _antdllpath & ">" & vbCrLf & Err.Description, MsgBoxStyle.Critical, "Fehler")
         End Try
 
@@ -331,8 +332,8 @@ Class AntCamOSDLL1
             putDebug("[ FEHLER ]" & vbCrLf)
         Else
             putDebug("[   ok   ]" & vbCrLf)
+            DeviceCallback = Marshal.GetDelegateForFunctionPointer(ptrDeviceCallback, GetType(registerCLBCK_DeviceCallback))
         End If
-        DeviceCallback = Marshal.GetDelegateForFunctionPointer(ptrDeviceCallback, GetType(registerCLBCK_DeviceCallback))
 
         putDebug("   registerCLBCK_KeyManagerEvent")
         ptrKeyManagerEvent = DllHandling.GetProcAddress(dllHandle, "registerCLBCK_KeyManagerEvent")
@@ -341,12 +342,12 @@ Class AntCamOSDLL1
             putDebug("[ FEHLER ]" & vbCrLf)
         Else
             putDebug("[   ok   ]" & vbCrLf)
+            KeyManagerEvent = Marshal.GetDelegateForFunctionPointer(ptrKeyManagerEvent, GetType(registerCLBCK_KeyManagerEvent))
         End If
-        KeyManagerEvent = Marshal.GetDelegateForFunctionPointer(ptrKeyManagerEvent, GetType(registerCLBCK_KeyManagerEvent))
 
         putDebug("-> loadFunctions_start() - Callback ENDE" & vbCrLf)
 
-        Return CType(CInt(success), RETURN_TYPE_ENUM)
+        Return If(success, RETURN_TYPE_ENUM.RETURN_TYPE__NO_ERROR, RETURN_TYPE_ENUM.RETURN_TYPE__DLL_ERROR)
     End Function
 
     ''' <summary>
@@ -367,9 +368,9 @@ Class AntCamOSDLL1
             putDebug("[ FEHLER ]" & vbCrLf)
         Else
             putDebug("[   ok   ]" & vbCrLf)
+            start = Marshal.GetDelegateForFunctionPointer(ptrstartDLL, GetType(startDLL))
+            loadFunctions_start = start.Invoke()
         End If
-        start = Marshal.GetDelegateForFunctionPointer(ptrstartDLL, GetType(startDLL))
-        start.Invoke()
 
 
         'Kamera / Funktionen
@@ -380,8 +381,8 @@ Class AntCamOSDLL1
             putDebug("[ FEHLER ]" & vbCrLf)
         Else
             putDebug("[   ok   ]" & vbCrLf)
+            whiteBalance = Marshal.GetDelegateForFunctionPointer(ptrtriggerCam_whiteBalance, GetType(triggerCam_whiteBalance))
         End If
-        whiteBalance = Marshal.GetDelegateForFunctionPointer(ptrtriggerCam_whiteBalance, GetType(triggerCam_whiteBalance))
 
 
         putDebug("   triggerCam_mode")
@@ -391,8 +392,8 @@ Class AntCamOSDLL1
             putDebug("[ FEHLER ]" & vbCrLf)
         Else
             putDebug("[   ok   ]" & vbCrLf)
+            Cam_Mode = Marshal.GetDelegateForFunctionPointer(ptrtriggerCam_mode, GetType(triggerCam_mode))
         End If
-        Cam_Mode = Marshal.GetDelegateForFunctionPointer(ptrtriggerCam_mode, GetType(triggerCam_mode))
 
 
         putDebug("   triggerCam_videoStateChange")
@@ -402,8 +403,8 @@ Class AntCamOSDLL1
             putDebug("[ FEHLER ]" & vbCrLf)
         Else
             putDebug("[   ok   ]" & vbCrLf)
+            Cam_videoStateChange = Marshal.GetDelegateForFunctionPointer(ptrtriggerCam_videoStateChange, GetType(triggerCam_videoStateChange))
         End If
-        Cam_videoStateChange = Marshal.GetDelegateForFunctionPointer(ptrtriggerCam_videoStateChange, GetType(triggerCam_videoStateChange))
 
         putDebug("-> loadFunctions_start() - ENDE" & vbCrLf)
 
@@ -425,8 +426,8 @@ Class AntCamOSDLL1
             putDebug("[ FEHLER ]" & vbCrLf)
         Else
             putDebug("[   ok   ]" & vbCrLf)
+            deinit = Marshal.GetDelegateForFunctionPointer(ptrdeinitDLL, GetType(deinitDLL))
         End If
-        deinit = Marshal.GetDelegateForFunctionPointer(ptrdeinitDLL, GetType(deinitDLL))
 
         putDebug("-> loadFunctions_deinit() - ENDE" & vbCrLf)
 
@@ -452,8 +453,8 @@ Class AntCamOSDLL1
             putDebug("[ FEHLER ]" & vbCrLf)
         Else
             putDebug("[   ok   ]" & vbCrLf)
+            init = Marshal.GetDelegateForFunctionPointer(ptrinitDLL, GetType(initDLL))
         End If
-        init = Marshal.GetDelegateForFunctionPointer(ptrinitDLL, GetType(initDLL))
 
         putDebug("   startDLL")
         ptrstartDLL = DllHandling.GetProcAddress(dllHandle, "startDLL")
@@ -462,8 +463,8 @@ Class AntCamOSDLL1
             putDebug("[ FEHLER ]" & vbCrLf)
         Else
             putDebug("[   ok   ]" & vbCrLf)
+            start = Marshal.GetDelegateForFunctionPointer(ptrstartDLL, GetType(startDLL))
         End If
-        start = Marshal.GetDelegateForFunctionPointer(ptrstartDLL, GetType(startDLL))
 
         putDebug("   registerDeviceCallback")
         ptrDeviceCallback = DllHandling.GetProcAddress(dllHandle, "registerCLBCK_DeviceCallback")
@@ -472,8 +473,8 @@ Class AntCamOSDLL1
             putDebug("[ FEHLER ]" & vbCrLf)
         Else
             putDebug("[   ok   ]" & vbCrLf)
+            DeviceCallback = Marshal.GetDelegateForFunctionPointer(ptrDeviceCallback, GetType(registerCLBCK_DeviceCallback))
         End If
-        DeviceCallback = Marshal.GetDelegateForFunctionPointer(ptrDeviceCallback, GetType(registerCLBCK_DeviceCallback))
 
 
         putDebug("   deinitDLL")
@@ -483,8 +484,8 @@ Class AntCamOSDLL1
             putDebug("[ FEHLER ]" & vbCrLf)
         Else
             putDebug("[   ok   ]" & vbCrLf)
+            deinit = Marshal.GetDelegateForFunctionPointer(ptrdeinitDLL, GetType(deinitDLL))
         End If
-        deinit = Marshal.GetDelegateForFunctionPointer(ptrdeinitDLL, GetType(deinitDLL))
 
 
         putDebug("-> loadFunctions() - ENDE" & vbCrLf)
@@ -496,18 +497,15 @@ Class AntCamOSDLL1
     ''' called.
     ''' </summary>
     Public Function function_whitebalance(ByVal serialNmb As String) As Boolean
-        function_whitebalance = True
-        whiteBalance.Invoke(serialNmb)
+        function_whitebalance = whiteBalance.Invoke(serialNmb)
     End Function
 
     Public Function function_Cam_Mode(ByVal serialNmb As String, ByVal Value As TRIGGER_CAM_MODE_VALUE_ENUM) As Boolean
-        function_Cam_Mode = True
-        Cam_Mode.Invoke(serialNmb, Value)
+        function_Cam_Mode = Cam_Mode.Invoke(serialNmb, Value)
     End Function
 
     Public Function function_Cam_videoStateChange(ByVal serialNmb As String, ByVal Value As TRIGGER_CAM_VIDEO_STATE_CHANGE_VALUE_ENUM) As Boolean
-        function_Cam_videoStateChange = True
-        Cam_videoStateChange.Invoke(serialNmb, Value)
+        function_Cam_videoStateChange = Cam_videoStateChange.Invoke(serialNmb, Value)
     End Function
 
     ''' <summary>
