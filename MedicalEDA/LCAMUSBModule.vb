@@ -69,6 +69,8 @@ Module LCAMUSBModule
                 Next
                 If AllReady = True Then
                     ret_int = NET_USB_API.NET_USB_API_Open(0, False, frmMain.Handle, False)
+                Else
+                    msg1 = "NET_USBIO_API_Open: Error Init Cam"
                 End If
             Case "NET CH04"
                 ret_int = NET_CH04_API.NET_CH04_API_Open(0, True)
