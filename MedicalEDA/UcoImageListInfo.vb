@@ -323,11 +323,11 @@ weiter:
         Else
             ' Dates and groups exclude each other. A checked date clears "Alle" and all groups,
             ' but other dates stay checked.
-            If n.Parent.Text = trv_info.Nodes.Item(0).Nodes.Item(0).Parent.Text Then
+            If n.Parent IsNot Nothing AndAlso n.Parent.Text = trv_info.Nodes.Item(0).Nodes.Item(0).Parent.Text Then
                 trv_info.Nodes.Item(0).Nodes.Item(0).Checked = False
                 ClearGroupNodes()
             Else
-                If n.Parent.Text = trv_info.Nodes.Item(1).Nodes.Item(0).Parent.Text Then
+                If n.Parent IsNot Nothing AndAlso n.Parent.Text = trv_info.Nodes.Item(1).Nodes.Item(0).Parent.Text Then
                     ' Starting at 0 also clears "Alle".
                     ClearDateNodes(0)
 
@@ -338,7 +338,7 @@ weiter:
 
         ' Section is the parent's text and Item the node's own text. The list holds every checked
         ' node. xValue is always True here.
-        RaiseEvent _ListInfoAfterSelect(n.Parent.Text, n.Text, GetCheck(trv_info.Nodes), True, e.Node.Index, _myListInfoInhalt)
+        RaiseEvent _ListInfoAfterSelect(If(n.Parent Is Nothing, "", n.Parent.Text), n.Text, GetCheck(trv_info.Nodes), True, e.Node.Index, _myListInfoInhalt)
 
     End Sub
     Private Sub trv_info_AfterSelect(sender As Object, e As System.Windows.Forms.TreeViewEventArgs) Handles trv_info.AfterSelect
@@ -363,11 +363,11 @@ weiter:
             trv_info.Nodes.Item(0).Nodes.Item(0).Checked = True
             ClearGroupNodes()
         Else
-            If n.Parent.Text = trv_info.Nodes.Item(0).Nodes.Item(0).Parent.Text Then
+            If n.Parent IsNot Nothing AndAlso n.Parent.Text = trv_info.Nodes.Item(0).Nodes.Item(0).Parent.Text Then
                 trv_info.Nodes.Item(0).Nodes.Item(0).Checked = False
                 ClearGroupNodes()
             Else
-                If n.Parent.Text = trv_info.Nodes.Item(1).Nodes.Item(0).Parent.Text Then
+                If n.Parent IsNot Nothing AndAlso n.Parent.Text = trv_info.Nodes.Item(1).Nodes.Item(0).Parent.Text Then
                     ClearDateNodes(0)
 
                 End If
@@ -377,7 +377,7 @@ weiter:
 
         ' The flag is still set while the event runs. Check changes made by its handlers are
         ' therefore not processed by AfterCheck.
-        RaiseEvent _ListInfoAfterSelect(n.Parent.Text, n.Text, GetCheck(trv_info.Nodes), True, e.Node.Index, _myListInfoInhalt)
+        RaiseEvent _ListInfoAfterSelect(If(n.Parent Is Nothing, "", n.Parent.Text), n.Text, GetCheck(trv_info.Nodes), True, e.Node.Index, _myListInfoInhalt)
         isloadinginfos = False
         isitemclick = False
 
