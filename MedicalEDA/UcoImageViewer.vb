@@ -160,13 +160,16 @@ Public Class UcoImageViewer
 
 
     Private Sub _viewer_Mousewheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
-        Dim i As Double = _viewer.ScaleFactor
-        If e.Delta > 0 Then
-            i *= 1.1
-        Else
-            i /= 1.1
-        End If
         Try
+            Dim i As Double = _viewer.ScaleFactor
+            If e.Delta > 0 Then
+                i *= 1.1
+            Else
+                i *= 0.9
+            End If
+            If (e.Delta > 0 AndAlso i > _maxScaleFactor) OrElse (e.Delta <= 0 AndAlso i < _minScaleFactor) Then
+                Return
+            End If
             Me._viewer.InteractiveMode = Leadtools.WinForms.RasterViewerInteractiveMode.Pan
             ' Any selected region is cleared before zooming. With no image loaded, this throws and
             ' the wheel does nothing.
