@@ -36,7 +36,7 @@ Public Class UcoThumbnailBrowser
     Dim _browser_MouseMove_y As Long
     Dim _myDatenpfad_bilder As String
     Dim _myDatenpfad_aktuell As String
-    Dim _mySortBrowserDesc As String
+    Dim _mySortBrowserDesc As Boolean
     Dim _myPatientData_PAT_NUMMER As Long
     Dim _myBehandler As String
     Dim _myBrowserInhalt As String
@@ -313,6 +313,7 @@ Public Class UcoThumbnailBrowser
             End If
 
         End If
+        _SelectetBorder_Pen.Dispose()
 
         ' Add some info below the image
         If myImageList.ShowItemText Then
@@ -902,7 +903,7 @@ Public Class UcoThumbnailBrowser
                         ' 3000 x 2000 gives 150 x 100, 4000 x 1200 gives 150 x 45, and 2000 x 3000
                         ' gives 67 x 100. Square images take the else branch, so 1000 x 1000 gives
                         ' 100 x 100.
-                        If (myLeadImage.ImageWidth > myLeadImage.Height) Then
+                        If (CDbl(myLeadImage.ImageWidth) / CDbl(myLeadImage.Height) > 1.5) Then
                             tmpInfo.Width = 150
                             tmpInfo.Height = 100
                             tmpInfo.Height = CInt(myLeadImage.Height * (CDbl(tmpInfo.Width) / CDbl(myLeadImage.ImageWidth)))
@@ -1026,7 +1027,7 @@ Skip_CreateThumbNails:
                             ' extension removed.
                             Group = Mid(ThumNailExtentfernen(fidir.FullName), Len(_myDatenpfad_bilder) + 1, Len(ThumNailExtentfernen(fidir.FullName)) - Len(_myDatenpfad_bilder))
                             '1. Insert Datarow with pic
-                            Picturetext = "insert into t_texte(texte,kurzinfo,gruppe,pat_nummer,Filenamen,kategorie,mandant,PfadFile,sort) Select = '',"
+                            Picturetext = "insert into t_texte(texte,kurzinfo,gruppe,pat_nummer,Filenamen,kategorie,mandant,PfadFile,sort) Select '',"
                             Picturetext += "'',"
                             Picturetext += "'' ,"
 
@@ -1278,6 +1279,7 @@ continue_CreateDbDatarows:
                 'reset imagestoload_count in Falle Fehler beim einlesen
                 BELLATIA_Imagestoload_count = 0
                 Dim data() As String = e.Data.GetData("FileDrop")
+                If data Is Nothing Then data = New String() {}
                 ' In Selection mode, dropped files are not imported. Their thumbnails are added to
                 ' the selection list instead.
                 If _myBrowserInhalt = "Selection" Then
