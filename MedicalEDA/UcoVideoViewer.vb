@@ -152,7 +152,7 @@ Public Class UcoVideoViewer
                         MessageBox.Show("Key exchange for DVD copy protection failed." & System.Environment.NewLine & "Can't playback this DVD-Video disc.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         _vPlayCtrl.Stop()
                     Case Leadtools.Multimedia.DVDError.InvalidDVD1_0Disc
-                        MessageBox.Show("This DVD-Video disc is incorrectly authored for v1.0  of the spec." & System.Environment.NewLine & "\nCan't playback this disc.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        MessageBox.Show("This DVD-Video disc is incorrectly authored for v1.0  of the spec." & System.Environment.NewLine & "Can't playback this disc.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         _vPlayCtrl.Stop()
                         'these following refer to hw/system/parental lock mismatch, they can happen depending on the system:
                     Case Leadtools.Multimedia.DVDError.InvalidDiscRegion
