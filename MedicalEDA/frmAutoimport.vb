@@ -182,6 +182,7 @@ Public Class frmAutoimport
         Dim adder As Integer = 0
         Dim AddNumber As Integer
         Dim AddChar As String
+        Dim kopiert As Boolean = False
         ' Only the folder part of this path is used. A path without a trailing separator resolves
         ' to its parent folder.
         fiinfo = New IO.FileInfo(autoimportpfadverwenden)
@@ -212,6 +213,7 @@ Public Class frmAutoimport
                                 Continue For
                             Else
 
+                                kopiert = False
                                 Try
                                     ' A non-zero length converts to True.
                                     If Len(Trim(filecopysourcefilename)) Then
@@ -235,6 +237,7 @@ Public Class frmAutoimport
                                         ' No overwrite, so an existing target throws and reaches
                                         ' the message box.
                                         fiinfo2.CopyTo(filecopypfad)
+                                        kopiert = True
 
                                         Cursor.Current = oldcursor
 
@@ -268,23 +271,29 @@ Public Class frmAutoimport
                                     Me.Refresh()
 
                                 Catch ex As Exception
-                                    ' MsgBox runs a message loop, so Timer1 keeps ticking while it
+                                    ' MsgBox runs a message loop, so Timer1 is held while it
                                     ' is open.
+                                    Dim timerlief As Boolean = Me.Timer1.Enabled
+                                    Me.Timer1.Stop()
                                     MsgBox(ex.Message)
+                                    If timerlief Then Me.Timer1.Start()
                                 Finally
                                 End Try
                             End If
                         End If
                 End Select
-                ' Reached only by pictures that passed both checks above, whether or not the copy
-                ' succeeded.
+                ' Reached only by pictures that passed both checks above; the source is deleted only
+                ' when the copy succeeded.
                 Select Case UCase(fiinfo2.Extension)
                     Case ".JPG", ".BMP", ".TIF", ".JPEG", ".TIFF", ".PNG"
                         Try
                             filecopysourcefilename = fiinfo2.Name.ToString
                             oldcursor = Cursor.Current
                             Cursor.Current = Cursors.WaitCursor
-                            fiinfo2.Delete()
+                            If kopiert Then
+                                fiinfo2.IsReadOnly = False
+                                fiinfo2.Delete()
+                            End If
                             Cursor.Current = oldcursor
                         Catch ex As Exception
 
