@@ -103,6 +103,7 @@ Partial Public Class frmConfig
 
             ' Passing String.Empty asks TWAIN for source selection rather than naming a source.
             twain.SelectSource(String.Empty)
+            twain.Shutdown()
         End If
     End Sub
 
@@ -349,6 +350,7 @@ Partial Public Class frmConfig
         Dim Groupoutput As New frmConfig_Group
         Groupoutput.cmd_OK.Tag = "New"
         Groupoutput.ShowDialog()
+        Groupoutput.Dispose()
         ' The list is reloaded after the modal dialog closes, whether or not anything was saved.
         _Gruppen_laden()
     End Sub
@@ -372,6 +374,7 @@ Partial Public Class frmConfig
             Groupoutput.txt_Gruppe.Text = selected.Item(0).Cells("stext").Value
             Groupoutput.txt_Info.Text = selected.Item(0).Cells("sbeschreibung").Value
             Groupoutput.ShowDialog()
+            Groupoutput.Dispose()
             _Gruppen_laden()
         Catch ex As Exception
             MsgBox(ex.Message)
