@@ -211,8 +211,9 @@ Partial Class frmConfig
 
     Private Sub cmd_Browse_Click(sender As System.Object, e As System.EventArgs) Handles cmd_Browse.Click
         On Error Resume Next
-        FolderBrowserDialog1.ShowDialog()
-        txt_Datenpfad.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then
+            txt_Datenpfad.Text = FolderBrowserDialog1.SelectedPath
+        End If
     End Sub
 
     Private Sub cmd_Abbruch_Click(sender As System.Object, e As System.EventArgs) Handles cmd_Abbruch.Click
@@ -257,7 +258,6 @@ Partial Class frmConfig
         stringgruppe = selrowCollection(0).Cells(0).Value
 
         Sprache_lesen("Konfig_btn_delete_Group")
-        Me.Text = _BELLATIA_Sprache.Text
         btnResp = MsgBox(_BELLATIA_Sprache.Text, MsgBoxStyle.OkCancel, _BELLATIA_Sprache.Title)
         If btnResp = MsgBoxResult.Cancel Then Exit Sub
 
@@ -278,8 +278,9 @@ Partial Class frmConfig
     Private Sub btn_sel_ExtBildverwaltung_Click(sender As System.Object, e As System.EventArgs) Handles btn_sel_ExtBildverwaltung.Click
         On Error Resume Next
         OpenFileDialog1.FileName = ""
-        OpenFileDialog1.ShowDialog()
-        txt_extbildbearb.Text = OpenFileDialog1.FileName
+        If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
+            txt_extbildbearb.Text = OpenFileDialog1.FileName
+        End If
     End Sub
 
     Private Sub btn_vidconfig_Click(sender As System.Object, e As System.EventArgs) Handles btn_vidconfig.Click
@@ -413,15 +414,12 @@ Partial Class frmConfig
             End If
         End If
 
-        MsgBox(AxltmmCaptureCtrl1.VideoCaptureStreamType.Count)
-
         anzdevices = AxltmmCaptureCtrl1.VideoCaptureStreamType.Count
 
         If anzdevices > 0 Then
             For cnt = 0 To (anzdevices - 1)
                 Dim mytest As Char
                 mytest = AxltmmCaptureCtrl1.VideoCaptureStreamType(cnt)
-                MsgBox(mytest.ToString)
             Next
         End If
 
@@ -476,6 +474,7 @@ Partial Class frmConfig
             twsession.Startup(Me, "LEAD Technologies, Inc.", "LEAD Twain .NET", "Version 14", "LEADTools Twain test sample", _
             TwainStartupFlags.None)
             twsession.SelectSource(String.Empty)
+            twsession.Shutdown()
         End If
 
     End Sub

@@ -44,6 +44,11 @@ namespace Leadtools.Twain
             _started = true;
         }
 
+        public void Shutdown()
+        {
+            _started = false;
+        }
+
         /// <summary>There is only one source; selecting (by name, or with an empty name as a choice) picks it.</summary>
         public void SelectSource(string sourceName)
         {
