@@ -73,8 +73,7 @@ Partial Public Class frmConfig
 
     Private Sub cmd_exportbrowse_Click(sender As Object, e As EventArgs) Handles cmd_exportbrowse.Click
         On Error Resume Next
-        FolderBrowserDialog1.ShowDialog()
-        txt_exportpfad.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txt_exportpfad.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub chk_audioaufnahme_CheckedChanged(sender As Object, e As EventArgs) Handles chk_audioaufnahme.CheckedChanged
@@ -97,9 +96,8 @@ Partial Public Class frmConfig
     Private Sub cmd_browse_autoimport_Click(sender As Object, e As EventArgs) Handles cmd_browse_autoimport.Click
         On Error Resume Next
         ' FolderBrowserDialog keeps SelectedPath on Cancel. Because this one dialog is shared by
-        ' all browse buttons, cancelling copies the folder last chosen for any field.
-        FolderBrowserDialog1.ShowDialog()
-        txt_AutoImportPfad.Text = FolderBrowserDialog1.SelectedPath
+        ' all browse buttons, the field is written only when a folder is confirmed.
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txt_AutoImportPfad.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub btn_up_Group_Click(sender As Object, e As EventArgs) Handles btn_up_Group.Click
@@ -189,14 +187,12 @@ Partial Public Class frmConfig
 
     Private Sub cmd_browse_autoimport2_Click(sender As Object, e As EventArgs) Handles cmd_browse_autoimport2.Click
         On Error Resume Next
-        FolderBrowserDialog1.ShowDialog()
-        txt_AutoImportPfad2.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txt_AutoImportPfad2.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub cmd_browse_autoimport3_Click(sender As Object, e As EventArgs) Handles cmd_browse_autoimport3.Click
         On Error Resume Next
-        FolderBrowserDialog1.ShowDialog()
-        txt_AutoImportPfad3.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txt_AutoImportPfad3.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub chk_PAD_export_CheckedChanged(sender As Object, e As EventArgs) Handles chk_PAD_export.CheckedChanged
@@ -223,8 +219,7 @@ Partial Public Class frmConfig
 
     Private Sub cmd_PAD_exportbrowse_Click(sender As Object, e As EventArgs) Handles cmd_PAD_exportbrowse.Click
         On Error Resume Next
-        FolderBrowserDialog1.ShowDialog()
-        txt_PAD_exportpfad.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txt_PAD_exportpfad.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     ''' <summary>
@@ -272,6 +267,7 @@ Partial Public Class frmConfig
         ' group was added.
         f.cmd_OK.Tag = "New"
         f.ShowDialog()
+        f.Dispose()
         _Gruppen_laden()
     End Sub
 
@@ -291,6 +287,7 @@ Partial Public Class frmConfig
             f.txt_Gruppe.Text = dgvr(0).Cells("stext").Value
             f.txt_Info.Text = dgvr(0).Cells("sbeschreibung").Value
             f.ShowDialog()
+            f.Dispose()
             ' The grid is reloaded after the dialog closes so changed names or descriptions show
             ' up.
             _Gruppen_laden()
@@ -369,14 +366,12 @@ Partial Public Class frmConfig
 
     Private Sub cmd_browse_autoimport4_Click(sender As Object, e As EventArgs) Handles cmd_browse_autoimport4.Click
         On Error Resume Next
-        FolderBrowserDialog1.ShowDialog()
-        txt_AutoImportPfad4.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txt_AutoImportPfad4.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub cmd_browse_autoimport5_Click(sender As Object, e As EventArgs) Handles cmd_browse_autoimport5.Click
         On Error Resume Next
-        FolderBrowserDialog1.ShowDialog()
-        txt_AutoImportPfad5.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txt_AutoImportPfad5.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub cmd_VDDSREG_Click(sender As Object, e As EventArgs) Handles cmd_VDDSREG.Click
@@ -410,17 +405,15 @@ Partial Public Class frmConfig
 
     Private Sub btn_EMCAPP_Click(sender As Object, e As EventArgs) Handles btn_EMCAPP.Click
         On Error Resume Next
-        ' Clearing FileName first means Cancel writes an empty path into txt_EMCAPP instead of the
+        ' FileName is cleared first. On Cancel txt_EMCAPP keeps its
         ' previous file.
         OpenFileDialog1.FileName = ""
-        OpenFileDialog1.ShowDialog()
-        txt_EMCAPP.Text = OpenFileDialog1.FileName
+        If OpenFileDialog1.ShowDialog() = DialogResult.OK Then txt_EMCAPP.Text = OpenFileDialog1.FileName
     End Sub
 
     Private Sub btn_EMCDataPath_Click(sender As Object, e As EventArgs) Handles btn_EMCDataPath.Click
         On Error Resume Next
-        FolderBrowserDialog1.ShowDialog()
-        txt_EMCDataPath.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txt_EMCDataPath.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub Chk_EMC_CheckedChanged(sender As Object, e As EventArgs) Handles Chk_EMC.CheckedChanged
