@@ -9,7 +9,6 @@ Public Class frmConfig_Group
         Me.Text = _BELLATIA_Sprache.Text
         Sprache_lesen("Konfig_GruppGrid_Code")
         lbl_GroupText.Text = _BELLATIA_Sprache.Text
-        Me.Text = _BELLATIA_Sprache.Text
         Sprache_lesen("Konfig_GruppGrid_Info")
         lbl_GroupInfo.Text = _BELLATIA_Sprache.Text
         Sprache_lesen("Konfig_cmd_Abbruch")
@@ -19,8 +18,9 @@ Public Class frmConfig_Group
     End Sub
 
     Private Sub cmd_OK_Click(sender As System.Object, e As System.EventArgs) Handles cmd_OK.Click
-        On Error Resume Next
+        On Error GoTo Fehler
         Dim sql As String
+        Dim gespeichert As Boolean = True
         ' Tag "New" inserts; any other Tag updates the row whose nummer sits in the hidden
         ' txt_nummer.
         If cmd_OK.Tag = "New" Then
@@ -28,14 +28,21 @@ Public Class frmConfig_Group
             If Len(Trim(txt_Gruppe.Text)) > 0 Then
                 ' Quotes are doubled to stay inside the SQL literal, so O'Neil becomes O''Neil.
                 sql = "Insert into " & User_Mandant.ChefTabelle & "texte(stext,art,sBeschreibung) select '" & Replace(txt_Gruppe.Text, "'", "''") & "',1001,'" & Replace(txt_Info.Text, "'", "''") & "'"
-                DB_Command(sql, "I", Nothing)
+                gespeichert = DB_Command(sql, "I", Nothing)
             End If
         Else
             ' Val yields 0 for empty or non-numeric text.
             sql = "update s_texte set stext = '" & Replace(txt_Gruppe.Text, "'", "''") & "', sBeschreibung = '" & Replace(txt_Info.Text, "'", "''") & "' where nummer = " & Val(txt_nummer.Text)
-            DB_Command(sql, "U", Nothing)
+            gespeichert = DB_Command(sql, "U", Nothing)
+        End If
+        If Not gespeichert Then
+            MsgBox("Fehler beim Speichern in der Datenbank!", MsgBoxStyle.Critical, "Fehler")
+            Exit Sub
         End If
         Me.Close()
+        Exit Sub
+Fehler:
+        MsgBox(Err.Description)
     End Sub
 
     Private Sub cmd_Abbruch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Abbruch.Click
