@@ -48,7 +48,7 @@ Public Class frmFirstConfig
         Dim s_wert As String = ""
 
         s_IniDatei = Application.StartupPath
-        If Mid(Len(s_IniDatei), 1) <> "\" Then
+        If Strings.Right(s_IniDatei, 1) <> "\" Then
             s_IniDatei = s_IniDatei & "\"
         End If
         s_IniDatei = s_IniDatei & "daten_initial_v1.ini"
@@ -264,6 +264,7 @@ Public Class frmFirstConfig
                     End If
                 Catch ex As Exception
                     MsgBox(ex.Message, MsgBoxStyle.Critical)
+                    Exit Sub
                 End Try
 
                 _schritt = _schritt + 1
@@ -307,7 +308,7 @@ Public Class frmFirstConfig
                         _Lizenz_Demo_aktivieren()
                     Catch ex As Exception
                         MsgBox(ex.Message)
-
+                        Exit Sub
                     End Try
                 End If
             Case Else
