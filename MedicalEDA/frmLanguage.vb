@@ -3,8 +3,10 @@ Public Class frmLanguage
     Private Sub frmLanguage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
 
-        DB_SPRACHE_Open()
-        DB_SPRACHE_Command("Select * from T_sprache where Akltiv <> 0 order by Sprache_nr", "S")
+        If Not DB_SPRACHE_Open() OrElse Not DB_SPRACHE_Command("Select * from T_sprache where Akltiv <> 0 order by Sprache_nr", "S") Then
+            MsgBox(_BELLATIA_Main_Config._XML_SprachFile, MsgBoxStyle.Critical)
+            Exit Sub
+        End If
 
         combo_Sprache.Items.Clear()
         For i As Integer = 0 To _datatableSPR.Rows.Count - 1

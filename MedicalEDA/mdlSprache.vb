@@ -55,9 +55,10 @@ Module mdlSprache
             If OLEConectionSPR.State <> ConnectionState.Open Then OLEConectionSPR.Open()
         Catch ex As Exception
             _CommonLogger.Debug(ex.Message, ex)
+            Return False
         End Try
 
-        ' Always returns True; an open failure shows only in the debug log.
+        ' An open failure goes to the debug log and returns False.
         Return True
     End Function
 
@@ -96,9 +97,10 @@ Module mdlSprache
             End If
         Catch ex As Exception
             _CommonLogger.Debug(ex.Message, ex)
+            Return False
         End Try
 
-        ' Always returns True; query errors show only in the debug log.
+        ' Query errors go to the debug log and return False.
         Return True
     End Function
 
