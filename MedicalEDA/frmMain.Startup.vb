@@ -60,13 +60,18 @@ Partial Public Class frmMain
                     If Worker.Id <> myProcess.Id Then
                         ' Ends every other process with this program's name without asking, so
                         ' unsaved work in those copies is lost. Only runs when EDAAutoClose reads
-                        ' as 0. A setting that CInt cannot convert throws, the empty Catch absorbs
+                        ' as 0. A setting that CInt cannot convert throws, the Catch below logs
                         ' it, and no copy is closed.
-                        Worker.Kill()
+                        Try
+                            Worker.Kill()
+                        Catch exKill As Exception
+                            _CommonLogger.Error("Process " & Worker.Id & " could not be ended", exKill)
+                        End Try
                     End If
                 Next
             End If
         Catch ex As Exception
+            _CommonLogger.Error("EDAAutoClose", ex)
         End Try
 
 
