@@ -74,7 +74,7 @@ Partial Public Class frmMain
         Sprache_lesen("EDAVMain_BackupToolStripMenuItem")
         BackupToolStripMenuItem.Text = _BELLATIA_Sprache.Text
         Sprache_lesen("EDAVMain_BackupToolStripMenuItem1")
-        BackupToolStripMenuItem.Text = _BELLATIA_Sprache.Text
+        BackupToolStripMenuItem1.Text = _BELLATIA_Sprache.Text
         Sprache_lesen("EDAVMain_RestoreToolStripMenuItem")
         RestoreToolStripMenuItem.Text = _BELLATIA_Sprache.Text
 
