@@ -171,7 +171,7 @@ Partial Public Class frmMain
             ' "05" gives "D:\Bilder\B1\000042\05\".
             PfadNew = _BELLATIA_Main_Config.Datenpfad_aktuell.Substring(0, _BELLATIA_Main_Config.Datenpfad_aktuell.Length - 3) & PfadOld & "\"
             PfadNew = PfadNew & ThumNailExtentfernen(Art1Objekt.Name)
-            If Art1Objekt.DirectoryName = PfadNew Then
+            If Art1Objekt.FullName = PfadNew Then
                 Exit Sub
             End If
             Art2Objekt = New FileInfo(PfadNew)
@@ -180,7 +180,7 @@ Partial Public Class frmMain
                 Art2Objekt.Directory.Create()
             End If
             ' Order per item: move the full image, update its record, then move the thumbnail
-            ' file. The empty Catch skips a failing item without a message. If the failure comes
+            ' file. The Catch shows the error and goes on with the next item. If the failure comes
             ' after the first move, the image and its record have already moved.
             Try
                 Art1Objekt.MoveTo(PfadNew)
@@ -196,11 +196,12 @@ Partial Public Class frmMain
                 Art1Objekt = New FileInfo(_SelectedItems(i).FileName.ToString)
                 PfadNew = _BELLATIA_Main_Config.Datenpfad & PfadOld & "\"
                 PfadNew = PfadNew & Art1Objekt.Name
-                If Art1Objekt.DirectoryName = PfadNew Then
+                If Art1Objekt.FullName = PfadNew Then
                     Exit Sub
                 End If
                 Art1Objekt.MoveTo(PfadNew)
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly, "FileMove")
             End Try
         Next i
         _TabSytleCheckItems()
@@ -248,7 +249,7 @@ Partial Public Class frmMain
             Art1Objekt = Nothing
             Art1Objekt = New FileInfo(ThumNailExtentfernen(_SelectedItems(i).FileName.ToString))
             PfadNew = Art1Objekt.DirectoryName
-            If Art1Objekt.DirectoryName = PfadOld Then
+            If Art1Objekt.DirectoryName & "\" = PfadOld Then
                 Exit Sub
             End If
 
@@ -538,6 +539,8 @@ Partial Public Class frmMain
                 Art1Objekt.CopyTo(Name, True)
                 Art1Objekt = Nothing
             Next
+        Else
+            Exit Sub
         End If
 
 
