@@ -156,18 +156,17 @@ Partial Public Class frmMain
             ' and "x.jpg" give Datenpfad & "42.jpg". Only that name goes into PatientData_Picture,
             ' and _file_patbild_Del rebuilds the path from Datenpfad.
             strsql = strsql & _BELLATIA_Main_Config.PatientData_PNUM & FILINFO_ZIELBILD.Extension
-            _BELLATIA_Main_Config.PatientData_Picture = ""
-            _BELLATIA_Main_Config.PatientData_Picture = _BELLATIA_Main_Config.PatientData_PNUM & FILINFO_ZIELBILD.Extension
-            If _BELLATIA_Main_Config.PatientDataInterface = "VDDSMedia" Then
-                ' Single quotes are doubled so the name stays one SQL string literal.
-                LTstr = "Update patient set verw_patpict = '" & Replace(_BELLATIA_Main_Config.PatientData_PNUM & FILINFO_ZIELBILD.Extension, "'", "''") & "' where "
-                LTstr = LTstr & " nummer = " & _BELLATIA_Main_Config.PatientData_PAT_NUMMER
-                DB_Command(LTstr, "U", Nothing)
-            End If
-
             Try
                 ' An existing portrait with the same name is overwritten.
                 FILINFO_ZIELBILD.CopyTo(strsql, True)
+                _BELLATIA_Main_Config.PatientData_Picture = ""
+                _BELLATIA_Main_Config.PatientData_Picture = _BELLATIA_Main_Config.PatientData_PNUM & FILINFO_ZIELBILD.Extension
+                If _BELLATIA_Main_Config.PatientDataInterface = "VDDSMedia" Then
+                    ' Single quotes are doubled so the name stays one SQL string literal.
+                    LTstr = "Update patient set verw_patpict = '" & Replace(_BELLATIA_Main_Config.PatientData_PNUM & FILINFO_ZIELBILD.Extension, "'", "''") & "' where "
+                    LTstr = LTstr & " nummer = " & _BELLATIA_Main_Config.PatientData_PAT_NUMMER
+                    DB_Command(LTstr, "U", Nothing)
+                End If
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.OkOnly, "FilePatbild")
             End Try
