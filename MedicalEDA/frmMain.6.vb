@@ -505,9 +505,9 @@ Public Class frmMain
             Else
                 image3.Directory.Create()
             End If
-            ' Any exception silently skips the rest of this item and the loop continues. An image
-            ' already moved stays moved even when the database update or the thumbnail move after
-            ' it fails.
+            ' Any exception is shown and skips the rest of this item, and the loop continues. An
+            ' image already moved stays moved even when the database update or the thumbnail move
+            ' after it fails.
             Try
                 image2.MoveTo(filemove)
                 newpfad = ""
@@ -524,7 +524,7 @@ Public Class frmMain
                 If image2.DirectoryName = filemove Then Exit Sub
                 image2.MoveTo(filemove)
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly, "FileMove")
             End Try
         Next
         _TabSytleCheckItems()
@@ -773,10 +773,10 @@ Public Class frmMain
                 image2.CopyTo(newpfad, True)
                 image2 = Nothing
             Next
-        End If
-        Sprache_lesen("EDAVMain_ExportierenToolStripMenuItem_1")
-        If MsgBox(_BELLATIA_Sprache.Text, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, _BELLATIA_Sprache.Title) = MsgBoxResult.Yes Then
-            Shell("explorer " + OFD_Export.SelectedPath, AppWinStyle.NormalFocus)
+            Sprache_lesen("EDAVMain_ExportierenToolStripMenuItem_1")
+            If MsgBox(_BELLATIA_Sprache.Text, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, _BELLATIA_Sprache.Title) = MsgBoxResult.Yes Then
+                Shell("explorer " + OFD_Export.SelectedPath, AppWinStyle.NormalFocus)
+            End If
         End If
 
     End Sub
