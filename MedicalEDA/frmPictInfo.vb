@@ -69,6 +69,7 @@ Public Class frmPictInfo
         On Error Resume Next
         Dim myPfad As String = ""
         Dim _SQL_Command As String = ""
+        Dim gespeichert As Boolean
 
         If lbl_num.Text = "0" Then
 
@@ -85,14 +86,18 @@ Public Class frmPictInfo
             _SQL_Command = _SQL_Command & "" & _BELLATIA_Main_Config.Behandler & ","
             _SQL_Command = _SQL_Command & "'" & Replace(myPfad, "'", "''") & "'"
 
-            DB_Command(_SQL_Command, "I", Nothing)
+            gespeichert = DB_Command(_SQL_Command, "I", Nothing)
         Else
             ' Update
             _SQL_Command = "Update t_texte set texte = '" & Replace(txt_info.Text, "'", "''") & "',"
             _SQL_Command = _SQL_Command & "kurzinfo = '" & Replace(txt_Kurzinfo.Text, "'", "''") & "',"
             _SQL_Command = _SQL_Command & "gruppe = '" & Replace(comb_gruppe.Text, "'", "''") & "' where"
             _SQL_Command = _SQL_Command & " nummer = " & lbl_num.Text
-            DB_Command(_SQL_Command, "U", Nothing)
+            gespeichert = DB_Command(_SQL_Command, "U", Nothing)
+        End If
+        If Not gespeichert Then
+            MsgBox("Fehler beim Speichern in der Datenbank!", MsgBoxStyle.Critical, "Fehler")
+            Exit Sub
         End If
 
         _SQL_Command = "Select * from  t_texte where Filenamen = '" & Replace(lbl_File.Text, "'", "''") & "'"
