@@ -78,7 +78,9 @@ Public Class frmSearchPciture
 
             fs = New FileStream(herkunftspfad, FileMode.Open, FileAccess.Read)
             pbsmall.Image = Nothing
-            pbsmall.Image = Image.FromStream(fs)
+            Dim streamBild As Image = Image.FromStream(fs)
+            pbsmall.Image = New Bitmap(streamBild)
+            streamBild.Dispose()
             Me.SucheDataGridView.Rows(z).Cells("Column1").Value = pbsmall.Image
             fs.Close()
 
@@ -93,6 +95,7 @@ Public Class frmSearchPciture
             ' Only the full-size file is checked here, not the thumbnail. Rows whose file is gone
             ' are hidden, not removed, so they stay in the bound table.
             If fileInfo.Exists = False Then
+                If Me.SucheDataGridView.CurrentCell IsNot Nothing AndAlso Me.SucheDataGridView.CurrentCell.RowIndex = z Then Me.SucheDataGridView.CurrentCell = Nothing
                 Me.SucheDataGridView.Rows(z).Visible = False
             Else
                 fileUpdateTime = ""
