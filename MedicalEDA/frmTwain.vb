@@ -113,7 +113,14 @@ Public Class frmTwain
 
     End Sub
     Private Sub CleanUp()
-
+        If Not IsNothing(_twainSession) Then
+            _twainSession.Shutdown()
+            _twainSession = Nothing
+        End If
+        If Not IsNothing(_codecs) Then
+            _codecs.Dispose()
+            _codecs = Nothing
+        End If
     End Sub
     Private Sub UpdateMyControls()
 
@@ -277,10 +284,12 @@ Public Class frmTwain
                         ' RemoveHandler with a new delegate still detaches it, because VB
                         ' delegates compare equal when they have the same target and method.
                         ' Without the removal, the next Acquire would save each page twice.
-                        _twainSession.Acquire(TwainUserInterfaceFlags.Show)
-
-                        ' Remove the handler
-                        RemoveHandler _twainSession.AcquirePage, New EventHandler(Of TwainAcquirePageEventArgs)(AddressOf _twain_AcquirePage)
+                        Try
+                            _twainSession.Acquire(TwainUserInterfaceFlags.Show)
+                        Finally
+                            ' Remove the handler
+                            RemoveHandler _twainSession.AcquirePage, New EventHandler(Of TwainAcquirePageEventArgs)(AddressOf _twain_AcquirePage)
+                        End Try
                     Else
                         ' No, the selected folder is an invalid one
                         MsgBox("Invalid File Name", MsgBoxStyle.OkOnly)
@@ -343,19 +352,22 @@ Public Class frmTwain
         If IsNothing(_viewer.Image) = False Then
             'speichern des Bildes in der db
             ' dateiname isolieren
-            file_corr_Name = filenamefromfilepath(BELLATIA_Twain_Scan.Twain_File_Name.ToString)
+            file_corr_Name = filenamefromfilepath(_fileName.ToString)
             dir_image_name = ""
             ' Cuts the image data path off the front of the scan file name to get the part stored
             ' in the database. For example, with a data path of 10 characters and a 25-character
             ' file name, Mid$ returns the last 15 characters. This assumes the file name begins
             ' with the data path.
-            dir_image_name = Mid$(BELLATIA_Twain_Scan.Twain_File_Name, Len(_BELLATIA_Main_Config.Datenpfad_bilder) + 1, Len(BELLATIA_Twain_Scan.Twain_File_Name) - Len(_BELLATIA_Main_Config.Datenpfad_bilder))
-            ' This runs on every close while the viewer holds an image. It records Twain_File_Name
-            ' for the current patient, even when pages were saved under a name chosen in the save
-            ' dialog.
+            dir_image_name = Mid$(_fileName, Len(_BELLATIA_Main_Config.Datenpfad_bilder) + 1, Len(_fileName) - Len(_BELLATIA_Main_Config.Datenpfad_bilder))
+            ' This runs on every close while the viewer holds an image. It records the file name
+            ' the pages were last saved under for the current patient.
             Call _Bild_in_db_eintragen("", "", _BELLATIA_Main_Config.PatientData_PAT_NUMMER, file_corr_Name, dir_image_name, "")
         End If
 
+    End Sub
+
+    Private Sub fm_TwainMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        CleanUp()
     End Sub
 
     Public Sub Sprache_setzen()
@@ -410,10 +422,12 @@ Public Class frmTwain
 
                 ' The AcquirePage handler must be detached after this call for the same reason as
                 ' in the manual acquire: otherwise each page is saved twice on the next scan.
-                _twainSession.Acquire(TwainUserInterfaceFlags.Show)
-
-                ' Remove the handler
-                RemoveHandler _twainSession.AcquirePage, New EventHandler(Of TwainAcquirePageEventArgs)(AddressOf _twain_AcquirePage)
+                Try
+                    _twainSession.Acquire(TwainUserInterfaceFlags.Show)
+                Finally
+                    ' Remove the handler
+                    RemoveHandler _twainSession.AcquirePage, New EventHandler(Of TwainAcquirePageEventArgs)(AddressOf _twain_AcquirePage)
+                End Try
             Else
                 ' No, the selected folder is an invalid one
                 MsgBox("Invalid File Name", MsgBoxStyle.OkOnly)

@@ -8,8 +8,11 @@ using System.Linq;
 
 namespace Leadtools.Codecs
 {
-    public class RasterCodecs
+    public class RasterCodecs : IDisposable
     {
+        /// <summary>Holds no file or handle between calls, so there is nothing to release.</summary>
+        public void Dispose() { }
+
         /// <summary>All pages at their own depth.</summary>
         public RasterImage Load(string fileName)
         {
