@@ -217,7 +217,9 @@ Public Class frmVideo
                 ToolStripComboBox1.Items.Add(s)
             Next
         End If
-        videoSize = AxltmmCaptureCtrl2.VideoCaptureSizes.Item(AxltmmCaptureCtrl2.VideoCaptureSizes.Selection)
+        If AxltmmCaptureCtrl2.VideoCaptureSizes.Selection >= 0 Then
+            videoSize = AxltmmCaptureCtrl2.VideoCaptureSizes.Item(AxltmmCaptureCtrl2.VideoCaptureSizes.Selection)
+        End If
         x = AxltmmCaptureCtrl2.Left
         y = AxltmmCaptureCtrl2.Top
 
@@ -428,8 +430,8 @@ Weiter:
                 DoCapture(2)
             End If
         End If
-        btn_VidSeq_Start.Enabled = False
-        btn_VidSeq_Stop.Enabled = True
+        btn_VidSeq_Start.Enabled = VideoseqStatus <> "Aufnahme"
+        btn_VidSeq_Stop.Enabled = VideoseqStatus = "Aufnahme"
 
     End Sub
 #Region "VideoSeq"
@@ -448,6 +450,7 @@ Weiter:
 Fehler:
         MsgBox(Err.Description)
         Err.Clear()
+        VideoseqStatus = ""
 Weiter:
     End Sub 'DoCapture
 #End Region

@@ -578,7 +578,9 @@ Partial Public Class frmVideo
             Next MySize
         End If
 
-        MySize = AxltmmCaptureCtrl2.VideoCaptureSizes.Item(AxltmmCaptureCtrl2.VideoCaptureSizes.Selection)
+        If AxltmmCaptureCtrl2.VideoCaptureSizes.Selection >= 0 Then
+            MySize = AxltmmCaptureCtrl2.VideoCaptureSizes.Item(AxltmmCaptureCtrl2.VideoCaptureSizes.Selection)
+        End If
         LeftValue = AxltmmCaptureCtrl2.Left
         TopValue = AxltmmCaptureCtrl2.Top
 
@@ -921,8 +923,8 @@ fehler_button4_click:
             End If
 
         End If
-        btn_VidSeq_Start.Enabled = False
-        btn_VidSeq_Stop.Enabled = True
+        btn_VidSeq_Start.Enabled = VideoseqStatus <> "Aufnahme"
+        btn_VidSeq_Stop.Enabled = VideoseqStatus = "Aufnahme"
         If btnWBAuto.Tag = "AntCam" Then
             frmMain.Ant_Cam_videoStateChange_Click(_BELLATIA_Main_Config._AntCamSerNr, 1)
 
@@ -931,8 +933,8 @@ fehler_button4_click:
 
     End Sub
     ''' <summary>
-    ''' Errors from ReadyCapture or StartCapture are cleared here and not passed on. video_start
-    ''' therefore switches the buttons to recording even when the start failed.
+    ''' Errors from ReadyCapture or StartCapture are cleared here and reset VideoseqStatus, so
+    ''' video_start keeps Start enabled and Stop disabled when the start failed.
     ''' </summary>
     Public Sub DoCapture(ByVal nMode As Integer)
 
@@ -949,6 +951,7 @@ fehler_button4_click:
 ErrHandler:
         ' Clear the previous errors, if any.
         Err.Clear()
+        VideoseqStatus = ""
 
     End Sub
     ''' <summary>
