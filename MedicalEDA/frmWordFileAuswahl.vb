@@ -17,7 +17,7 @@ Public Class frmWordFileAuswahl
             lbfile.Items.Add(fi.Name)
         Next fi
         If lbfile.Items.Count > 0 Then
-            lbfile.Items(0).Selected = True
+            lbfile.SelectedIndex = 0
             lbfile.Text = lbfile.Items(0)
         End If
 
