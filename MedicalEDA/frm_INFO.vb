@@ -37,24 +37,26 @@ Public Class frm_INFO
         Dim DATEN() As Byte
 
         ' Abfrage, bis das entsprechende $-Element erreicht wurde
-        While xr.Name <> "Groesse"
+        While xr.Name <> "Groesse" AndAlso Not xr.EOF
             xr.Read()        ' weiterlesen
         End While
-        ' Lesen der Groesse des Objekts
-        GESAMT = CInt(xr.ReadString())
-        ' Ueberhang auslesen
-        ReDim DATEN(GESAMT - 1)
-        xr.ReadEndElement()
-        ' Datei lesen
-        xr.ReadBase64(DATEN, 0, GESAMT)
-        ' Bild im Formular erzeugen
-        Dim inS As New IO.MemoryStream
-        inS.Write(DATEN, 0, GESAMT)
-        inS.Flush()
-        ' Rewind so Image.FromStream decodes from the first byte. The stream must stay open while
-        ' the image is shown.
-        inS.Position = 0
-        pict_galnodex.Image = Image.FromStream(inS)
+        If Not xr.EOF Then
+            ' Lesen der Groesse des Objekts
+            GESAMT = CInt(xr.ReadString())
+            ' Ueberhang auslesen
+            ReDim DATEN(GESAMT - 1)
+            xr.ReadEndElement()
+            ' Datei lesen
+            xr.ReadBase64(DATEN, 0, GESAMT)
+            ' Bild im Formular erzeugen
+            Dim inS As New IO.MemoryStream
+            inS.Write(DATEN, 0, GESAMT)
+            inS.Flush()
+            ' Rewind so Image.FromStream decodes from the first byte. The stream must stay open while
+            ' the image is shown.
+            inS.Position = 0
+            pict_galnodex.Image = Image.FromStream(inS)
+        End If
 
         ' Datei schliessen
         xr.Close()
