@@ -537,7 +537,7 @@ Public Class frm_ImageViewer
 
     ''' <summary>
     ''' In resize mode the split follows the handle's centre. The left column gets that X as its
-    ''' width and the right column the rest. The top row gets that Y as its height, and the bottom
+    ''' width and the right column the rest. The top row reaches down to that Y, and the bottom
     ''' row fills down to seitenhoehe.
     ''' </summary>
     Private Sub btn_Resize_MouseMove(sender As Object, e As MouseEventArgs) Handles btn_Resize.MouseMove
@@ -556,11 +556,11 @@ Public Class frm_ImageViewer
             Case 3, 4
                 _viewer1.Left = 0
                 _viewer1.Width = btn_Resize.Left + (btn_Resize.Width / 2)
-                _viewer1.Height = btn_Resize.Top + (btn_Resize.Height / 2)
+                _viewer1.Height = btn_Resize.Top + (btn_Resize.Height / 2) - seitenbeginn
 
                 _viewer2.Width = Me.Width - (btn_Resize.Left + (btn_Resize.Width / 2))
                 _viewer2.Left = btn_Resize.Left + (btn_Resize.Width / 2)
-                _viewer2.Height = btn_Resize.Top + (btn_Resize.Height / 2)
+                _viewer2.Height = btn_Resize.Top + (btn_Resize.Height / 2) - seitenbeginn
 
                 _viewer3.Left = 0
                 _viewer3.Width = btn_Resize.Left + (btn_Resize.Width / 2)
@@ -756,6 +756,7 @@ Public Class frm_ImageViewer
         diag = New MainDemo.ImageInformationDialog
         diag.Image = _viewer.Image
         diag.ShowDialog(Me)
+        diag.Dispose()
 
     End Sub
 
@@ -846,6 +847,7 @@ Public Class frm_ImageViewer
             Call CombineFloater()
             ' The image is written back in the format and bit depth it was loaded with.
             _codecs.Save(image1, _filename, image1.OriginalFormat, image1.BitsPerPixel)
+            _codecs.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -1322,11 +1324,11 @@ Public Class frm_ImageViewer
                 ' 3) Run the command.
                 Dim command As New ChangeIntensityCommand(dlg.Brightness)
                 RunCommand(command)
+                If PictCurSave = True Then
+                    Call _saveproz()
+                End If
+                _BELLATIA_Main_Config._Viewer_Image_Change = True
             End If
-            If PictCurSave = True Then
-                Call _saveproz()
-            End If
-            _BELLATIA_Main_Config._Viewer_Image_Change = True
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -1345,11 +1347,11 @@ Public Class frm_ImageViewer
                 ' 3) Run the command.
                 Dim command As New ChangeContrastCommand(dlg.Contrast)
                 RunCommand(command)
+                If PictCurSave = True Then
+                    Call _saveproz()
+                End If
+                _BELLATIA_Main_Config._Viewer_Image_Change = True
             End If
-            If PictCurSave = True Then
-                Call _saveproz()
-            End If
-            _BELLATIA_Main_Config._Viewer_Image_Change = True
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -1368,11 +1370,11 @@ Public Class frm_ImageViewer
                 ' 3) Run the command.
                 Dim command As New GammaCorrectCommand(dlg.Gamma)
                 RunCommand(command)
+                If PictCurSave = True Then
+                    Call _saveproz()
+                End If
+                _BELLATIA_Main_Config._Viewer_Image_Change = True
             End If
-            If PictCurSave = True Then
-                Call _saveproz()
-            End If
-            _BELLATIA_Main_Config._Viewer_Image_Change = True
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -1435,6 +1437,10 @@ Public Class frm_ImageViewer
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         ' The typed text is converted to the mode's number; 0 is offered as the default.
-        _currentviewer._viewer.InteractiveMode = InputBox("Mode", "Mode", 0)
+        Try
+            _currentviewer._viewer.InteractiveMode = InputBox("Mode", "Mode", 0)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 End Class
