@@ -37,7 +37,7 @@ Module mdlDatenbank
                 ODBC_Conection.Open()
             Catch ex As Exception
                 _CommonLogger.Debug(ex.Message, ex)
-
+                Return False
             End Try
 
 
@@ -51,18 +51,18 @@ Module mdlDatenbank
                     OLEConection = New OleDbConnection(OLEConnectionString)
                 End If
 
-                ' Opening an already open OleDbConnection throws InvalidOperationException, which
-                ' only reaches the Debug log.
-                OLEConection.Open()
+                ' An already open OleDbConnection is left as it is; other open errors are logged
+                ' and return False.
+                If OLEConection.State <> System.Data.ConnectionState.Open Then OLEConection.Open()
             Catch ex As Exception
                 _CommonLogger.Debug(ex.Message, ex)
-
+                Return False
             End Try
 
         End If
 
-        ' The result and the open flag are set True even when Open threw; failures show only in
-        ' the log.
+        ' The result and the open flag are set True only when Open succeeded; failures return
+        ' False above.
         DB_Open = True
         _BELLATIA_Main_Config.DB_Open_Close_State = True
 
@@ -99,24 +99,24 @@ Module mdlDatenbank
         If _BELLATIA_Main_Config.PatientDataInterface = "SoftDent" Then
             Try
 
-                Dim ODBC_Command As OdbcCommand
-                ODBC_Command = New OdbcCommand(_dbcommand, ODBC_Conection)
-                ' Nothing selects a non-query. Otherwise Fill adds the result rows to the caller's
-                ' table, and rows already there stay.
-                If IsNothing(datatable) Then
-                    ODBC_Command.ExecuteNonQuery()
-                    ODBC_Command.Dispose()
-                Else
-                    Dim Dataadapter As OdbcDataAdapter
-                    Dataadapter = New OdbcDataAdapter(ODBC_Command)
-                    Dataadapter.Fill(datatable)
-                    Dataadapter.Dispose()
-                End If
+                Using ODBC_Command As New OdbcCommand(_dbcommand, ODBC_Conection)
+                    ' Nothing selects a non-query. Otherwise Fill adds the result rows to the caller's
+                    ' table, and rows already there stay.
+                    If IsNothing(datatable) Then
+                        ODBC_Command.ExecuteNonQuery()
+                        ODBC_Command.Dispose()
+                    Else
+                        Dim Dataadapter As OdbcDataAdapter
+                        Dataadapter = New OdbcDataAdapter(ODBC_Command)
+                        Dataadapter.Fill(datatable)
+                        Dataadapter.Dispose()
+                    End If
+                End Using
 
 
             Catch ex As Exception
                 _CommonLogger.Debug(ex.Message, ex)
-
+                Return False
             End Try
         Else
             Try
@@ -136,11 +136,11 @@ Module mdlDatenbank
 
             Catch ex As Exception
                 _CommonLogger.Debug(ex.Message, ex)
-
+                Return False
             End Try
         End If
 
-        ' Always True; errors are only logged.
+        ' True on success; errors are logged and return False.
         Return True
     End Function
 

@@ -11,7 +11,7 @@ Module mdlDatenbank
     Public Function DB_Open() As Boolean
         Dim _DB_Connectionstring As String
         Dim _dbname As String
-        ' The flag is cleared here and set again at the end even if Open failed. DB_Command
+        ' The flag is cleared here and set again at the end only if Open succeeded. DB_Command
         ' reopens only while the flag is False.
         _BELLATIA_Main_Config.DB_Open_Close_State = False
 
@@ -26,6 +26,7 @@ Module mdlDatenbank
                 ODBC_Conection.Open()
             Catch ex As Exception
                 _CommonLogger.Debug(ex.Message, ex)
+                Return False
             End Try
 
         Else
@@ -35,19 +36,19 @@ Module mdlDatenbank
             _DB_Connectionstring = "Driver=SQLite3;NoCreat=1;Database=" & Replace(_dbname, "\", "/")
             Try
 
-                ' The data file connection object is created once and reused. Opening it while
-                ' already open throws, which is only logged.
+                ' The data file connection object is created once and reused. An open connection
+                ' is left as it is; other open errors are logged and return False.
                 If IsNothing(OLEConection) = True Then
                     OLEConection = New OdbcConnection(_DB_Connectionstring)
                 End If
-                OLEConection.Open()
+                If OLEConection.State <> ConnectionState.Open Then OLEConection.Open()
             Catch ex As Exception
                 _CommonLogger.Debug(ex.Message, ex)
+                Return False
             End Try
         End If
 
-        ' Returns True and sets the flag whatever happened above; failures appear only in the
-        ' Debug log.
+        ' Reached only when Open succeeded; failures return False above and go to the Debug log.
         DB_Open = True
         _BELLATIA_Main_Config.DB_Open_Close_State = True
 
@@ -77,49 +78,52 @@ Module mdlDatenbank
     End Function
 
     Public Function DB_Command(_dbcommand As String, Art As String, Optional ByRef datatable As DataTable = Nothing) As Boolean
-        ' After a failed open the flag is still True, so no reopen happens here.
+        ' After a failed open the flag is still False, so the next command tries to open again.
         If _BELLATIA_Main_Config.DB_Open_Close_State = False Then DB_Open()
 
         If _BELLATIA_Main_Config.PatientDataInterface = "SoftDent" Then
 
             Try
-                Dim _Cmd As OdbcCommand = New OdbcCommand(_dbcommand, ODBC_Conection)
-                Dim _da As OdbcDataAdapter
+                Using _Cmd As OdbcCommand = New OdbcCommand(_dbcommand, ODBC_Conection)
+                    Dim _da As OdbcDataAdapter
 
-                ' Nothing runs the statement with ExecuteNonQuery. A table gets the rows through
-                ' Fill, added to any rows it already holds.
-                If datatable Is Nothing Then
-                    _Cmd.ExecuteNonQuery()
-                    _Cmd.Dispose()
-                Else
-                    _da = New OdbcDataAdapter(_Cmd)
-                    _da.Fill(datatable)
+                    ' Nothing runs the statement with ExecuteNonQuery. A table gets the rows through
+                    ' Fill, added to any rows it already holds.
+                    If datatable Is Nothing Then
+                        _Cmd.ExecuteNonQuery()
+                        _Cmd.Dispose()
+                    Else
+                        _da = New OdbcDataAdapter(_Cmd)
+                        _da.Fill(datatable)
 
-                    _da.Dispose()
-                End If
+                        _da.Dispose()
+                    End If
+                End Using
             Catch ex As Exception
                 _CommonLogger.Debug(ex.Message, ex)
+                Return False
             End Try
         Else
             Try
-                Dim _Cmd As OdbcCommand = New OdbcCommand(_dbcommand, OLEConection)
-                Dim _da As OdbcDataAdapter
+                Using _Cmd As OdbcCommand = New OdbcCommand(_dbcommand, OLEConection)
+                    Dim _da As OdbcDataAdapter
 
-                If datatable Is Nothing Then
-                    _Cmd.ExecuteNonQuery()
-                    _Cmd.Dispose()
-                Else
-                    _da = New OdbcDataAdapter(_Cmd)
-                    _da.Fill(datatable)
-                    _da.Dispose()
-                End If
+                    If datatable Is Nothing Then
+                        _Cmd.ExecuteNonQuery()
+                        _Cmd.Dispose()
+                    Else
+                        _da = New OdbcDataAdapter(_Cmd)
+                        _da.Fill(datatable)
+                        _da.Dispose()
+                    End If
+                End Using
             Catch ex As Exception
                 _CommonLogger.Debug(ex.Message, ex)
+                Return False
             End Try
         End If
 
-        ' Errors are only logged and the result is always True, so it does not show whether the
-        ' statement succeeded.
+        ' True on success; errors are logged and return False.
         DB_Command = True
     End Function
 

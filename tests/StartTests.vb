@@ -153,4 +153,17 @@ Public Class StartTests
         Assert.Equal(1L, CLng(practice.Sql("select Demo_aktiv from v_modul where ModulNr = 8001")))
     End Sub
 
+    <Fact>
+    Public Sub A_data_file_that_could_not_be_opened_is_opened_by_the_next_command()
+        Dim data = Path.Combine(practice.Daten, "daten.mdb")
+        File.Move(data, data & ".away")
+        practice.OpenInProgram()
+        File.Move(data & ".away", data)
+
+        Assert.True(DB_Command("insert into s_texte(stext,art,sBeschreibung) select 'Kiefer',1001,''", "I"))
+
+        DB_close()
+        Assert.Equal(1L, CLng(practice.Sql("select count(*) from s_texte where stext = 'Kiefer'")))
+    End Sub
+
 End Class
