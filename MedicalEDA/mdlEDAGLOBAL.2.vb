@@ -270,6 +270,7 @@ Partial Module mdlEDAGLobal
     Dim _SQL As String
     _SQL = "Select Filenamen, gruppe from t_texte where pat_nummer = "
     If _BELLATIA_Main_Config.Aktueller_Ordner = "DEMO" Then
+      _SQL = _SQL & _BELLATIA_Main_Config._DEMOPatientData_PAT_NUMMER
     Else
       _SQL = _SQL & _BELLATIA_Main_Config.PatientData_PAT_NUMMER
     End If
@@ -316,12 +317,17 @@ Partial Module mdlEDAGLobal
     Return _Result
   End Function
   Public Function IsDateiGeöffnet(dateiPfad As String) As Boolean
+    If Not File.Exists(dateiPfad) Then
+      Return False
+    End If
     Try
-      Dim stream As FileStream = File.OpenWrite(dateiPfad)
+      Dim stream As FileStream = File.Open(dateiPfad, FileMode.Open, FileAccess.Read, FileShare.None)
       stream.Close()
       Return False
-    Catch ex As Exception
+    Catch ex As IOException
       Return True
+    Catch ex As Exception
+      Return False
     End Try
   End Function
   Public Function _pic_infos_delete_Patient() As String
@@ -364,10 +370,10 @@ Partial Module mdlEDAGLobal
           Dim _datein() As String
           _datein = System.IO.File.ReadAllLines(_VersionFile)
           _ResultVersion = _datein(0)
-          _ResultVersion = _ResultVersion.Replace(".", "")
+          _ResultVersion = _ResultVersion.Trim()
           _AktVersion = Application.ProductVersion
-          _AktVersion = _AktVersion.Replace(".", "")
-          If CInt(_AktVersion) < CInt(_ResultVersion) Then
+          _AktVersion = _AktVersion.Trim()
+          If New Version(_AktVersion).CompareTo(New Version(_ResultVersion)) < 0 Then
             _Result = "Update starten"
           Else
             _Result = "Update NICHT ausführen"

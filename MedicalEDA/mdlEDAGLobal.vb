@@ -528,7 +528,7 @@ Partial Module mdlEDAGLobal
         lokTsql = "Select Filenamen, gruppe from t_texte where pat_nummer = "
 
         If _BELLATIA_Main_Config.Aktueller_Ordner = "DEMO" Then
-            'nix machen
+            lokTsql &= _BELLATIA_Main_Config._DEMOPatientData_PAT_NUMMER
         Else
             lokTsql &= _BELLATIA_Main_Config.PatientData_PAT_NUMMER
         End If
@@ -757,13 +757,18 @@ Partial Module mdlEDAGLobal
         Return result
     End Function
     Public Function IsDateiGeöffnet(ByVal dateiPfad As String) As Boolean
+        If Not IO.File.Exists(dateiPfad) Then
+            Return False
+        End If
         Try
-            Dim dateien As IO.FileStream = IO.File.OpenWrite(dateiPfad)
+            Dim dateien As IO.FileStream = IO.File.Open(dateiPfad, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.None)
             'Datei muss geschlossen werden
             dateien.Close()
             Return False
-        Catch
+        Catch ex As IO.IOException
             Return True
+        Catch
+            Return False
         End Try
     End Function
 
@@ -839,12 +844,12 @@ Partial Module mdlEDAGLobal
             dInfo = Nothing
             lokfile = System.IO.File.ReadAllLines(lokpath)
             _Usedversion = lokfile(0)
-            _Usedversion = _Usedversion.Replace(".", "")
+            _Usedversion = _Usedversion.Trim()
 
             _Updateversion = Application.ProductVersion
-            _Updateversion = _Updateversion.Replace(".", "")
+            _Updateversion = _Updateversion.Trim()
 
-            If CInt(_Updateversion) < CInt(_Usedversion) Then
+            If New Version(_Updateversion).CompareTo(New Version(_Usedversion)) < 0 Then
                 lokResult = "Update starten"
             Else
                 lokResult = "Update NICHT ausführen"
