@@ -1,5 +1,5 @@
 Module mdlVariablen
-    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
+    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
 
     Public _BELLATIA_Main_Config As BELLATIA_Main_Config_Struct
     Public _BELLATIA_Sprache As Sprache_Struct

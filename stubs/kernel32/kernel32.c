@@ -209,7 +209,7 @@ int WritePrivateProfileString(const char *app, const char *key, const char *str,
     return ok;
 }
 
-void Sleep(long ms)
+void Sleep(unsigned int ms)
 {
     struct timespec t = {ms / 1000, (ms % 1000) * 1000000L};
     nanosleep(&t, NULL);
