@@ -309,9 +309,10 @@ Class NetUsbLight
         Else
             putDebug("[   ok   ]" & vbNewLine)
         End If
-        ' This step is skipped when the pointer above is zero, leaving the delegate Nothing. The same holds for every binding
-        ' below: a missing export only sets result, and the method carries on with the next one.
-        ' As a result, DLL_ERROR means at least one export was not found, not which one.
+        ' This step is skipped when the pointer above is zero, leaving the delegate Nothing. The
+        ' same holds for every binding below: a missing export only sets result, and the method
+        ' carries on with the next one. As a result, DLL_ERROR means at least one export was not
+        ' found, not which one.
         If ptrUsbLightInit <> IntPtr.Zero Then init = Marshal.GetDelegateForFunctionPointer(ptrUsbLightInit, GetType(func_USBLightDLL_Init))
 
         putDebug("   start")
