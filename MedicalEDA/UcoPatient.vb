@@ -438,6 +438,10 @@ Public Class UcoPatient
 
 
         End Select
+        ' A button that is already checked fires no CheckedChanged, so the code is written here
+        ' too, and the GDT code itself is never saved.
+        R_Geschl_M_CheckedChanged(Nothing, Nothing)
+        R_Geschl_W_CheckedChanged(Nothing, Nothing)
 
     End Sub
 
@@ -456,6 +460,8 @@ Public Class UcoPatient
     ''' </summary>
     Private Sub btn_save_Click(sender As System.Object, e As System.EventArgs) Handles btn_save.Click
         _Patient_save()
+        ' A new patient whose save was refused keeps the tag "neu", and the entries stay open.
+        If txt_Patient.Tag = "neu" Then Exit Sub
         _Patient_change_proz(sender, e)
         _Patient_Felder_sperren("sperren")
         btn_Cancel_Load.Visible = False
@@ -1059,6 +1065,12 @@ Public Class UcoPatient
 
                 Dim objStreamReader As System.IO.StreamReader
                 objStreamReader = New System.IO.StreamReader(tmpfile, System.Text.Encoding.Default)
+                ' A file that cannot be opened leaves the reader at Nothing, and the loop below would
+                ' resume into its body forever.
+                If objStreamReader Is Nothing Then
+                    _Patient_Felder_sperren("sperren")
+                    Exit Sub
+                End If
                 Dim fileLine As String
                 Dim Fieldname As String
                 Dim FieldVaue As String

@@ -32,7 +32,8 @@ Module mdlDatenbank
 
             Try
                 ' A new ODBC connection object is made on every open, while the OLE DB branch
-                ' reuses one.
+                ' reuses one. The connection of an earlier open is closed first.
+                If Not IsNothing(ODBC_Conection) Then ODBC_Conection.Close()
                 ODBC_Conection = New OdbcConnection(ConnectionString)
                 ODBC_Conection.Open()
             Catch ex As Exception

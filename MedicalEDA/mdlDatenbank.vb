@@ -22,6 +22,8 @@ Module mdlDatenbank
             If Len(Trim(_BELLATIA_Main_Config.PatientDataInterface_Connectionsstring)) > 0 Then _DB_Connectionstring = _BELLATIA_Main_Config.PatientDataInterface_Connectionsstring
 
             Try
+                ' The connection of an earlier open is closed before a new one takes its place.
+                If Not IsNothing(ODBC_Conection) Then ODBC_Conection.Close()
                 ODBC_Conection = New OdbcConnection(_DB_Connectionstring)
                 ODBC_Conection.Open()
             Catch ex As Exception

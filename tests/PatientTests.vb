@@ -71,6 +71,15 @@ Public Class PatientTests
         Assert.Equal("10115", practice.Sql("select postleitzahl from patient where patnummer = 4711"))
         Assert.Equal("Berlin", practice.Sql("select ort from patient where patnummer = 4711"))
         Assert.Equal("W", practice.Sql("select patgeschlecht from patient where patnummer = 4711"))
+
+        ' Male, the sex that a new entry starts with, is saved as M too.
+        File.WriteAllText(gdt, "01430004712" & vbCrLf & "0143101Becker" & vbCrLf & "00931101" & vbCrLf)
+        patient.PatientenausSchnittstelle(gdt, Nothing, Nothing)
+        Assert.Equal("M", practice.Sql("select patgeschlecht from patient where patnummer = 4712"))
+
+        ' A file that is not there ends the import.
+        Dim missing = Threading.Tasks.Task.Run(Sub() patient.PatientenausSchnittstelle(gdt, Nothing, Nothing))
+        Assert.True(missing.Wait(10000))
     End Sub
 
     <Fact>
@@ -104,6 +113,11 @@ Public Class PatientTests
         Assert.Equal("Sommer", patient.txt_Nachname.Text)
         Assert.Equal("Lisa", _BELLATIA_Main_Config.PatientData_VNAM)
         Assert.Equal(0L, CLng(practice.Sql("select count(*) from patient where patnummer = 777")))
+
+        ' The next open closes the connection before it.
+        Dim first = ODBC_Conection
+        DB_Open()
+        Assert.Equal(ConnectionState.Closed, first.State)
     End Sub
 
     <Fact>
@@ -129,6 +143,14 @@ Public Class PatientTests
             patient.btn_nnummer.PerformClick()
             patient.txt_Nachname.Text = "Neumann"
             patient.btn_save.PerformClick()
+
+            ' A number that is taken is refused, and the new entries stay.
+            patient.btn_Neu.PerformClick()
+            patient.txt_Patient.Text = "1003"
+            patient.txt_Nachname.Text = "Doppelt"
+            Answering(Of Form)(AddressOf patient.btn_save.PerformClick, Sub(box) box.Close())
+            Assert.Equal("Doppelt", patient.txt_Nachname.Text)
+            Assert.Equal("neu", patient.txt_Patient.Tag)
         End Using
 
         Assert.Equal("Neumann", practice.Sql("select Nachname from patient where patnummer = 1003"))
