@@ -496,7 +496,7 @@ Weiter:
         Dim tmpSerIntFP As Boolean
 
         tmp = ""
-        tmp = _BELLATIA_Main_Config.Videoquelle_Current.VideoaufnahmeInterface.Substring(0, 3)
+        If _BELLATIA_Main_Config.Videoquelle_Current.VideoaufnahmeInterface.Length > 0 Then tmp = _BELLATIA_Main_Config.Videoquelle_Current.VideoaufnahmeInterface.Substring(0, 3)
         Select Case tmp
             Case "USB"
                 ' NET CH04 acts on every tick the button reads true and only when state is not 0.
@@ -507,7 +507,7 @@ Weiter:
                         ergebnis = _read_LCAM_Button(_BELLATIA_Main_Config.Videoquelle_Current.Videoquelle)
                         If ergebnis = True Then
                             If _BELLATIA_Main_Config._VideoSeq_aufnahme = True Then
-                                If VideoseqStatus = "Pause" Then
+                                If VideoseqStatus = "Pause" Or VideoseqStatus = "" Then
                                     video_start()
                                 Else
                                     video_stop()
@@ -656,10 +656,11 @@ Weiter:
             Else
                 sersignal = ""
             End If
-            ' The still is saved here at once, and the timer's _capture then returns to live.
+            ' The still is saved on the UI thread, as this event comes on a pool thread, and the
+            ' timer's _capture then returns to live.
             If sersignal_tmp = True Then
                 tmp_ausloeser = 1
-                If PictureBox1.Visible = True Then _captSave()
+                If PictureBox1.Visible = True Then Me.BeginInvoke(New MethodInvoker(AddressOf _captSave))
             End If
 
         End If

@@ -706,8 +706,7 @@ fehler_button4_click:
         simpleSound.Play()
         Bildspeicherung = True
         ' The name is a four-digit year, two-digit month and day, "-", then two-digit hour, minute
-        ' and second, so names sort by time. Two stills taken in the same second get the same
-        ' name.
+        ' and second, so names sort by time.
         tmpZielbildpath = tmpZielbildpath & fill0(Now.Year.ToString, 4)
         tmpZielbildpath = tmpZielbildpath & fill0(Now.Month.ToString, 2)
         tmpZielbildpath = tmpZielbildpath & fill0(Now.Day.ToString, 2)
@@ -725,8 +724,9 @@ fehler_button4_click:
             Case Else
                 tmpZielbildpath = tmpZielbildpath & ".jpg"
         End Select
-        Zielbildpath = tmpZielbildpath
-        tmpZielbildpath = _BELLATIA_Main_Config.Datenpfad_aktuell & tmpZielbildpath.ToString
+        ' A second still in the same second does not overwrite the first.
+        Zielbildpath = _FreierDateiname(_BELLATIA_Main_Config.Datenpfad_aktuell, tmpZielbildpath)
+        tmpZielbildpath = _BELLATIA_Main_Config.Datenpfad_aktuell & Zielbildpath.ToString
         ' Saved through a file stream: GDI+ takes a path with backslashes as one file name under
         ' Mono, while the stream's path goes through the file system's mapping.
         Dim _Bilddatei As IO.Stream = IO.File.Create(tmpZielbildpath)
@@ -1011,6 +1011,7 @@ ErrHandler:
             ' Get the type of the file from the filename
             Dim nIndex As Integer = tmpZielbildpath.LastIndexOf(".") + 1
             tmpZielbildpath = tmpZielbildpath.Remove(nIndex) + "mpg"
+            Zielbildpath = Zielbildpath.Remove(Zielbildpath.LastIndexOf(".") + 1) + "mpg"
 
 
         Else
@@ -1215,10 +1216,9 @@ ErrHandler:
         Dim key As Boolean = False
 
         Dim tmp As String = ""
-        ' The interface string needs at least three characters. A shorter one throws here, because
-        ' this handler has no error trap. "COM3" gives "COM". "USB START-STOP" gives "USB" and is
-        ' remapped below.
-        tmp = _BELLATIA_Main_Config.Videoquelle_Current.VideoaufnahmeInterface.Substring(0, 3)
+        ' Without a configured interface tmp stays "" and no trigger is polled. "COM3" gives "COM".
+        ' "USB START-STOP" gives "USB" and is remapped below.
+        If _BELLATIA_Main_Config.Videoquelle_Current.VideoaufnahmeInterface.Length > 0 Then tmp = _BELLATIA_Main_Config.Videoquelle_Current.VideoaufnahmeInterface.Substring(0, 3)
         ' The full name is kept so that start-stop mode reaches its own Case instead of the plain
         ' "USB" branch.
         If _BELLATIA_Main_Config.Videoquelle_Current.VideoaufnahmeInterface = "USB START-STOP" Then
@@ -1237,7 +1237,7 @@ ErrHandler:
                         If key = True Then
                             If _BELLATIA_Main_Config._VideoSeq_aufnahme Then
 
-                                If VideoseqStatus = "Pause" Then
+                                If VideoseqStatus = "Pause" Or VideoseqStatus = "" Then
                                     video_start()
                                 Else
                                     video_stop()
@@ -1474,10 +1474,11 @@ ErrHandler:
 
             If key = True Then
                 tmp_ausloeser = 1
-                ' When a still is shown, it is saved right here. The next tick sees tmp_ausloeser
-                ' = 1 and calls _capture, which returns to live.
+                ' When a still is shown, it is saved on the UI thread, as this event comes on a
+                ' pool thread. The next tick sees tmp_ausloeser = 1 and calls _capture, which
+                ' returns to live.
                 If PictureBox1.Visible Then
-                    _captSave()
+                    Me.BeginInvoke(New MethodInvoker(AddressOf _captSave))
 
                 End If
 

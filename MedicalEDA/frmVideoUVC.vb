@@ -27,7 +27,7 @@ Public Class frmVideoUVC
     Dim tmpVideogroessemaximieren As Boolean
     ''' <summary>
     ''' Width divided by height of the video resolution, used to size the player when maximized. It
-    ''' starts at 1 and is only updated on connect when the device offers snapshots.
+    ''' starts at 1 and is updated on connect when the device offers video resolutions.
     ''' </summary>
     Dim tmpVideoGroesseRelation As Double = 1
 
@@ -152,6 +152,9 @@ Public Class frmVideoUVC
                 ' Set the video resolution
                 If Not [IsNothing](videoCapabilities) And Not videoCapabilities.Length = 0 Then
                     videoDevice.VideoResolution = videoCapabilities(videoResolutionsCombo.SelectedIndex)
+                    tmpVideoGroesseRelation = 1
+                    ' Example: 1280 x 720 gives 1.777..., 640 x 480 gives 1.333...
+                    tmpVideoGroesseRelation = videoDevice.VideoResolution.FrameSize.Width / videoDevice.VideoResolution.FrameSize.Height
                 End If
 
                 If Not [IsNothing](snapshotCapabilities) And Not snapshotCapabilities.Length = 0 Then
@@ -165,10 +168,6 @@ Public Class frmVideoUVC
                     ' Attached on every connect; Disconnect removes it again when ProvideSnapshots
                     ' is set.
                     AddHandler videoDevice.SnapshotFrame, New NewFrameEventHandler(AddressOf videoDevice_SnapshotFrame)
-
-                    tmpVideoGroesseRelation = 1
-                    ' Example: 1280 x 720 gives 1.777..., 640 x 480 gives 1.333...
-                    tmpVideoGroesseRelation = videoDevice.VideoResolution.FrameSize.Width / videoDevice.VideoResolution.FrameSize.Height
                 End If
 
                 EnableConnectionControls(False)
@@ -224,9 +223,9 @@ Public Class frmVideoUVC
 
 
         If Me.InvokeRequired Then
-            ' Invoke is synchronous, so the capture thread waits here until the snapshot has been
-            ' saved and the thumbnails moved on the UI thread.
-            Me.Invoke(New Action(Of Bitmap)(AddressOf ShowSnapshot), snapshot)
+            ' BeginInvoke leaves the capture thread free, so a disconnect that waits for it on the
+            ' UI thread does not wait for this save as well.
+            Me.BeginInvoke(New Action(Of Bitmap)(AddressOf ShowSnapshot), snapshot)
         Else
 
             _captSave(snapshot)
@@ -413,8 +412,7 @@ Public Class frmVideoUVC
         Dim OutFormat As System.Drawing.Imaging.ImageFormat
 
 
-        ' The name is yyyyMMdd-HHmmss plus extension, for example "...-093005.jpg". It has
-        ' one-second resolution, so two snapshots in the same second get the same name.
+        ' The name is yyyyMMdd-HHmmss plus extension, for example "...-093005.jpg".
         Filename += fill0(Now.Year.ToString, 4)
         Filename += fill0(Now.Month.ToString, 2)
         Filename += fill0(Now.Day.ToString, 2)
@@ -434,8 +432,9 @@ Public Class frmVideoUVC
         End Select
 
 
-        Bildaufnahme = Filename
-        Filename = _BELLATIA_Main_Config.Datenpfad_aktuell & Filename.ToString
+        ' A second snapshot in the same second does not overwrite the first.
+        Bildaufnahme = _FreierDateiname(_BELLATIA_Main_Config.Datenpfad_aktuell, Filename)
+        Filename = _BELLATIA_Main_Config.Datenpfad_aktuell & Bildaufnahme.ToString
         Dim tmpbitpmap = _Bitmap
 
         ' Encoder für das Bildformat ermitteln

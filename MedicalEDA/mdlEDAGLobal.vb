@@ -506,6 +506,20 @@ Partial Module mdlEDAGLobal
 
         Return lokerg
     End Function
+    ''' <summary>
+    ''' The name as it is when the folder holds no file of that name, else the name with "_2", "_3"
+    ''' and so on before the extension. Names by the second thus stay apart, e.g. 20240101-100000.jpg
+    ''' and 20240101-100000_2.jpg.
+    ''' </summary>
+    Public Function _FreierDateiname(ByVal Pfad As String, ByVal Dateiname As String) As String
+        Dim lokerg As String = Dateiname
+        Dim _Nr As Integer = 1
+        While IO.File.Exists(Pfad & lokerg)
+            _Nr += 1
+            lokerg = IO.Path.GetFileNameWithoutExtension(Dateiname) & "_" & _Nr & IO.Path.GetExtension(Dateiname)
+        End While
+        Return lokerg
+    End Function
     Public Function fill0(ByVal tmptext As String, ByVal anzstellen As Integer) As String
         Dim lokerg As String
         On Error Resume Next

@@ -453,6 +453,9 @@ Public Class frmUVCVideo
                     ' the same order. The "Not supported" entry appears only when the array is
                     ' empty, and that case is excluded by the Length check.
                     videoDevice.VideoResolution = videoCapabilities(videoResolutionsCombo.SelectedIndex)
+                    tmpVideoGroesseRelation = 1
+                    ' For example, 1280 / 720 gives about 1.78.
+                    tmpVideoGroesseRelation = videoDevice.VideoResolution.FrameSize.Width / videoDevice.VideoResolution.FrameSize.Height
                 End If
 
                 If Not IsNothing(snapshotCapabilities) And (Not (snapshotCapabilities.Length = 0)) Then
@@ -463,10 +466,6 @@ Public Class frmUVCVideo
                     ' under the same ProvideSnapshots condition, so the handler is never attached
                     ' twice.
                     AddHandler videoDevice.SnapshotFrame, AddressOf videoDevice_SnapshotFrame
-                    tmpVideoGroesseRelation = 1
-                    ' The aspect ratio is updated only when the device supports snapshots;
-                    ' otherwise the 1.33 default stays. For example, 1280 / 720 gives about 1.78.
-                    tmpVideoGroesseRelation = videoDevice.VideoResolution.FrameSize.Width / videoDevice.VideoResolution.FrameSize.Height
                 End If
 
                 EnableConnectionControls(False)
@@ -534,9 +533,10 @@ Public Class frmUVCVideo
     Private Sub ShowSnapshot(snapshot As Bitmap)
         ' show new snapshot
         If Me.InvokeRequired Then
-            ' Invoke blocks the capture thread until the UI thread has saved or shown the
-            ' snapshot. The call then returns here and skips the Else branch.
-            Me.Invoke(New Action(Of Bitmap)(AddressOf ShowSnapshot), snapshot)
+            ' BeginInvoke leaves the capture thread free, so a disconnect that waits for it on the
+            ' UI thread does not wait for this save as well. The call returns here and skips the
+            ' Else branch.
+            Me.BeginInvoke(New Action(Of Bitmap)(AddressOf ShowSnapshot), snapshot)
             Me.BeginInvoke(New Action(Sub() ToolStripStatusLabel4.Text = "Invoke(Sub() ShowSnapshot: " & Now()))
         Else
             ToolStripStatusLabel5.Text = "ShowSnapshot: " & Now()
@@ -765,8 +765,7 @@ Public Class frmUVCVideo
         Dim myEncoderParameter As System.Drawing.Imaging.EncoderParameter
         Dim _BildTypWeitergabe As String = ""
 
-        ' The name has the form YYYYMMDD-hhmmss. Two snapshots in the same second resolve to the
-        ' same path.
+        ' The name has the form YYYYMMDD-hhmmss.
         tmpDateiname &= fill0(Now.Year.ToString, 4)
         tmpDateiname &= fill0(Now.Month.ToString, 2)
         tmpDateiname &= fill0(Now.Day.ToString, 2)
@@ -792,7 +791,14 @@ Public Class frmUVCVideo
         End Select
 
         tmpDateinameOhnePfad = tmpDateiname
-        tmpDateinameMirPfad = _Datenpfad_aktuell & tmpDateiname.ToString
+        ' A second snapshot in the same second gets "_2", "_3" and so on before the extension
+        ' instead of overwriting the first.
+        Dim _Nr As Integer = 1
+        While IO.File.Exists(_Datenpfad_aktuell & tmpDateinameOhnePfad)
+            _Nr += 1
+            tmpDateinameOhnePfad = IO.Path.GetFileNameWithoutExtension(tmpDateiname) & "_" & _Nr & IO.Path.GetExtension(tmpDateiname)
+        End While
+        tmpDateinameMirPfad = _Datenpfad_aktuell & tmpDateinameOhnePfad.ToString
         myBitmap = _Bitmap
 
         Select Case UCase(_BildTyp)

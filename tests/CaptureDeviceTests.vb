@@ -63,6 +63,14 @@ Public Class CaptureDeviceTests
                 Assert.False(File.Exists(files(0)))
                 Assert.Equal(0L, CLng(p.Sql("select count(*) from T_Texte")))
                 Assert.Null(f.Preview_Box_1.Image)
+
+                ' A second snapshot in the same second is kept beside the first.
+                Practice.Part(Of Button)(f, "triggerButton").PerformClick()
+                Practice.Pump(Function() f.Preview_Box_1.Image IsNot Nothing, "no snapshot")
+                Practice.Part(Of Button)(f, "triggerButton").PerformClick()
+                Practice.Pump(Function() f.Preview_Box_2.Image IsNot Nothing, "no second snapshot")
+                Assert.Equal(2, Directory.GetFiles(Path.Combine(p.Daten, "1", "000001", "01"), "*.jpg").Length)
+                Assert.Equal(2L, CLng(p.Sql("select count(distinct Filenamen) from T_Texte")))
                 f.Close()
             End Using
             EDA.mdlDatenbank.DB_close()
@@ -89,6 +97,13 @@ Public Class CaptureDeviceTests
                 ClickAndConfirm(f.Preview_Box_1)
                 Assert.Empty(Directory.GetFiles(p.Temp))
                 Assert.Null(f.Preview_Box_1.Image)
+
+                ' A second snapshot in the same second is kept beside the first.
+                f.videoDevice.SimulateTrigger()
+                Practice.Pump(Function() f.Preview_Box_1.Image IsNot Nothing, "no snapshot")
+                f.videoDevice.SimulateTrigger()
+                Practice.Pump(Function() f.Preview_Box_2.Image IsNot Nothing, "no second snapshot")
+                Assert.Equal(2, Directory.GetFiles(p.Temp, "*.jpg").Length)
 
                 Assert.True(f.btnWBAuto.Visible)
                 f.btnWBAuto.PerformClick()

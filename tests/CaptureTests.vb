@@ -93,7 +93,8 @@ Public Class CaptureTests
     <Fact>
     Public Sub Picture_source_button_opens_the_capture_window_whose_keys_freeze_and_save_a_still_with_row_and_thumbnail()
         _BELLATIA_Main_Config.Videoquelle1 = Source("Stand-in video camera", "JPG")
-        _BELLATIA_Main_Config.Videoquelle3 = Source("Stand-in video camera", "TIF")
+        ' A source saved without a trigger.
+        _BELLATIA_Main_Config.Videoquelle3 = Source("Stand-in video camera", "TIF", "")
         ShowTab()
         Assert.True(viewer.btn_Video1.Available)
         Assert.False(viewer.btn_Video2.Available)
@@ -106,11 +107,17 @@ Public Class CaptureTests
                 Assert.True(w.PictureBox1.Visible)
                 Key(w, Keys.M)
                 Assert.False(w.PictureBox1.Visible)
+                ' A second still in the same second is kept beside the first.
+                Key(w, Keys.M)
+                Key(w, Keys.M)
             End Sub)
 
-        Dim saved = Assert.Single(Files("*.tif"))
-        Assert.Equal(1L, Rows(Path.GetFileName(saved)))
-        Assert.True(File.Exists(saved & ".small"))
+        Dim saved = Files("*.tif")
+        Assert.Equal(2, saved.Length)
+        For Each s In saved
+            Assert.Equal(1L, Rows(Path.GetFileName(s)))
+            Assert.True(File.Exists(s & ".small"))
+        Next
     End Sub
 
     <Fact>
