@@ -917,9 +917,9 @@ Public Class frm_ImageViewer
                 Call _Pic_Scroll1(Richtung, False, 1, _currentviewer._viewer.Tag)
                 _currentviewer._viewer.Image.MakeRegionEmpty()
                 ' The last three characters of the chosen name are compared case-insensitively. An
-                ' ".avi" file is not loaded into the viewer.
+                ' ".avi" file is not loaded, and the viewer keeps its picture.
                 If UCase(Mid(selected_File_Name, Len(selected_File_Name) - 2, 3)) = "AVI" Then
-                    _currentviewer._viewer = Nothing
+                    _currentviewer._viewer = _viewer1._viewer
                 Else
                     _viewer1._loadViewer(ThumNailExtentfernen(selected_File_Name), "_viewer1", False)
                     _currentviewer._viewer = _viewer1._viewer
@@ -933,7 +933,7 @@ Public Class frm_ImageViewer
                     Call _Pic_Scroll1(Richtung, False, 1, w_bibinZwischenablage1)
                     _currentviewer._viewer.Image.MakeRegionEmpty()
                     If UCase(Mid(selected_File_Name, Len(selected_File_Name) - 2, 3)) = "AVI" Then
-                        _viewer1._viewer = Nothing
+                        _currentviewer._viewer = _viewer1._viewer
                     Else
                         _viewer1._loadViewer(ThumNailExtentfernen(selected_File_Name), "_viewer1", False)
                         _currentviewer._viewer = _viewer1._viewer
@@ -944,7 +944,7 @@ Public Class frm_ImageViewer
                         Call _Pic_Scroll1(Richtung, False, 1, w_bibinZwischenablage2)
                         _viewer2._viewer.Image.MakeRegionEmpty()
                         If UCase(Mid(selected_File_Name, Len(selected_File_Name) - 2, 3)) = "AVI" Then
-                            _viewer2._viewer = Nothing
+                            _currentviewer._viewer = _viewer2._viewer
                         Else
                             _viewer2._loadViewer(ThumNailExtentfernen(selected_File_Name), "_viewer2", False)
                             _currentviewer._viewer = _viewer2._viewer
@@ -963,7 +963,7 @@ Public Class frm_ImageViewer
                     Call _Pic_Scroll1(Richtung, False, 1, w_bibinZwischenablage4)
                     _viewer4._viewer.Image.MakeRegionEmpty()
                     If UCase(Mid(selected_File_Name, Len(selected_File_Name) - 2, 3)) = "AVI" Then
-                        _viewer4._viewer = Nothing
+                        _currentviewer._viewer = _viewer4._viewer
 
                     Else
                         _viewer4._loadViewer(ThumNailExtentfernen(selected_File_Name), "_viewer4", False)
@@ -976,7 +976,7 @@ Public Class frm_ImageViewer
                         Call _Pic_Scroll1(Richtung, False, 1, w_bibinZwischenablage3)
                         _viewer3._viewer.Image.MakeRegionEmpty()
                         If UCase(Mid(selected_File_Name, Len(selected_File_Name) - 2, 3)) = "AVI" Then
-                            _viewer3._viewer = Nothing
+                            _currentviewer._viewer = _viewer3._viewer
                         Else
                             _viewer3._loadViewer(ThumNailExtentfernen(selected_File_Name), "_viewer3", False)
                             _currentviewer._viewer = _viewer3._viewer
@@ -987,7 +987,7 @@ Public Class frm_ImageViewer
                             Call _Pic_Scroll1(Richtung, False, 1, w_bibinZwischenablage2)
                             _viewer2._viewer.Image.MakeRegionEmpty()
                             If UCase(Mid(selected_File_Name, Len(selected_File_Name) - 2, 3)) = "AVI" Then
-                                _viewer2._viewer = Nothing
+                                _currentviewer._viewer = _viewer2._viewer
 
                             Else
                                 _viewer2._loadViewer(ThumNailExtentfernen(selected_File_Name), "_viewer2", False)
@@ -999,7 +999,7 @@ Public Class frm_ImageViewer
                                 Call _Pic_Scroll1(Richtung, False, 1, w_bibinZwischenablage1)
                                 _currentviewer._viewer.Image.MakeRegionEmpty()
                                 If UCase(Mid(selected_File_Name, Len(selected_File_Name) - 2, 3)) = "AVI" Then
-                                    _viewer1._viewer = Nothing
+                                    _currentviewer._viewer = _viewer1._viewer
 
                                 Else
                                     _viewer1._loadViewer(ThumNailExtentfernen(selected_File_Name), "_viewer1", False)

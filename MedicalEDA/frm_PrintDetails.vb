@@ -390,8 +390,8 @@ Public Class frm_PrintDetails
                             Catch ex As Exception
 
                                 ' A file that cannot be loaded leaves its slot empty and no
-                                ' caption is drawn for it.
-                                Continue For
+                                ' caption is drawn for it; the pages still move on.
+                                GoTo Seitenwechsel
                             End Try
 
                             ' In every mode Faktor2 starts at 1. Only the single-image layout
@@ -724,7 +724,7 @@ Public Class frm_PrintDetails
                             End Select
 
                             _rasterImage = Nothing
-
+Seitenwechsel:
                             ' Pagination runs off Startbilderdruck, the zero-based index of the
                             ' first image on the current page. It moves forward only when another
                             ' page is requested.

@@ -73,11 +73,15 @@ Public Class ViewerTests
             picture.Save(file, Imaging.ImageFormat.Png)
         End Using
         IO.File.WriteAllText(file & ".small", "")
-        Dim list As New RasterImageList
+        Dim list As New RasterImageList, all As New RasterImageList
         list.Items.Add(New RasterImageListItem(New Leadtools.RasterImage(New Bitmap(4, 4)), 1, file) With {.FileName = file & ".small"})
+        ' The tab's list holds a video after the picture.
+        For Each f In {file, _tab & "20240101-100001.avi"}
+            all.Items.Add(New RasterImageListItem(New Leadtools.RasterImage(New Bitmap(4, 4)), 1, f) With {.FileName = f & ".small"})
+        Next
         BELLATIA_SelFileListBox.Items.Add(file)
         Using viewer As New frm_ImageViewer
-            viewer._createImageViewer(list.Items, list.Items)
+            viewer._createImageViewer(list.Items, all.Items)
             viewer.Show()
             ' Each edit is saved at once, without the question on leaving the picture.
             GetType(frm_ImageViewer).GetField("PictCurSave", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(viewer, True)
@@ -95,6 +99,11 @@ Public Class ViewerTests
             Dim shown = viewer.Controls.OfType(Of UcoImageViewer)().Single()._viewer
             shown.Image.Region = New Region(New Rectangle(50, 0, 10, 20))
             viewer.tbtn_Imagetrim.PerformClick()
+
+            ' The video is not shown: the picture stays, and the zoom still works on it.
+            viewer.btn_next.PerformClick()
+            viewer.tbtn_Zoomin.PerformClick()
+            Assert.Equal(file, shown.Tag)
         End Using
         Using saved As New Bitmap(file)
             Assert.Equal(New Size(10, 20), saved.Size)
