@@ -462,7 +462,7 @@ Partial Public Class frmConfig
                 ' SOFTDENT_EDA only if the loop left early on a match, and then only the import
                 ' command line is refreshed.
                 If UCase(szRet.ToString) = "SOFTDENT_EDA" Then
-                    APIFunctions.WritePrivateProfileString("SoftDent_EDA", "PATDATIMPORT", Application.StartupPath & "\SoftDentEDA.exe", FileName)
+                    APIFunctions.WritePrivateProfileString("SoftDent_EDA", "PATDATIMPORT", Application.StartupPath & "\MedicalEDA.exe", FileName)
                 Else
                     ' The new entry goes one past the highest occupied index seen. For example,
                     ' Name1=A, Name2=B and Name3 empty gives StartCount 2, so the entry is written
@@ -472,7 +472,7 @@ Partial Public Class frmConfig
                     APIFunctions.WritePrivateProfileString("BVS", "Name" & StartCount.ToString, "SoftDent_EDA", FileName)                        ' 1 BVS vorhanden
 
                     APIFunctions.WritePrivateProfileString("SoftDent_EDA", "Name", "SoftDent_EDA", FileName)                ' Name des BVS
-                    APIFunctions.WritePrivateProfileString("SoftDent_EDA", "PATDATIMPORT", Application.StartupPath & "\SoftDentEDA.exe", FileName)  ' Command Line für Patientenimport
+                    APIFunctions.WritePrivateProfileString("SoftDent_EDA", "PATDATIMPORT", Application.StartupPath & "\MedicalEDA.exe", FileName)  ' Command Line für Patientenimport
                     APIFunctions.WritePrivateProfileString("SoftDent_EDA", "PATDATIMPORT_OS", "1", FileName)                ' 0 = Kein Patientenimport Verfügbar
                     APIFunctions.WritePrivateProfileString("SoftDent_EDA", "SUPPORTSELECT", "0", FileName)                  ' 0 = Kein Patientenimport per Auswahl moeglich
                     APIFunctions.WritePrivateProfileString("SoftDent_EDA", "SUPPORTNEW", "0", FileName)                     ' 0 = Kein Neuanlage moeglich

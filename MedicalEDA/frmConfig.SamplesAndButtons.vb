@@ -192,14 +192,14 @@ Partial Class frmConfig
             '******************************************************************************************************
             If intBVSMedia <> 100 Then 'offenen Eintrag suchen
                 If UCase(text2.ToString) = "SOFTDENT_EDA" Then
-                    APIFunctions.WritePrivateProfileString("SoftDent_EDA", "PATDATIMPORT", Application.StartupPath & "\SoftDentEDA.exe", name1)
+                    APIFunctions.WritePrivateProfileString("SoftDent_EDA", "PATDATIMPORT", Application.StartupPath & "\MedicalEDA.exe", name1)
                 Else
                     '****************************************************************************************************
                     intBVSMedia += 1
                     APIFunctions.WritePrivateProfileString("BVS", "Name" & intBVSMedia.ToString, "SoftDent_EDA", name1)
                     'Dentalinterface 
                     APIFunctions.WritePrivateProfileString("SoftDent_EDA", "Name", "SoftDent_EDA", name1)
-                    APIFunctions.WritePrivateProfileString("SoftDent_EDA", "PATDATIMPORT", Application.StartupPath & "\SoftDentEDA.exe", name1)
+                    APIFunctions.WritePrivateProfileString("SoftDent_EDA", "PATDATIMPORT", Application.StartupPath & "\MedicalEDA.exe", name1)
                     APIFunctions.WritePrivateProfileString("SoftDent_EDA", "PATDATIMPORT_OS", "1", name1)
                     APIFunctions.WritePrivateProfileString("SoftDent_EDA", "SUPPORTSELECT", "0", name1)
                     APIFunctions.WritePrivateProfileString("SoftDent_EDA", "SUPPORTNEW", "0", name1)
